@@ -1,0 +1,53 @@
+Partial Class frmMain
+	Inherits System.Windows.Forms.Form
+#Region "Windows フォーム デザイナで生成されたコード "
+	Public WithEvents mnuEditForward As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnuEditBackside As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuEditBar3 As System.Windows.Forms.ToolStripSeparator
+	Public WithEvents mnuEditLeft As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnuEditRight As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnuEditCenter As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnuEditTop As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnuEditBottom As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuEditBar4 As System.Windows.Forms.ToolStripSeparator
+	Public WithEvents mnuEditSelectAll As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnuEdit As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnuObjectSelect As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnuObjectLine1 As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnuObjectLine2 As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnuObjectRect As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnuObjectCircle As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnuObjectImage As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnuObjectBarcode As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnuObjectText As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuObjectBar1 As System.Windows.Forms.ToolStripSeparator
+	Public WithEvents mnuObjectLock As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnuObjectUnlock As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuObjectBar2 As System.Windows.Forms.ToolStripSeparator
+	Public WithEvents mnuObjectDelete As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnuObject As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnuViewToolbar As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnuViewStatusBar As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuViewBar1 As System.Windows.Forms.ToolStripSeparator
+	Public WithEvents mnuViewAllDisp As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnuViewExpandDisp As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuViewBar2 As System.Windows.Forms.ToolStripSeparator
+	Public WithEvents mnuViewGridDisp As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnuViewGridAdjust As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnuViewGridSetup As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnuView As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnuHelpItem As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnuHelpTopic As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuViewBar3 As System.Windows.Forms.ToolStripSeparator
+	Public WithEvents mnuHelpAbout As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnuHelp As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents MainMenu1 As System.Windows.Forms.MenuStrip
+    Public WithEvents sbStatusBar As AxComctlLib.AxStatusBar
+	Public WithEvents Picture2 As System.Windows.Forms.PictureBox
+    Public WithEvents Picture1 As System.Windows.Forms.PictureBox
+    Public WithEvents VScroll1 As System.Windows.Forms.VScrollBar
+    Public WithEvents HScroll1 As System.Windows.Forms.HScrollBar
+    Public WithEvents imlIcons As AxComctlLib.AxImageList
+	Public WithEvents mnuFileMRU As Microsoft.VisualBasic.Compatibility.VB6.ToolStripMenuItemArray
+#End Region 
+End Class

@@ -1,0 +1,119 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Friend Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    'Windows フォーム デザイナーで必要です。
+    Private components As System.ComponentModel.IContainer
+
+    Public ToolTip1 As System.Windows.Forms.ToolTip
+    Public WithEvents mnuFileNew As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuFileOpen As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuFileClose As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuFileBar1 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuFileSave As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuFileSaveAs As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuFileBar3 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuFilePageSetup As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuFilePrinterType As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuFilePrintAdjust As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuFilePrint As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuFileBar4 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents _mnuFileMRU_0 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _mnuFileMRU_1 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _mnuFileMRU_2 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _mnuFileMRU_3 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuFileBar6 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuFileExit As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuFile As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuEditUndo As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuEditBar1 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuEditCopy As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuEditPaste As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuEditBar2 As System.Windows.Forms.ToolStripSeparator
+    Public dlgCommonDialogOpen As System.Windows.Forms.OpenFileDialog
+    Public dlgCommonDialogSave As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents HelpProvider1 As System.Windows.Forms.HelpProvider
+    Friend WithEvents tsMenuToolStrip As System.Windows.Forms.ToolStrip
+    Friend WithEvents tsbFileNew As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbFileOpen As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbFileSave As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsbFilePrint As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsbEditCopy As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbEditPaste As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsbObjectSelect As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbObjectLine1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbObjectLine2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbObjectRect As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbObjectCircle As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbObjectImage As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbObjectBarcode As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbObjectText As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsbEditForward As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbEditBackside As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsbObjectLock As System.Windows.Forms.ToolStripButton
+
+    ''' <summary>
+    ''' These are the HTML Help commands for opening the contents tab and the index tab. They are
+    ''' meant for HtmlHelp's uCommand argument.
+    ''' </summary>
+    Private Const HH_DISPLAY_TOC As Integer = &H1
+    Private Const HH_DISPLAY_INDEX As Integer = &H2
+    ''' <summary>
+    ''' The A alias selects the ANSI entry point, so HelpFile is passed as an ANSI string. Because
+    ''' dwData is ByRef, the API receives the address of the value, not the value itself.
+    ''' </summary>
+    Private Declare Function OSWinHelp Lib "user32" Alias "WinHelpA" (ByVal hWnd As Integer, ByVal HelpFile As String, ByVal wCommand As Short, ByRef dwData As UInteger) As Short
+    'Method for showing the Table of Contents and the Index tabs
+    Private Declare Function HtmlHelp Lib "hhctrl.ocx" Alias "HtmlHelpA" (ByVal hWnd As Long,
+                                                                          ByVal pszFile As String,
+                                                                          ByVal uCommand As Long,
+                                                                          ByVal dwData As Long) As Long
+
+    ''' <summary>
+    ''' The debugger steps over this constructor, so breakpoints inside it may not stop unless Just
+    ''' My Code is turned off.
+    ''' </summary>
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Public Sub New()
+
+        ' この呼び出しは、Windows フォーム デザイナーで必要です。
+        InitializeComponent()
+
+        '新規作成時の初期値
+        modDef.fi.Initialize()
+        ' These values live in modDef and the other shared types, not on the form. Every new
+        ' frmMain therefore resets the same state to its new-document defaults. They run after
+        ' InitializeComponent, so designer setup happens before any of them.
+        modDef.tempObj.Initialize()
+        modDef.dh.Initialize()
+        modDef.formheader.Initialize()
+        modDef.wformheader.Initialize()
+        CLibFormula.Initialize()
+        EDParameter.Initialize()
+        ' The bound 1000 is inclusive in Visual Basic, so this creates 1001 slots, indices 0
+        ' through 1000, each starting as Nothing. Code that fills or scans the list must allow for
+        ' that top index and for empty slots.
+        fontFaceName = New String(1000) {}
+
+    End Sub
+
+    'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal Disposing As Boolean)
+        ' The components check matters when the designer creates no components that need
+        ' disposing, because the field then stays Nothing. Managed objects are released only when
+        ' Disposing is True. On the finalizer path other objects may already be gone.
+        If Disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        ' The base form must always get the call, even when components is Nothing, so that its own
+        ' handles and controls are released.
+        MyBase.Dispose(Disposing)
+    End Sub
+
+End Class

@@ -1,0 +1,75 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> Partial Class frmProgressBar
+#Region "Windows Form Designer generated code "
+	<System.Diagnostics.DebuggerNonUserCode()> Public Sub New()
+		MyBase.New()
+		'This call is required by the Windows Form Designer.
+		InitializeComponent()
+	End Sub
+	'Form overrides dispose to clean up the component list.
+	<System.Diagnostics.DebuggerNonUserCode()> Protected Overloads Overrides Sub Dispose(ByVal Disposing As Boolean)
+		If Disposing AndAlso Not components Is Nothing Then
+			components.Dispose()
+		End If
+		MyBase.Dispose(Disposing)
+	End Sub
+	Public WithEvents ProgressBar1 As AxComctlLib.AxProgressBar
+	Public WithEvents Label1 As System.Windows.Forms.Label
+	'Required by the Windows Form Designer
+	Private components As System.ComponentModel.IContainer
+	Public ToolTip1 As System.Windows.Forms.ToolTip
+	'NOTE: The following procedure is required by the Windows Form Designer
+	'It can be modified using the Windows Form Designer.
+	'Do not modify it using the code editor.
+	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+		Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(frmProgressBar))
+		Me.components = New System.ComponentModel.Container()
+		Me.ToolTip1 = New System.Windows.Forms.ToolTip(components)
+		Me.ProgressBar1 = New AxComctlLib.AxProgressBar
+		Me.Label1 = New System.Windows.Forms.Label
+		Me.SuspendLayout()
+		Me.ToolTip1.Active = True
+		CType(Me.ProgressBar1, System.ComponentModel.ISupportInitialize).BeginInit()
+		Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
+		Me.ControlBox = False
+		Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+		Me.ClientSize = New System.Drawing.Size(313, 81)
+		Me.Location = New System.Drawing.Point(93, 109)
+		Me.MaximizeBox = False
+		Me.MinimizeBox = False
+		Me.ShowInTaskbar = False
+		Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+		Me.BackColor = System.Drawing.SystemColors.Control
+		Me.Enabled = True
+		Me.KeyPreview = False
+		Me.Cursor = System.Windows.Forms.Cursors.Default
+		Me.RightToLeft = System.Windows.Forms.RightToLeft.No
+		Me.HelpButton = False
+		Me.WindowState = System.Windows.Forms.FormWindowState.Normal
+		Me.Name = "frmProgressBar"
+		ProgressBar1.OcxState = CType(resources.GetObject("ProgressBar1.OcxState"), System.Windows.Forms.AxHost.State)
+		Me.ProgressBar1.Size = New System.Drawing.Size(281, 25)
+		Me.ProgressBar1.Location = New System.Drawing.Point(16, 40)
+		Me.ProgressBar1.TabIndex = 0
+		Me.ProgressBar1.Name = "ProgressBar1"
+		Me.Label1.Size = New System.Drawing.Size(115, 12)
+		Me.Label1.Location = New System.Drawing.Point(16, 16)
+		Me.Label1.TabIndex = 1
+		Me.Label1.TextAlign = System.Drawing.ContentAlignment.TopLeft
+		Me.Label1.BackColor = System.Drawing.SystemColors.Control
+		Me.Label1.Enabled = True
+		Me.Label1.ForeColor = System.Drawing.SystemColors.ControlText
+		Me.Label1.Cursor = System.Windows.Forms.Cursors.Default
+		Me.Label1.RightToLeft = System.Windows.Forms.RightToLeft.No
+		Me.Label1.UseMnemonic = True
+		Me.Label1.Visible = True
+		Me.Label1.AutoSize = False
+		Me.Label1.BorderStyle = System.Windows.Forms.BorderStyle.None
+		Me.Label1.Name = "Label1"
+		Me.Controls.Add(ProgressBar1)
+		Me.Controls.Add(Label1)
+		CType(Me.ProgressBar1, System.ComponentModel.ISupportInitialize).EndInit()
+		Me.ResumeLayout(False)
+		Me.PerformLayout()
+	End Sub
+#End Region 
+End Class

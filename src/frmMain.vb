@@ -116,4 +116,10 @@ Partial Friend Class frmMain
         MyBase.Dispose(Disposing)
     End Sub
 
+    Public Sub frmMain_Resize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Resize
+    End Sub
+
+    Public Sub mnuFileMRUSet()
+    End Sub
+
 End Class

@@ -280,6 +280,8 @@ Module modDef
 
     Public Const MAXOBJECT As Short = 254
     Public Const SELECTMODE As Short = 1
+    Public Const SelGroup3 As Short = 100
+    Public Const NULL As Integer = 0
     ''' <summary>
     ''' A type code must fit in a Byte to be held in OBJINDEX.objtype. GROUPOBJECT, at 100, is the
     ''' largest.
@@ -292,6 +294,21 @@ Module modDef
     Public Const TEXTOBJECT As Short = 60
     Public Const GROUPOBJECT As Short = 100
     Public Const CIRCLEOBJECT As Short = 70
+
+    ' Values of mode (the drawing tool), the same codes as the object types.
+    Public Const MODE_SELECT As Byte = 1
+    Public Const MODE_LINE1 As Byte = 10
+    Public Const MODE_LINE2 As Byte = 20
+    Public Const MODE_RECT As Byte = 30
+    Public Const MODE_IMAGE As Byte = 40
+    Public Const MODE_BARCODE As Byte = 50
+    Public Const MODE_TEXT As Byte = 60
+    Public Const MODE_CIRCLE As Byte = 70
+
+    Public Enum ObjectType As Byte
+        PICTUREBOX = 40
+        TEXTBOX = 60
+    End Enum
 
     Public Const FORMMARGINE As Short = 8
     ''' <summary>
@@ -573,6 +590,7 @@ Module modDef
     Public groupMinRect As RECT
     Public bFormModify As Boolean
     Public dispmode As Byte
+    Public Const EXPAND_DISP As Byte = 1
     Public bRightButtonClick As Boolean
 
     Public gridType As Byte

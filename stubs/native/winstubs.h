@@ -1,0 +1,29 @@
+/* Stand-in for the Windows DLLs (gdi32, user32, kernel32) and the printer maker's DLLs
+ * (LDN550BR, CFTAPIMG, CFTAPPRN, D5500PRN): one shared library, libwinstubs.so, that Mono maps
+ * every DLL name to (<dllmap> lines in src/App.config). Shared declarations of its parts. */
+#ifndef WINSTUBS_H
+#define WINSTUBS_H
+#include <stdint.h>
+
+#define EXPORT __attribute__((visibility("default")))
+
+typedef int32_t BOOL;
+typedef struct { int32_t left, top, right, bottom; } RECT;
+typedef struct { int32_t x, y; } POINT;
+typedef struct { int32_t cx, cy; } SIZE;
+
+/* Handles are positive ints of this library's own; an HDC is the truncated pointer Mono gives
+ * for Graphics.GetHdc (never dereferenced), or a DC made here (CreateCompatibleDC, PrintStart). */
+
+/* Printer DCs (D5500PRN PrintStart) record every drawing call made on them, one line each;
+ * PrintEnd writes the recorded lines out. Screen DCs draw nothing. */
+int dc_is_printer(int hdc);
+void dc_record(int hdc, const char *fmt, ...) __attribute__((format(printf, 2, 3)));
+/* Creates a printer DC that records (gdi.c); printer.c owns what happens at PrintEnd. */
+int dc_create_printer(void);
+/* The recorded lines of a printer DC, joined by '\n' (owned by gdi.c, valid until the DC is
+ * deleted). */
+const char *dc_recorded(int hdc);
+void dc_delete(int hdc);
+
+#endif

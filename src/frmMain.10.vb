@@ -11,7 +11,7 @@ Imports VB = Microsoft.VisualBasic
 Partial Friend Class frmMain
 	Inherits System.Windows.Forms.Form
 
-	Private Sub tsbFileOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub tsbFileOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbFileOpen.Click
         Dim sts As Boolean ' Work
         Dim gr As Graphics
         Dim hIC As IntPtr ' Handle to a device context
@@ -142,7 +142,7 @@ Partial Friend Class frmMain
         mnuFileMRUSet()
     End Sub
 	
-	Private Sub tsbFileSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub tsbFileSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbFileSave.Click
         Dim sOfeFName As String
         Dim sIdfFName As String
         Dim FileNameOnly As String
@@ -216,23 +216,23 @@ Partial Friend Class frmMain
         End If
     End Sub
 	
-	Private Sub tsbFilePrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub tsbFilePrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbFilePrint.Click
         Dim printform As New frmPrint
 
         printform.ShowDialog()
     End Sub
 	
-	Private Sub tsbEditCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub tsbEditCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbEditCopy.Click
 		Call mnuEditCopy_Click(sender, e)
 	End Sub
 	
-	Private Sub tsbEditPaste_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub tsbEditPaste_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbEditPaste.Click
 		Dim objdat As OBJECTDATA
 		Dim objind As OBJINDEX
 		Call mnuEditPaste_Click(sender, e)
 	End Sub
 	
-	Private Sub tsbObjectSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub tsbObjectSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbObjectSelect.Click
 		' Modes are 1 select, 10 and 20 the two line tools, 30 rectangle, 70 circle, 50 barcode
 		' and 60 text. Each tool handler unchecks the menu item and button of the current mode,
 		' then checks its own, so only one tool shows as active.
@@ -264,7 +264,7 @@ Partial Friend Class frmMain
 		
 	End Sub
 	
-	Private Sub tsbObjectLine1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub tsbObjectLine1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbObjectLine1.Click
 		Select Case mode
 			Case 1
 				mnuObjectSelect.Checked = False
@@ -293,7 +293,7 @@ Partial Friend Class frmMain
 		
 	End Sub
 	
-	Private Sub tsbObjectLine2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub tsbObjectLine2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbObjectLine2.Click
 		Select Case mode
 			Case 1
 				mnuObjectSelect.Checked = False
@@ -322,7 +322,7 @@ Partial Friend Class frmMain
 		
 	End Sub
 	
-	Private Sub tsbObjectRect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub tsbObjectRect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbObjectRect.Click
 		Select Case mode
 			Case 1
 				mnuObjectSelect.Checked = False
@@ -351,7 +351,7 @@ Partial Friend Class frmMain
 		
 	End Sub
 	
-	Private Sub tsbObjectCircle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub tsbObjectCircle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbObjectCircle.Click
 		Select Case mode
 			Case 1
 				mnuObjectSelect.Checked = False
@@ -379,7 +379,7 @@ Partial Friend Class frmMain
 		tsbObjectCircle.Checked = True
 	End Sub
 	
-	Private Sub tsbObjectImage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub tsbObjectImage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbObjectImage.Click
         Dim sFName As String
         Dim dlg As System.Windows.Forms.DialogResult
 
@@ -435,7 +435,7 @@ Partial Friend Class frmMain
 		
 	End Sub
 	
-	Private Sub tsbObjectBarcode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub tsbObjectBarcode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbObjectBarcode.Click
 		Select Case mode
 			Case 1
 				mnuObjectSelect.Checked = False
@@ -464,7 +464,7 @@ Partial Friend Class frmMain
 		
 	End Sub
 	
-	Private Sub tsbObjectText_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub tsbObjectText_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbObjectText.Click
 		Select Case mode
 			Case 1
 				mnuObjectSelect.Checked = False
@@ -493,7 +493,7 @@ Partial Friend Class frmMain
 		
 	End Sub
 	
-	Private Sub tsbEditForward_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub tsbEditForward_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbEditForward.Click
 		Dim bUndoInfoSet As Boolean
 		Dim n1 As Short
 		Dim n2 As Short
@@ -551,7 +551,7 @@ Partial Friend Class frmMain
 		If nSelectObject > 1 Then Me.Picture1.Refresh()
 	End Sub
 	
-	Private Sub tsbEditBackside_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub tsbEditBackside_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbEditBackside.Click
 		Dim bUndoInfoSet As Boolean
 		Dim n1 As Short
 		Dim n2 As Short
@@ -602,7 +602,7 @@ Partial Friend Class frmMain
 		If nSelectObject > 1 Then Me.Picture1.Refresh()
 	End Sub
 	
-	Private Sub tsbObjectLock_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub tsbObjectLock_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbObjectLock.Click
 		Dim n1 As Integer
 		
 		If nSelectObject > 0 Then

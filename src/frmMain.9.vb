@@ -750,7 +750,7 @@ ObjectMOvebreak:
         Help.ShowHelp(Me, Me.HelpProvider1.HelpNamespace, Windows.Forms.HelpNavigator.TableOfContents)
     End Sub
 
-    Private Sub tsbFileNew_Click(sender As Object, e As EventArgs)
+    Private Sub tsbFileNew_Click(sender As Object, e As EventArgs) Handles tsbFileNew.Click
         PageSetup(True)
     End Sub
 End Class

@@ -116,10 +116,110 @@ Partial Friend Class frmMain
         MyBase.Dispose(Disposing)
     End Sub
 
-    Public Sub frmMain_Resize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Resize
+    Private Sub frmMain_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+        Dim i As Short
+        Dim ret As Integer
+        Dim buf As String
+
+        InitFormApp()
+        GetApplInfo()
+        GetPaperInfo()
+        FontCardInfoSet()
+        mode = MODE_SELECT
+        currentindex = -1
+        selobjtype = -1
+        MRUFlag = -1
+        printerType = 0
+        ' The printer prints at 600 dots per inch.
+        PrinterDpiX = 600
+        PrinterDpiY = 600
+        ' The Windows fonts offered for text fields.
+        For Each family As System.Drawing.FontFamily In System.Drawing.FontFamily.Families
+            If nFont > UBound(fontFaceName) Then Exit For
+            fontFaceName(nFont) = family.Name
+            nFont = nFont + 1
+        Next
+        HelpProvider1.HelpNamespace = formDirectory & "\" & System.IO.Path.ChangeExtension(INIFILE, ".chm")
+
+        ' Captions come first: SetMenubarButtons passes over only the recent-file items with no text.
+        LoadResStrings(Me)
+        SetMenubarButtons(MainMenu1.Items)
+        appTitle = Me.Text
+        For i = 0 To 3
+            buf = Space(260)
+            ret = GetPrivateProfileString(FORM_ENV, "RecentFile" & (i + 1), "", buf, 260, IniFileName)
+            mnuFileMRU(i).Text = Strings.Left(buf, ret)
+        Next i
+        mnuFileMRUSet()
+
+        Me.Left = GetPrivateProfileInt(FORM_ENV, MAIN_POS_X, Me.Left, IniFileName)
+        Me.Top = GetPrivateProfileInt(FORM_ENV, MAIN_POS_Y, Me.Top, IniFileName)
+        ptoolbarheight = tsMenuToolStrip.Height
+        MenuSetup(False)
+
+        CommandFileName = Trim(Interaction.Command())
+        If CommandFileName <> "" Then mnuFileOpen_Click(mnuFileOpen, New System.EventArgs())
     End Sub
 
+    Private Sub frmMain_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Activated
+        ' Arrow keys and double clicks go to the page.
+        Picture1.Focus()
+    End Sub
+
+    Private Sub frmMain_Closing(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+        Dim i As Short
+
+        If AskFormSave() = vbCancel Then
+            eventArgs.Cancel = True
+            Exit Sub
+        End If
+        WriteApplInfo()
+        If Me.WindowState = FormWindowState.Normal Then
+            WritePrivateProfileString(FORM_ENV, MAIN_POS_X, CStr(Me.Left), IniFileName)
+            WritePrivateProfileString(FORM_ENV, MAIN_POS_Y, CStr(Me.Top), IniFileName)
+        End If
+        For i = 0 To 3
+            WritePrivateProfileString(FORM_ENV, "RecentFile" & (i + 1), mnuFileMRU(i).Text, IniFileName)
+        Next i
+        EndFormApp()
+    End Sub
+
+    ''' <summary>
+    ''' Lays out the page (Picture1) and its scroll bars between the menu and toolbar above and the
+    ''' status bar below. Also called after the toolbar or status bar is shown or hidden.
+    ''' </summary>
+    Public Sub frmMain_Resize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Resize
+        Dim w, h As Integer
+
+        If Me.WindowState = FormWindowState.Minimized Or MainMenu1 Is Nothing Then Exit Sub
+        pmbMenubarheight = MainMenu1.Height
+        pstatusbarheight = IIf(sbStatusBar.Visible, sbStatusBar.Height, 0)
+        pbarHeight = HScroll1.Height
+        w = Me.ClientSize.Width - VScroll1.Width
+        h = Me.ClientSize.Height - pmbMenubarheight - ptoolbarheight - pstatusbarheight - pbarHeight
+        If w <= 0 Or h <= 0 Then Exit Sub
+        Picture1.SetBounds(0, pmbMenubarheight + ptoolbarheight, w, h)
+        VScroll1.SetBounds(w, Picture1.Top, VScroll1.Width, h)
+        HScroll1.SetBounds(0, Picture1.Top + h, w, pbarHeight)
+    End Sub
+
+    ''' <summary>
+    ''' Keeps up to four recent layouts (full paths), newest first, in the File menu. The layout
+    ''' just opened or saved (CurrentFormFile) moves to the top.
+    ''' </summary>
     Public Sub mnuFileMRUSet()
+        Dim i As Short
+        Dim files As New List(Of String)
+
+        If CurrentFormFile <> "" Then files.Add(CurrentFormFile)
+        For i = 0 To 3
+            If mnuFileMRU(i).Text <> "" And Not files.Contains(mnuFileMRU(i).Text) Then files.Add(mnuFileMRU(i).Text)
+        Next i
+        For i = 0 To 3
+            mnuFileMRU(i).Text = If(i < files.Count, files(i), "")
+            mnuFileMRU(i).Visible = i < files.Count
+        Next i
+        mnuFileBar6.Visible = files.Count > 0
     End Sub
 
 End Class

@@ -1,4 +1,5 @@
 ' Unit conversions and field checks through the program's own modules.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 Public Class UnitTests
     <Fact>
     Public Sub MillimetresAndTwipsConvertBothWays()

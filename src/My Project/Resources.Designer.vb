@@ -218,6 +218,12 @@ Namespace My.Resources
             End Get
         End Property
 
+        Friend ReadOnly Property str1042() As String
+            Get
+                Return ResourceManager.GetString("str1042", Culture)
+            End Get
+        End Property
+
         Friend ReadOnly Property str5100() As String
             Get
                 Return ResourceManager.GetString("str5100", Culture)

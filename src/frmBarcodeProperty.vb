@@ -59,6 +59,7 @@ Friend Class frmBarcodeProperty
         ' The device context of the font-name combo is used later by GetFontInfo to read the
         ' charset and pitch of a newly chosen face.
         ptrPreFont = g.GetHdc()
+        Try
 
 		' Every check comes before any write to obj, so an Exit Sub here leaves the object and the
 		' undo history untouched.
@@ -464,6 +465,9 @@ Friend Class frmBarcodeProperty
         pTextPos = 1
         Me.Close()
 		
+        Finally
+            g.ReleaseHdc(ptrPreFont) : g.Dispose()
+        End Try
 	End Sub
 	Sub qrOptionVisible(ByRef bf As Boolean)
 		Dim move_distance As Integer
@@ -851,6 +855,7 @@ Friend Class frmBarcodeProperty
             i = GetTextFace(CInt(ptrPreFont), 32, FaceName.Value)
             oldFont = SelectObject(CInt(ptrPreFont), oldFont)
 		End If
+        g.ReleaseHdc(ptrPreFont) : g.Dispose()
 
 		'windowsFont
         Me.comboFontSize2.Items.Add("5.0") '{LoadResString}pt

@@ -105,6 +105,7 @@ Friend Class frmImageProperty
 		g = Picture1.CreateGraphics()
 		glong = Picture1.Handle
 		ghdc = g.GetHdc()
+		g.ReleaseHdc(ghdc) : g.Dispose()
 		i = ObjectIndex(ModForm.CurrentIndex).ObjNo
 		
 		

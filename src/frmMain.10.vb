@@ -25,6 +25,7 @@ Partial Friend Class frmMain
         hWnd = Me.Picture1.Handle
         gr = Graphics.FromHwnd(hWnd)
         hIC = gr.GetHdc
+        Try
 
         ' AskFormSave returning 2 means the user cancelled, so nothing is reset and the current
         ' layout stays open.
@@ -140,6 +141,9 @@ Partial Friend Class frmMain
         frmProgressBar.Close()
 
         mnuFileMRUSet()
+        Finally
+            gr.ReleaseHdc() : gr.Dispose()
+        End Try
     End Sub
 	
 	Private Sub tsbFileSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbFileSave.Click

@@ -324,7 +324,9 @@ Partial Friend Class frmMain
             retv = SetWindowExtEx(hdc, OldWinExt.cx, OldWinExt.cy, OldWinExt)
             retv = SetViewportExtEx(hdc, OldViewExt.cx, OldViewExt.cy, OldViewExt)
             OldBkMode = SetBkMode(hdc, OldBkMode)
+            p.ReleaseHdc(hdc) : p.Dispose()
         Else
+            p.ReleaseHdc(hdc) : p.Dispose()
             If currentindex >= 0 Then  ' view select rect
                 objno = objectindex(currentindex).objno
                 temprect = SearchRectGet(obj(objno).r, 0)

@@ -296,6 +296,7 @@ Partial Friend Class frmMain
             i = SetViewportExtEx(CInt(hDC), q.cx, q.cy, q)
             k = SetBkMode(CInt(hDC), k)
         End If
+        g.ReleaseHdc(hDC) : g.Dispose()
     End Sub
 
     Private Sub GraphicsAdd(ByRef r As RECT, ByRef objtype As Byte)

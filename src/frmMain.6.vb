@@ -226,11 +226,10 @@ Partial Friend Class frmMain
     Private Sub Picture1_Paint(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.PaintEventArgs) Handles Picture1.Paint
         '2011/09/21 add
         Dim hdc As IntPtr = eventArgs.Graphics.GetHdc()
-        ' ObjectPaint takes the handle as Integer, so it is narrowed here and rebuilt for
-        ' ReleaseHdc.
+        ' ObjectPaint takes the handle as Integer, so it is narrowed here; the original is
+        ' released.
         Dim hdcValue As Integer = hdc.ToInt32
         ObjectPaint(hdcValue, DpiX, mnuViewGridDisp.Checked, True)
-        hdc = New IntPtr(hdcValue)
         eventArgs.Graphics.ReleaseHdc(hdc)
     End Sub
 

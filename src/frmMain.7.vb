@@ -27,6 +27,7 @@ Partial Friend Class frmMain
         Dim desktopHandle As IntPtr = Me.Picture1.Handle
         g = System.Drawing.Graphics.FromHwnd(desktopHandle)
         hdc = g.GetHdc
+        Try
         nResult = AskFormSave()
         If nResult = vbCancel Then Exit Sub
         Dim LongFileName As String
@@ -113,6 +114,9 @@ Partial Friend Class frmMain
         Me.mnuViewAllDisp.Checked = True
         frmProgressBar.Close()
         mnuFileMRUSet()
+        Finally
+            g.ReleaseHdc() : g.Dispose()
+        End Try
     End Sub
     '-------------------------------------------------------------------------------
     ' 機能      : ファイルのクローズ処理

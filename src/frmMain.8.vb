@@ -400,6 +400,7 @@ Partial Friend Class frmMain
         Call SetViewportExtEx((hDC), DefExt.cx, DefExt.cy, DefExt)
         prevMode = SetMapMode(hDC, prevMode)
         prevBKMode = SetBkMode(hDC, prevBKMode)
+        g.ReleaseHdc(hDC) : g.Dispose()
 
 
     End Sub

@@ -134,6 +134,7 @@ Partial Friend Class frmMain
         PrinterDpiX = 600
         PrinterDpiY = 600
         ' The Windows fonts offered for text fields.
+        nFont = 0
         For Each family As System.Drawing.FontFamily In System.Drawing.FontFamily.Families
             If nFont > UBound(fontFaceName) Then Exit For
             fontFaceName(nFont) = family.Name
@@ -155,9 +156,9 @@ Partial Friend Class frmMain
         Me.Left = GetPrivateProfileInt(FORM_ENV, MAIN_POS_X, Me.Left, IniFileName)
         Me.Top = GetPrivateProfileInt(FORM_ENV, MAIN_POS_Y, Me.Top, IniFileName)
         ptoolbarheight = tsMenuToolStrip.Height
+        frmMain_Resize(Me, New System.EventArgs())
         MenuSetup(False)
 
-        CommandFileName = Trim(Interaction.Command())
         If CommandFileName <> "" Then mnuFileOpen_Click(mnuFileOpen, New System.EventArgs())
     End Sub
 

@@ -660,7 +660,7 @@ Module modDef
         ''' VBFixedArray(128) is an upper bound, so szPathName holds 129 bytes. Initialize must use
         ''' the same bound.
         ''' </summary>
-        <VBFixedArray(128)> Public szPathName() As Byte
+        <VBFixedArray(128), MarshalAs(UnmanagedType.ByValArray, SizeConst:=128)> Public szPathName() As Byte
         Public Sub Initialize()
             ReDim szPathName(128)
         End Sub
@@ -868,7 +868,7 @@ Module modDef
     ''' VBFixedArray(8) and Initialize give p nine Shorts.
     ''' </summary>
     Public Structure PATTERN
-        <VBFixedArray(8)> Public p() As Short
+        <VBFixedArray(8), MarshalAs(UnmanagedType.ByValArray, SizeConst:=9)> Public p() As Short
         Public Sub Initialize()
             ReDim p(8)
         End Sub
@@ -961,7 +961,7 @@ Module modDef
         <VBFixedString(128), MarshalAs(UnmanagedType.ByValTStr, SizeConst:=128)> Public OverlayFile As String
         Public Cutter As Short
         Public CutterInterval As Short
-        <VBFixedArray(3)> Public reserve() As Integer
+        <VBFixedArray(3), MarshalAs(UnmanagedType.ByValArray, SizeConst:=4)> Public reserve() As Integer
         Public Sub Initialize()
             ReDim reserve(3)
         End Sub

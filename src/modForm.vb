@@ -131,7 +131,7 @@ Module modForm
 	Public undoGroupLeftPosition, undoGroupTopPosition, undoGroupRightPosition, undoGroupBottomPosition As Integer
 	Public undoMaxPenWidth As Integer
 	
-	Public Declare Function GetTextFace Lib "gdi32"  Alias "GetTextFaceA"(ByVal hDC As Integer, ByVal nCount As Integer, ByRef lpFacename As String) As Integer
+	Public Declare Function GetTextFace Lib "gdi32"  Alias "GetTextFaceA"(ByVal hDC As Integer, ByVal nCount As Integer, ByVal lpFacename As String) As Integer
 	Public Declare Function GetFontInfo Lib "CFTAPIMG.DLL" (ByVal hDC As Integer, ByVal lpFacename As String, ByRef lpLogFont As LOGFONT) As Boolean
 	Public Declare Function FormDataCopy Lib "CFTAPIMG.DLL" (ByVal nCount As Integer, ByRef lpObjIndex As OBJINDEX, ByRef lpObjectData As OBJECTDATA) As Integer
 	Public Declare Function FormDataCopyStart Lib "CFTAPIMG.DLL" (ByVal hWnd As Integer, ByVal nSelectObject As Integer) As Integer
@@ -147,6 +147,8 @@ Module modForm
 	Public Sub Main()
 		'フォームにスタイル（XPテーマなど）を適用します。
 		Call Application.EnableVisualStyles()
+		' A layout named on the command line is opened at start-up.
+		CommandFileName = Trim(Command())
 		' Application.Run returns when fMainForm closes.
 		fMainForm = New frmMain
 		'フォームを表示します。
@@ -458,6 +460,7 @@ Module modForm
 			bkMode = SetBkMode(hDC, bkMode)
 			
 		End If
+		g.ReleaseHdc(hDC) : g.Dispose()
 	End Sub
 	
 	''' <summary>
@@ -568,6 +571,7 @@ Module modForm
 		bResult = SetViewportExtEx(hDC, viewportExt.cx, viewportExt.cy, viewportExt)
 		
 		bkMode = SetBkMode(hDC, bkMode)
+		g.ReleaseHdc(hDC) : g.Dispose()
 	End Sub
 	
 	'----------------------------------------------------------------------

@@ -513,6 +513,7 @@ skip:
 		
 		hBitmap = BitmapFromDib(obj(number).hDib)
 		bmpHandle = CreateCompatibleBitmap(CInt(hdc), lWidth, lHeight)
+		cGraphic.ReleaseHdc(hdc) : cGraphic.Dispose()
 		
 		OldbmpHandle = SelectObject(cDC, bmpHandle)
 		hBitDC = SelectObject(hDCMem, hBitmap)

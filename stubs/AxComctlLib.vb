@@ -13,8 +13,7 @@ Namespace AxComctlLib
 
         Public Sub New()
             For i As Integer = 1 To 3
-                Dim panel As New ToolStripStatusLabel With {.Spring = (i = 1), .TextAlign = Drawing.ContentAlignment.MiddleLeft, .AutoSize = (i = 1)}
-                If i > 1 Then panel.Width = 220
+                Dim panel As New ToolStripStatusLabel With {.Spring = (i = 1), .TextAlign = Drawing.ContentAlignment.MiddleLeft}
                 Panels.Add(panel)
                 Items.Add(panel)
             Next

@@ -142,14 +142,15 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
         AltMask = 4
     End Enum
 
-    ' A VB6 fixed-length string: the value is cut or padded with spaces to its length.
+    ' A VB6 fixed-length string: it starts as null characters; a value is cut or padded with
+    ' spaces to its length.
     Public Class FixedLengthString
         Private ReadOnly length As Integer
         Private text As String
 
         Public Sub New(ByVal length As Integer)
             Me.length = length
-            text = New String(" "c, length)
+            text = New String(ChrW(0), length)
         End Sub
 
         Public Property Value() As String
@@ -202,9 +203,11 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
             Return scaleTop + y * scaleHeight / originalHeight
         End Function
 
-        ' VB6 Format: a numeric string is formatted as the number it holds.
+        ' VB6 Format: a numeric string is formatted as the number it holds; other strings stay as
+        ' they are.
         Public Function Format(ByVal expression As Object, Optional ByVal style As String = "") As String
-            If TypeOf expression Is String AndAlso Information.IsNumeric(expression) Then
+            If TypeOf expression Is String Then
+                If Not Information.IsNumeric(expression) Then Return expression
                 expression = Conversion.Val(expression)
             End If
             Return Strings.Format(expression, style)

@@ -38,13 +38,13 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub HidingToolbarAndStatusBarGivesThePageTheirRoom()
-        Dim top As Integer = main.Picture1.Top
-        Dim height As Integer = main.Picture1.Height
         main.mnuViewToolbar.PerformClick()
-        Assert.Equal(top - main.tsMenuToolStrip.Height, main.Picture1.Top)
+        Assert.Equal(main.MainMenu1.Height, main.Picture1.Top)
         main.mnuViewStatusBar.PerformClick()
-        Assert.Equal(height + main.tsMenuToolStrip.Height + main.sbStatusBar.Height, main.Picture1.Height)
+        Assert.Equal(main.ClientSize.Height, main.HScroll1.Bottom)
         Assert.Equal(main.Picture1.Bottom, main.HScroll1.Top)
+        main.mnuViewToolbar.PerformClick()
+        Assert.Equal(main.MainMenu1.Height + main.tsMenuToolStrip.Height, main.Picture1.Top)
     End Sub
 
     <Fact>

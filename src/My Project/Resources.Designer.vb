@@ -218,6 +218,84 @@ Namespace My.Resources
             End Get
         End Property
 
+        Friend ReadOnly Property str2811() As String
+            Get
+                Return ResourceManager.GetString("str2811", Culture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property str2812() As String
+            Get
+                Return ResourceManager.GetString("str2812", Culture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property str2813() As String
+            Get
+                Return ResourceManager.GetString("str2813", Culture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property str2814() As String
+            Get
+                Return ResourceManager.GetString("str2814", Culture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property str2815() As String
+            Get
+                Return ResourceManager.GetString("str2815", Culture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property str2816() As String
+            Get
+                Return ResourceManager.GetString("str2816", Culture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property str2817() As String
+            Get
+                Return ResourceManager.GetString("str2817", Culture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property str2818() As String
+            Get
+                Return ResourceManager.GetString("str2818", Culture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property str2819() As String
+            Get
+                Return ResourceManager.GetString("str2819", Culture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property str2820() As String
+            Get
+                Return ResourceManager.GetString("str2820", Culture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property str2821() As String
+            Get
+                Return ResourceManager.GetString("str2821", Culture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property str2822() As String
+            Get
+                Return ResourceManager.GetString("str2822", Culture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property str2823() As String
+            Get
+                Return ResourceManager.GetString("str2823", Culture)
+            End Get
+        End Property
+
         Friend ReadOnly Property str1042() As String
             Get
                 Return ResourceManager.GetString("str1042", Culture)

@@ -26,4 +26,13 @@ int dc_create_printer(void);
 const char *dc_recorded(int hdc);
 void dc_delete(int hdc);
 
+/* DIBs of the image library (image.c) have the handles DIB_HANDLE_BASE + n; dib_free frees one
+ * and returns 1, or returns 0 if h is no DIB (kernel32 GlobalFree frees DIBs through it). */
+#define DIB_HANDLE_BASE 0x00D10000
+int dib_free(int h);
+
+/* A region's bounding box and GDI region type (1 empty, 2 rectangle, 3 other), 0 for no region
+ * (gdi.c; user.c invalidates by it). */
+int rgn_box(int hrgn, RECT *box);
+
 #endif

@@ -1,0 +1,117 @@
+' Line and shape properties (frmGraphicsProperty, opened by a double-click on a line or shape).
+Public Class GraphicsPropertyTests
+    Implements IDisposable
+
+    Private ReadOnly ini As String = IO.Path.Combine(IO.Path.GetTempPath(), "graphics-" & Guid.NewGuid().ToString("N") & ".ini")
+    Private ReadOnly main As frmMain
+
+    Public Sub New()
+        modLabelDef.IniFileName = ini
+        main = New frmMain
+        fMainForm = main
+        main.Show()
+        ' An empty new layout, as PageSetup leaves it.
+        formheader.nObject = 0
+        nDim = 0
+        ReDim obj(0), objectindex(0)
+        obj(0).Initialize()
+        objectindex(0).Initialize()
+        bChange = False
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        bFormModify = False
+        main.Close()
+        IO.File.Delete(ini)
+    End Sub
+
+    ' The shape a drag with that tool draws (GraphicsAdd); it becomes the current object.
+    Private Function Draw(ByVal objtype As Byte) As OBJECTDATA
+        Dim r As New RECT With {.Left_Renamed = 1440, .Top = 1440, .Right_Renamed = 4320, .Bottom = 2880}
+        GetType(frmMain).GetMethod("GraphicsAdd", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, New Object() {r, objtype})
+        Return obj(objectindex(currentindex).objno)
+    End Function
+
+    ' Clicks swatch n in the colour table that the button opens, then its OK.
+    Private Sub PickColour(ByVal button As Button, ByVal n As Short)
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick,
+            Sub()
+                For Each c As frmColor In Application.OpenForms.OfType(Of frmColor)().ToList()
+                    timer.Stop()
+                    GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c.Picture1(n), New Object() {EventArgs.Empty})
+                    c.cmd(0).PerformClick()
+                Next
+            End Sub
+        timer.Start()
+        button.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub RectangleTakesOutlineFillCornersAndFieldAndTheNextOneToo()
+        Draw(MODE_RECT)
+        Dim f As New frmGraphicsProperty
+        f.Show()
+        f.textPenWidth.Text = "0"
+        f.comboBrushStyle.SelectedIndex = 9
+        PickColour(f._cmdColor_1, 10)
+        f.checkRoundRect.Checked = True
+        f.textCornerSize.Text = "2.5"
+        f._optionFieldType_1.Checked = True
+        f.textFieldName.Text = "7"
+        f.cmdOk.PerformClick()
+
+        Dim o As OBJECTDATA = obj(objectindex(currentindex).objno)
+        Assert.True(f.IsDisposed And bChange)
+        Assert.Equal(1, objectindex(currentindex).fieldType)
+        Assert.StartsWith("007", o.fieldName)
+        Assert.Equal({0, 9, 8, 1, 142}, {o.penWidth, o.brushStyle, o.brushColor, o.roundRectMode, o.reserve(0)})
+        Assert.Equal(colorTable(10), o.windowsFontBackColor)
+        Assert.Equal({0, 9, 8, colorTable(10)}, {tempObj.penWidth, tempObj.brushStyle, tempObj.brushColor, tempObj.windowsFontBackColor})
+        Assert.Equal(1, tempRoundRectMode)
+
+        Dim nextRect As OBJECTDATA = Draw(MODE_RECT)
+        Assert.Equal({0, 9, 8, colorTable(10), 1}, {nextRect.penWidth, nextRect.brushStyle, nextRect.brushColor, nextRect.windowsFontBackColor, nextRect.roundRectMode})
+    End Sub
+
+    <Fact>
+    Public Sub LineRefusesWidthZeroAndKeepsItsLineType()
+        Dim before As OBJECTDATA = Draw(MODE_LINE1)
+        Dim f As New frmGraphicsProperty
+        f.Show()
+        f.textPenWidth.Text = "0"
+        f.comboLineType.SelectedIndex = 2
+        Dim shown As String = MessageBoxAnswer.Answer("OK", Sub() f.cmdOk.PerformClick())
+        Assert.Equal(VbD5500fml.My.Resources.str5108 & " (1 - 99)", shown)
+        Assert.False(f.IsDisposed)
+        Assert.Equal(0, obj(objectindex(currentindex).objno).roundRectMode)
+
+        f.textPenWidth.Text = "3"
+        f.cmdOk.PerformClick()
+        Dim o As OBJECTDATA = obj(objectindex(currentindex).objno)
+        Assert.Equal({7, 2}, {o.penWidth, o.roundRectMode})
+        Assert.Equal(before.penWidth, oldPenWith)
+        Assert.Equal(2, tempLineType)
+        Assert.Equal(2, Draw(MODE_LINE2).roundRectMode)
+    End Sub
+
+    <Fact>
+    Public Sub CancelOrAnUntouchedOkChangesNothing()
+        Dim rect As OBJECTDATA = Draw(MODE_RECT)
+        Dim width As Integer = tempObj.penWidth
+        Dim f As New frmGraphicsProperty
+        f.Show()
+        f.textPenWidth.Text = "50"
+        f.comboBrushStyle.SelectedIndex = 3
+        f.cmdCancel.PerformClick()
+        Assert.Equal({rect.penWidth, rect.brushStyle, rect.hpen}, {obj(currentindex).penWidth, obj(currentindex).brushStyle, obj(currentindex).hpen})
+        Assert.Equal(width, tempObj.penWidth)
+
+        Dim line As OBJECTDATA = Draw(MODE_LINE1)
+        f = New frmGraphicsProperty
+        f.Show()
+        f.cmdOk.PerformClick()
+        Assert.False(bChange)
+        Assert.Equal(line.hpen, obj(currentindex).hpen)
+    End Sub
+End Class

@@ -824,7 +824,8 @@ Friend Class frmBarcodeProperty
 
 		Call LoadCtrlStrings(Me)
 		
-		Me.Height = VB6.TwipsToPixelsY(5790) '(5220+480+60) twip
+		' Scaled like the controls when the font is not the designer's (12 pixels high), as under Mono.
+		Me.Height = VB6.TwipsToPixelsY(5790) * Me.CurrentAutoScaleDimensions.Height / 12 '(5220+480+60) twip
 		
 		'windowsFontName
 		barcodePageIdx = objectindex(currentindex).objno

@@ -140,6 +140,12 @@ Partial Friend Class frmMain
             fontFaceName(nFont) = family.Name
             nFont = nFont + 1
         Next
+        ' Starting values for new barcode and text fields; the property dialogs keep later choices
+        ' in tempObj: the first Windows font at 10 pt, a 3-dot narrow bar, 10 mm high.
+        tempObj.windowsFontFaceName = fontFaceName(0)
+        tempObj.windowsFontHeight = 10 * 20
+        tempObj.narrowBarSize = 3 * 14400 \ 6000
+        tempObj.barcodeHeight = MMToTwips(10 * 10)
         HelpProvider1.HelpNamespace = formDirectory & "\" & System.IO.Path.ChangeExtension(INIFILE, ".chm")
 
         ' Captions come first: SetMenubarButtons passes over only the recent-file items with no text.

@@ -129,7 +129,12 @@ Public Class SavePrintTests
         Draw(main.tsbObjectRect, 20, 20, 80, 60)
         Draw(main.tsbObjectRect, 100, 20, 160, 60, "7")
         MessageBoxAnswer.Answer(Ok, Sub() main.mnuFilePrint.PerformClick(), "frmPrint")
-        Assert.Equal(2, Lines(Printed(), "RoundRect").Length)
+        Dim printedRects As String() = Lines(Printed(), "RoundRect")
+        Assert.Equal(2, printedRects.Length)
+        ' At print resolution: 14400 page units an inch are 6000 device units.
+        Dim r As RECT = obj(objectindex(0).objno).r
+        Dim corners As String() = printedRects(0).Split(" "c)
+        Assert.Equal(Math.Round((r.Right_Renamed - r.Left_Renamed) * 6000 / 14400), CInt(corners(3)) - CInt(corners(1)), 1)
     End Sub
 
     ' Save refuses a layout with no object, and one with no output printer, with their messages.

@@ -56,7 +56,7 @@ Public Class TextPropertyTests
         Dim n As Short = NewTextField(f)
         f.textData.Text = "AB" & vbCrLf & "C"
         f.optionFont(1).Checked = True
-        f.comboFontName2.Text = fontFaceName(0)
+        f.comboFontName2.Text = fontFaceName(1)
         f.comboFontSize2.Text = "12"
         f.checkBold.Checked = True
         f.comboDirection.SelectedIndex = 1
@@ -67,7 +67,7 @@ Public Class TextPropertyTests
         Assert.True(bChange)
         Assert.Equal("AB" & vbCrLf & "C" & Chr(0), obj(n).s)
         Assert.Equal(1, obj(n).windowsFont)
-        Assert.Equal(fontFaceName(0) & Chr(0), obj(n).windowsFontFaceName)
+        Assert.Equal(fontFaceName(1) & Chr(0), obj(n).windowsFontFaceName)
         Assert.Equal(240, obj(n).windowsFontHeight)
         Assert.Equal(1, obj(n).fontType)
         Assert.Equal(1, obj(n).fontOrientation)

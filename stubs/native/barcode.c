@@ -129,10 +129,11 @@ EXPORT int32_t BarcodePrintCA(int32_t hdc, int16_t x, int16_t y, int16_t h, BARC
 {
     int32_t w = GetBarcodeWidth(s, bi, 0, 0);
     if (w == 0) return 0;
+    RECT d = dc_lp2dp(hdc, r->left, r->top, r->right, r->bottom);
     if (dc_is_printer(hdc))
         dc_record(hdc, "BarcodePrintCA %d %d width %d height %d type %d dir %d text %d font %d "
                   "pitch %d %d dpi %d rect %d %d %d %d data %s", x, y, w, h, bi->barType,
                   bi->bPrnDir, bi->bCharPrint, windowsFont, leftCharPitch, rightCharPitch, dpi,
-                  r->left, r->top, r->right, r->bottom, s);
+                  d.left, d.top, d.right, d.bottom, s);
     return 1;
 }

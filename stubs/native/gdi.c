@@ -302,22 +302,33 @@ EXPORT int GetTextFaceA(int hdc, int n, char *face)
     return (int)strlen(face);
 }
 
-/* ---- drawing: recorded on printer DCs, nothing on screen DCs */
+/* ---- drawing: recorded on printer DCs (in device units), nothing on screen DCs */
+RECT dc_lp2dp(int hdc, int l, int t, int r, int b)
+{
+    POINT p[2] = {{l, t}, {r, b}};
+    LPtoDP(hdc, p, 2);
+    return (RECT){p[0].x, p[0].y, p[1].x, p[1].y};
+}
+
 EXPORT BOOL Rectangle(int hdc, int l, int t, int r, int b)
 {
-    dc_record(hdc, "Rectangle %d %d %d %d", l, t, r, b);
+    RECT d = dc_lp2dp(hdc, l, t, r, b);
+    dc_record(hdc, "Rectangle %d %d %d %d", d.left, d.top, d.right, d.bottom);
     return dc(hdc) != NULL;
 }
 
 EXPORT BOOL Ellipse(int hdc, int l, int t, int r, int b)
 {
-    dc_record(hdc, "Ellipse %d %d %d %d", l, t, r, b);
+    RECT d = dc_lp2dp(hdc, l, t, r, b);
+    dc_record(hdc, "Ellipse %d %d %d %d", d.left, d.top, d.right, d.bottom);
     return dc(hdc) != NULL;
 }
 
 EXPORT BOOL RoundRect(int hdc, int l, int t, int r, int b, int w, int h)
 {
-    dc_record(hdc, "RoundRect %d %d %d %d %d %d", l, t, r, b, w, h);
+    RECT d = dc_lp2dp(hdc, l, t, r, b), c = dc_lp2dp(hdc, 0, 0, w, h);
+    dc_record(hdc, "RoundRect %d %d %d %d %d %d", d.left, d.top, d.right, d.bottom,
+              c.right - c.left, c.bottom - c.top);
     return dc(hdc) != NULL;
 }
 
@@ -334,14 +345,17 @@ EXPORT BOOL LineTo(int hdc, int x, int y)
 {
     DC *d = dc(hdc);
     if (!d) return 0;
-    dc_record(hdc, "Line %d %d %d %d", d->cur.x, d->cur.y, x, y);
+    RECT p = dc_lp2dp(hdc, d->cur.x, d->cur.y, x, y);
+    dc_record(hdc, "Line %d %d %d %d", p.left, p.top, p.right, p.bottom);
     d->cur.x = x, d->cur.y = y;
     return 1;
 }
 
 EXPORT BOOL StretchBlt(int hdc, int x, int y, int w, int h, int src, int sx, int sy, int sw, int sh, int rop)
 {
-    dc_record(hdc, "StretchBlt %d %d %d %d from %d %d %d %d rop %x", x, y, w, h, sx, sy, sw, sh, rop);
+    RECT d = dc_lp2dp(hdc, x, y, x + w, y + h);
+    dc_record(hdc, "StretchBlt %d %d %d %d from %d %d %d %d rop %x", d.left, d.top,
+              d.right - d.left, d.bottom - d.top, sx, sy, sw, sh, rop);
     return dc(hdc) && dc(src);
 }
 

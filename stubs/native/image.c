@@ -179,9 +179,10 @@ EXPORT int32_t DrawDIB(int32_t hdc, int32_t x, int32_t y, int32_t w, int32_t h, 
 {
     BITMAPINFOHEADER *b = dib_get(hDib);
     if (!b) return 0;
+    RECT d = dc_lp2dp(hdc, x, y, x + w, y + h);
     if (dc_is_printer(hdc))
-        dc_record(hdc, "DrawDIB %d %d %d %d bitmap %d x %d rop %#x", x, y, w, h, b->biWidth,
-                  b->biHeight, rop);
+        dc_record(hdc, "DrawDIB %d %d %d %d bitmap %d x %d rop %#x", d.left, d.top,
+                  d.right - d.left, d.bottom - d.top, b->biWidth, b->biHeight, rop);
     return 1;
 }
 

@@ -18,9 +18,10 @@ static int32_t place(int32_t hdc, const char *fn, RECT *r, const char *s, uint8_
     for (; s && *s && t < text + sizeof text - 3; s++)           /* one line: CR LF as \n */
         if (*s == '\n') { *t++ = '\\'; *t++ = 'n'; } else if (*s != '\r') *t++ = *s;
     *t = 0;
+    RECT d = dc_lp2dp(hdc, r->left, r->top, r->right, r->bottom);
     if (dc_is_printer(hdc))
         dc_record(hdc, "%s %d %d %d %d font %d pitch %d %d pos %d esc %d orient %d line %d text %s",
-                  fn, r->left, r->top, r->right, r->bottom, windowsFont, leftPitch, rightPitch,
+                  fn, d.left, d.top, d.right, d.bottom, windowsFont, leftPitch, rightPitch,
                   textPos, esc, orient, linePitch, text);
     return 1;
 }

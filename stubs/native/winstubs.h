@@ -25,6 +25,9 @@ int dc_create_printer(void);
  * deleted). */
 const char *dc_recorded(int hdc);
 void dc_delete(int hdc);
+/* A rectangle (two corners) from logical to device units of the DC: printer DCs record device
+ * units, the print resolution that the program maps its page to. */
+RECT dc_lp2dp(int hdc, int l, int t, int r, int b);
 
 /* DIBs of the image library (image.c) have the handles DIB_HANDLE_BASE + n; dib_free frees one
  * and returns 1, or returns 0 if h is no DIB (kernel32 GlobalFree frees DIBs through it). */

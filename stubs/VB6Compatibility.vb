@@ -7,7 +7,7 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
 
     ' A control array: members are registered by SetIndex, and their events reach the form's
     ' handler with the member itself as sender.
-    Public MustInherit Class BaseControlArray(Of T As Control)
+    Public MustInherit Class BaseControlArray(Of T As Class)
         Inherits Component
         Implements ISupportInitialize
 
@@ -102,37 +102,13 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
     End Class
 
     Public Class ToolStripMenuItemArray
-        Inherits Component
-        Implements ISupportInitialize
-
-        Private ReadOnly items As New SortedDictionary(Of Short, ToolStripMenuItem)
+        Inherits BaseControlArray(Of ToolStripMenuItem)
         Public Event Click As EventHandler
-
         Public Sub New(ByVal container As IContainer)
-            If container IsNot Nothing Then container.Add(Me)
+            MyBase.New(container)
         End Sub
-
-        Default Public ReadOnly Property Item(ByVal index As Short) As ToolStripMenuItem
-            Get
-                Return items(index)
-            End Get
-        End Property
-
-        Public Function GetIndex(ByVal item As Object) As Short
-            For Each kv In items
-                If kv.Value Is item Then Return kv.Key
-            Next
-            Return -1
-        End Function
-
-        Public Sub SetIndex(ByVal item As ToolStripMenuItem, ByVal index As Short)
-            items(index) = item
+        Protected Overrides Sub HookEvents(ByVal item As ToolStripMenuItem)
             AddHandler item.Click, Sub(s, e) RaiseEvent Click(s, e)
-        End Sub
-
-        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
-        End Sub
-        Public Sub EndInit() Implements ISupportInitialize.EndInit
         End Sub
     End Class
 

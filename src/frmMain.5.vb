@@ -382,6 +382,7 @@ Partial Friend Class frmMain
                 plogBrush.lbColor = colorTable(obj(indx).brushColor)
             End If
             obj(indx).roundRectMode = tempRoundRectMode '2006.02.16 ADD
+            obj(indx).reserve(0) = tempObj.reserve(0) ' the corner size that goes with it
             ' Styles 2 to 6 map to pattenBitmap entries 0 to 4. Any unlisted style leaves lbStyle
             ' at 0, which is BS_SOLID.
             Select Case obj(indx).brushStyle

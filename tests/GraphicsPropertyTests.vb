@@ -71,7 +71,7 @@ Public Class GraphicsPropertyTests
         Assert.Equal(1, tempRoundRectMode)
 
         Dim nextRect As OBJECTDATA = Draw(MODE_RECT)
-        Assert.Equal({0, 9, 8, colorTable(10), 1}, {nextRect.penWidth, nextRect.brushStyle, nextRect.brushColor, nextRect.windowsFontBackColor, nextRect.roundRectMode})
+        Assert.Equal({0, 9, 8, colorTable(10), 1, 142}, {nextRect.penWidth, nextRect.brushStyle, nextRect.brushColor, nextRect.windowsFontBackColor, nextRect.roundRectMode, nextRect.reserve(0)})
     End Sub
 
     <Fact>

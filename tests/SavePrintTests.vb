@@ -16,9 +16,12 @@ Public Class SavePrintTests
         Lpadmin("-p " & Queue & " -E -v file://" & printedFile & " -m drv:///cupsfilters.drv/textonly.ppd")
         formheader = New FORMFILEHEADER
         formheader.Initialize()
+        ' New shapes take plain defaults, whatever other tests left in tempObj.
+        tempObj = New OBJECTDATA
+        tempObj.Initialize()
         main = New frmMain
         fMainForm = main
-        MessageBoxAnswer.Answer(Ok, Sub() main.Show())
+        main.Show()
         MessageBoxAnswer.Answer(Ok, Sub() main.mnuFileNew.PerformClick(), "frmPageset2")
         SelectOfeOutPrinter = Queue
     End Sub

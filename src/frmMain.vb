@@ -141,10 +141,11 @@ Partial Friend Class frmMain
             nFont = nFont + 1
         Next
         ' Starting values for new barcode and text fields; the property dialogs keep later choices
-        ' in tempObj: the first Windows font at 10 pt, a 3-dot narrow bar, 10 mm high.
-        tempObj.windowsFontFaceName = fontFaceName(0)
+        ' in tempObj: a sans-serif Windows font at 10 pt, a 4-dot narrow bar (the barcode dialog's
+        ' least), 10 mm high.
+        tempObj.windowsFontFaceName = System.Drawing.FontFamily.GenericSansSerif.Name
         tempObj.windowsFontHeight = 10 * 20
-        tempObj.narrowBarSize = 3 * 14400 \ 6000
+        tempObj.narrowBarSize = 4 * 14400 \ 6000
         tempObj.barcodeHeight = MMToTwips(10 * 10)
         HelpProvider1.HelpNamespace = formDirectory & "\" & System.IO.Path.ChangeExtension(INIFILE, ".chm")
 

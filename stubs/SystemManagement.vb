@@ -7,7 +7,7 @@ Imports System.Runtime.InteropServices
 Namespace System.Management
 
     Public Class ManagementObject
-        Private ReadOnly properties As New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
+        Private ReadOnly properties As Dictionary(Of String, Object)
 
         Friend Sub New(ByVal values As Dictionary(Of String, Object))
             properties = values

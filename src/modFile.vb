@@ -723,7 +723,8 @@ Err_Sever:
                     ddbSw = False
 
                     For i = 1 To 99999
-                        fileName = formDirectory & "\TMP" & VB6.Format(i, "0000#") & ".BMP"
+                        ' Combine gives the separator Image.Save needs under Mono too.
+                        fileName = System.IO.Path.Combine(formDirectory, "TMP" & VB6.Format(i, "0000#") & ".BMP")
 
                         If Not System.IO.File.Exists(fileName) Then
                             ddbSw = True

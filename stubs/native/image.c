@@ -82,12 +82,10 @@ static uint8_t *pixel(BITMAPINFOHEADER *b, int x, int y)
     return (uint8_t *)(b + 1) + (size_t)(b->biHeight - 1 - y) * STRIDE(b->biWidth) + x * 3;
 }
 
-/* The path as given (libgdiplus saves a backslash path as one file name), else with slashes. */
+/* The program's paths use backslashes. */
 static FILE *open_path(const char *path, const char *mode)
 {
     char p[4096], *c;
-    FILE *f = *mode == 'r' ? fopen(path, mode) : NULL;
-    if (f) return f;
     snprintf(p, sizeof p, "%s", path);
     for (c = p; *c; c++) if (*c == '\\') *c = '/';
     return fopen(p, mode);

@@ -49,7 +49,7 @@ Friend Class frmGraphicsProperty
 		Else
 			If CheckData(textPenWidth, 0, 99) = False Then Exit Sub
 		End If
-		' A corner size of 0 draws square corners; GraphicsAdd does not carry the size over.
+		' A corner size of 0 draws square corners.
 		If objtype = MODE_RECT And checkRoundRect.Checked Then
 			If CheckData2(textCornerSize, 0, 999) = False Then Exit Sub
 		End If

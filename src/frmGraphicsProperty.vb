@@ -109,22 +109,7 @@ Friend Class frmGraphicsProperty
 				Else
 					lb.lbColor = colorTable(obj(i).brushColor)
 				End If
-				' As GraphicsAdd: 0 none, 1 solid, 2-6 pattern bitmaps 0-4, 7-12 hatches
-				' HS_HORIZONTAL (0) to HS_DIAGCROSS (5).
-				Select Case obj(i).brushStyle
-					Case 0
-						lb.lbStyle = BS_NULL
-						lb.lbHatch = HS_HORIZONTAL
-					Case 1
-						lb.lbStyle = BS_SOLID
-						lb.lbHatch = HS_HORIZONTAL
-					Case 2, 3, 4, 5, 6
-						lb.lbStyle = BS_PATTERN
-						lb.lbHatch = pattenBitmap(obj(i).brushStyle - 2)
-					Case Else
-						lb.lbStyle = BS_HATCHED
-						lb.lbHatch = obj(i).brushStyle - 7
-				End Select
+				BrushStyleSet(lb, obj(i).brushStyle)
 				result = DeleteObject(obj(i).hbrush)
 				obj(i).hbrush = CreateBrushIndirect(lb)
 				bChange = True

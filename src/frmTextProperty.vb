@@ -200,19 +200,7 @@ Friend Class frmTextProperty
 				obj(i).hbrush = 0
 			Else
 				obj(i).hpen = CreatePen(PS_SOLID, 4, lb.lbColor)
-				Select Case obj(i).brushStyle
-					Case 0
-						lb.lbStyle = BS_NULL
-					Case 1
-						lb.lbStyle = BS_SOLID
-					Case 2, 3, 4, 5, 6
-						lb.lbStyle = BS_PATTERN
-						lb.lbHatch = pattenBitmap(obj(i).brushStyle - 2)
-					Case Else
-						' Styles 7 to 12 are HS_HORIZONTAL to HS_DIAGCROSS.
-						lb.lbStyle = BS_HATCHED
-						lb.lbHatch = obj(i).brushStyle - 7
-				End Select
+				BrushStyleSet(lb, obj(i).brushStyle)
 				obj(i).hbrush = CreateBrushIndirect(lb)
 			End If
 			bChange = True

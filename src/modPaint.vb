@@ -1135,6 +1135,25 @@ TextPaintExit1:
     End Sub
 
     ''' <summary>
+    ''' The brush of an object's brushStyle, as GraphicsAdd makes it: 0 none, 1 solid, 2-6 the
+    ''' pattern bitmaps 0-4, 7-12 the hatches HS_HORIZONTAL (0) to HS_DIAGCROSS (5).
+    ''' </summary>
+    Public Sub BrushStyleSet(ByRef lb As LOGBRUSH, ByVal brushStyle As Byte)
+        Select Case brushStyle
+            Case 0
+                lb.lbStyle = BS_NULL
+            Case 1
+                lb.lbStyle = BS_SOLID
+            Case 2, 3, 4, 5, 6
+                lb.lbStyle = BS_PATTERN
+                lb.lbHatch = pattenBitmap(brushStyle - 2)
+            Case Else
+                lb.lbStyle = BS_HATCHED
+                lb.lbHatch = brushStyle - 7
+        End Select
+    End Sub
+
+    ''' <summary>
     ''' Frees what InitFormApp created; stock objects are not deleted.
     ''' </summary>
     Public Sub EndFormApp()

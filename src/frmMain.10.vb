@@ -410,6 +410,8 @@ Partial Friend Class frmMain
             mnuObjectRect.Checked = False
             tsbObjectRect.Checked = False
         Case 70
+            mnuObjectCircle.Checked = False
+            tsbObjectCircle.Checked = False
         Case 50
             mnuObjectBarcode.Checked = False
             tsbObjectBarcode.Checked = False
@@ -436,6 +438,7 @@ Partial Friend Class frmMain
 		Call ImageAdd(sFName)
 		mode = 1
 		mnuObjectSelect.Checked = True
+		tsbObjectSelect.Checked = True
 		
 	End Sub
 	

@@ -499,7 +499,7 @@ Partial Friend Class frmMain
 			Do While Repeat = True
 				modflag = False
 				For i = 0 To formheader.nObject - 1
-					If objectindex(i).GrpNo > 0 Then
+					If objectindex(i).GrpNo > 0 And objectindex(i).lock_Renamed = 0 Then
 						objectRectSave = obj(objectindex(i).objno).r
 						wObjectTypeSave = objectindex(i).objtype
 						objectPennWidthSave = obj(objectindex(i).objno).penWidth

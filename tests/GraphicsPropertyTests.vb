@@ -1,4 +1,5 @@
-' Line and shape properties (frmGraphicsProperty, opened by a double-click on a line or shape).
+' Line and shape properties (frmGraphicsProperty, opened by a double-click on a line or shape),
+' and deleting shapes.
 Public Class GraphicsPropertyTests
     Implements IDisposable
 
@@ -93,6 +94,25 @@ Public Class GraphicsPropertyTests
         Assert.Equal(before.penWidth, oldPenWith)
         Assert.Equal(2, tempLineType)
         Assert.Equal(2, Draw(MODE_LINE2).roundRectMode)
+    End Sub
+
+    ' Delete on a locked and an unlocked shape, selected together, deletes the unlocked one only;
+    ' Undo brings it back.
+    <Fact>
+    Public Sub DeleteKeepsTheLockedShapeOfASelection()
+        Draw(MODE_RECT)
+        Draw(MODE_CIRCLE)
+        objectindex(0).lock_Renamed = 1
+        objectindex(0).GrpNo = 1
+        objectindex(1).GrpNo = 1
+        currentindex = -1
+        nSelectObject = 2
+        selobjtype = SelGroup3
+        main.mnuObjectDelete_Click(main.mnuObjectDelete, EventArgs.Empty)
+        Assert.Equal(1, formheader.nObject)
+        Assert.Equal({30, 1}, {objectindex(0).objtype, objectindex(0).lock_Renamed})
+        main.mnuEditUndo_Click(main.mnuEditUndo, EventArgs.Empty)
+        Assert.Equal(2, formheader.nObject)
     End Sub
 
     <Fact>

@@ -215,6 +215,8 @@ Err_Sever:
         fileHeaderWork.Initialize()
         buf = New RECT
         nextPointer = 1
+        ' A file shorter than a layout ends a FileGet with an error: it is refused as not a layout.
+        On Error GoTo Err_Sever
 
         FileOpen(1, filename, OpenMode.Binary, OpenAccess.Read)
 
@@ -330,7 +332,7 @@ Normal:
         Return True
 
 Err_Sever:
-
+        FileClose(1)
         Return False
     End Function
 

@@ -112,6 +112,21 @@ Public Class SavePrintTests
         Assert.Equal(r, obj(0).r)
     End Sub
 
+    ' Open refuses a file shorter than a layout's header with its message, and a layout opens
+    ' right after it.
+    <Fact>
+    Public Sub OpenRefusesAShortFile()
+        Draw(main.tsbObjectRect, 20, 20, 80, 60)
+        CurrentFormFile = IO.Path.Combine(dir, "label.LIF")
+        main.mnuFileSave.PerformClick()
+        CommandFileName = IO.Path.Combine(dir, "x.LIF")
+        IO.File.WriteAllText(CommandFileName, "not a layout, just some text")
+        Assert.Equal(VbD5500fml.My.Resources.str5103, MessageBoxAnswer.Answer(Ok, Sub() main.mnuFileOpen.PerformClick()))
+        CommandFileName = IO.Path.Combine(dir, "label.LIF")
+        main.mnuFileOpen.PerformClick()
+        Assert.Equal(1, formheader.nObject)
+    End Sub
+
     ' Save As writes the three files under the new name, lists it in the recent files, and it
     ' opens again from there.
     <Fact>

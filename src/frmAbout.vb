@@ -14,4 +14,9 @@ Friend Class frmAbout
 	Private Sub cmdOk_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOk.Click
 		Close()
 	End Sub
+	
+	' A closed About box is let go, so that the next Help > About makes the default instance anew.
+	Private Sub frmAbout_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+		Dispose()
+	End Sub
 End Class

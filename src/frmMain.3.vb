@@ -606,7 +606,7 @@ Partial Friend Class frmMain
                             ' The origin is 8 minus Value, in twips, converted to pixels. For
                             ' example, Value 80 puts the origin at -72 twips.
                             logOrgX = TwipsToPixel(8 - .Value, DpiX)
-                            Picture1.Top = .Value - 8
+                            giPreXscrPos = .Value
                             Call Picture1.Refresh()
                         End If
                     End With
@@ -619,7 +619,7 @@ Partial Friend Class frmMain
                         If .Enabled = True AndAlso .Value <> .Minimum Then
                             If .Minimum <= .Value - 72 Then .Value = .Value - 72 Else .Value = .Minimum
                             logOrgY = TwipsToPixel(8 - .Value, DpiX)
-                            Picture1.Top = .Value - 8
+                            giPreYscrPos = .Value
                             Call Picture1.Refresh()
                         End If
                     End With
@@ -634,7 +634,7 @@ Partial Friend Class frmMain
                         If .Value <> (.Maximum - .LargeChange + 1) Then
                             If (.Maximum - .LargeChange + 1) >= .Value + 72 Then .Value = .Value + 72 Else .Value = .Maximum - .LargeChange + 1
                             logOrgX = TwipsToPixel(8 - .Value, DpiX)
-                            Picture1.Top = .Value - 8
+                            giPreXscrPos = .Value
                             Call Picture1.Refresh()
                         End If
                     End With
@@ -647,7 +647,7 @@ Partial Friend Class frmMain
                         If .Value <> (.Maximum - .LargeChange + 1) Then
                             If (.Maximum - .LargeChange + 1) >= .Value + 72 Then .Value = .Value + 72 Else .Value = .Maximum - .LargeChange + 1
                             logOrgY = TwipsToPixel(8 - .Value, DpiX)
-                            Picture1.Top = .Value - 8
+                            giPreYscrPos = .Value
                             Call Picture1.Refresh()
                         End If
                     End With
@@ -659,7 +659,7 @@ Partial Friend Class frmMain
                         ' objects are selected.
                         If .Minimum <= .Value - 360 Then .Value = .Value - 360 Else .Value = .Minimum
                         logOrgY = TwipsToPixel(8 - .Value, DpiX)
-                        Picture1.Top = .Value - 8
+                        giPreYscrPos = .Value
                         Call Picture1.Refresh()
                     End If
                 End With
@@ -669,7 +669,7 @@ Partial Friend Class frmMain
                         '2008 Summer
                         If (.Maximum - .LargeChange + 1) >= .Value + 360 Then .Value = .Value + 360 Else .Value = .Maximum - .LargeChange + 1
                         logOrgY = TwipsToPixel(8 - .Value, DpiX)
-                        Picture1.Top = .Value - 8
+                        giPreYscrPos = .Value
                         Call Picture1.Refresh()
                     End If
                 End With

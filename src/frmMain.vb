@@ -147,7 +147,9 @@ Partial Friend Class frmMain
         tempObj.windowsFontHeight = 10 * 20
         tempObj.narrowBarSize = 4 * 14400 \ 6000
         tempObj.barcodeHeight = MMToTwips(10 * 10)
-        HelpProvider1.HelpNamespace = formDirectory & "\" & System.IO.Path.ChangeExtension(INIFILE, ".chm")
+        ' The help file beside the program, where there is one; else the Help menu says there is none.
+        buf = formDirectory & "\" & System.IO.Path.ChangeExtension(INIFILE, ".chm")
+        If System.IO.File.Exists(buf) Then HelpProvider1.HelpNamespace = buf
 
         ' Captions come first: SetMenubarButtons passes over only the recent-file items with no text.
         LoadResStrings(Me)

@@ -5,6 +5,7 @@ Imports System.Windows.Forms
 Namespace AxComctlLib
 
     ' Status bar with three panels, Panels(1) to Panels(3) (1-based, as in the ActiveX control).
+    ' Like the ActiveX control it keeps the height it is given, whatever its text.
     Public Class AxStatusBar
         Inherits StatusStrip
         Implements System.ComponentModel.ISupportInitialize
@@ -18,6 +19,7 @@ Namespace AxComctlLib
                 Items.Add(panel)
             Next
             SizingGrip = False
+            AutoSize = False
         End Sub
 
         Public Property OcxState As AxHost.State

@@ -14,6 +14,7 @@ Public Class MainWindowTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         bFormModify = False
+        If dispmode = EXPAND_DISP Then main.mnuViewAllDisp.PerformClick()
         If Not main.IsDisposed Then main.Close()
         IO.File.Delete(ini)
     End Sub
@@ -38,6 +39,8 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub HidingToolbarAndStatusBarGivesThePageTheirRoom()
+        main.sbStatusBar.Panels(2).Text = "X: 12.7 Y: 63.6"
+        Assert.Equal(main.sbStatusBar.Top, main.HScroll1.Bottom)
         main.mnuViewToolbar.PerformClick()
         Assert.Equal(main.MainMenu1.Height, main.Picture1.Top)
         main.mnuViewStatusBar.PerformClick()
@@ -45,6 +48,46 @@ Public Class MainWindowTests
         Assert.Equal(main.Picture1.Bottom, main.HScroll1.Top)
         main.mnuViewToolbar.PerformClick()
         Assert.Equal(main.MainMenu1.Height + main.tsMenuToolStrip.Height, main.Picture1.Top)
+    End Sub
+
+    ' With nothing selected in the enlarged view, the arrow and page keys scroll the view, not the
+    ' page control, and the scroll bar goes on from where the keys left it.
+    <Fact>
+    Public Sub KeysScrollTheEnlargedViewAndTheScrollBarGoesOnFromThere()
+        ' A new page from the preset, whatever page other tests left.
+        formheader.paperWidth = 0
+        MessageBoxAnswer.Answer(VbD5500fml.My.Resources.ResourceManager.GetString("str2050"), Sub() main.mnuFileNew.PerformClick(), "frmPageset2")
+        ' A right click at the page's top left corner enlarges it there.
+        GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main.Picture1, {New MouseEventArgs(MouseButtons.Right, 1, logOrgX, logOrgY, 0)})
+        Dim top As Integer = main.Picture1.Top
+        Dim value As Integer = main.VScroll1.Value + 72 + 360
+        For Each key As Keys In {Keys.Down, Keys.PageDown}
+            GetType(Control).GetMethod("OnPreviewKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main.Picture1, {New PreviewKeyDownEventArgs(key)})
+        Next
+        Assert.Equal(value, main.VScroll1.Value)
+        Assert.Equal(TwipsToPixel(8 - value, DpiX), logOrgY)
+        Assert.Equal(top, main.Picture1.Top)
+        GetType(ScrollBar).GetMethod("OnScroll", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main.VScroll1, {New ScrollEventArgs(ScrollEventType.EndScroll, value + 72)})
+        Assert.InRange(logOrgY, TwipsToPixel(8 - value - 72, DpiY) - 1, TwipsToPixel(8 - value - 72, DpiY) + 1)
+    End Sub
+
+    ' Without the help file beside the program, Help > Contents and Index say so; with it, the
+    ' help path is set for them.
+    <Fact>
+    Public Sub HelpNeedsTheHelpFile()
+        Dim ok As String = VbD5500fml.My.Resources.ResourceManager.GetString("str2050")
+        Assert.Equal(VbD5500fml.My.Resources.str5107, MessageBoxAnswer.Answer(ok, Sub() main.mnuHelpItem.PerformClick()))
+        Assert.Equal(VbD5500fml.My.Resources.str5107, MessageBoxAnswer.Answer(ok, Sub() main.mnuHelpTopic.PerformClick()))
+        Dim help As String = formDirectory & "\D5500fml.chm"
+        IO.File.WriteAllText(help, "")
+        Try
+            Dim withHelp As New frmMain
+            withHelp.Show()
+            Assert.Equal(help, withHelp.HelpProvider1.HelpNamespace)
+            withHelp.Close()
+        Finally
+            IO.File.Delete(help)
+        End Try
     End Sub
 
     <Fact>
@@ -74,8 +117,10 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub AboutShowsNameAndVersion()
-        Dim caption As String = MessageBoxAnswer.Answer(VbD5500fml.My.Resources.ResourceManager.GetString("str2050"), Sub() main.mnuHelpAbout.PerformClick(), "frmAbout")
-        Assert.Equal(VbD5500fml.My.Resources.ResourceManager.GetString("str1041"), caption)
+    Public Sub AboutShowsNameAndVersionEachTime()
+        For i As Integer = 1 To 3
+            Dim caption As String = MessageBoxAnswer.Answer(VbD5500fml.My.Resources.ResourceManager.GetString("str2050"), Sub() main.mnuHelpAbout.PerformClick(), "frmAbout")
+            Assert.Equal(VbD5500fml.My.Resources.ResourceManager.GetString("str1041"), caption)
+        Next
     End Sub
 End Class

@@ -237,7 +237,7 @@ Partial Friend Class frmMain
     Private Sub Picture1_PreviewKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.PreviewKeyDownEventArgs) Handles Picture1.PreviewKeyDown
         ' Arrow keys are otherwise used for focus moves and never reach the picture box. They are
         ' handled here as a full press and release.
-        If e.KeyCode = Keys.Down Or e.KeyCode = Keys.Up Or e.KeyCode = Keys.Left Or e.KeyCode = Keys.Right Or e.KeyCode = Keys.PageUp Or e.KeyCode = Keys.PageDown Then
+        If e.KeyCode = Keys.Down Or e.KeyCode = Keys.Up Or e.KeyCode = Keys.Left Or e.KeyCode = Keys.Right Or e.KeyCode = Keys.PageUp Or e.KeyCode = Keys.PageDown Or e.KeyCode = Keys.Enter Then
             ' CShort(True) is -1, so a shifted key passes -1 and an unshifted key passes 0.
             Call Picture1_KeyDown(CShort(e.KeyCode), CShort(e.Shift))
             Call Picture1_KeyUp(CShort(e.KeyCode), CShort(e.Shift))

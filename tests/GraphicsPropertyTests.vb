@@ -96,6 +96,20 @@ Public Class GraphicsPropertyTests
         Assert.Equal(2, Draw(MODE_LINE2).roundRectMode)
     End Sub
 
+    ' Enter on the page opens the current object's properties, as a double-click does, a locked
+    ' object's too; with no current object it opens nothing.
+    <Fact>
+    Public Sub EnterOpensThePropertiesOfTheCurrentObject()
+        Dim cancel As String = VbD5500fml.My.Resources.ResourceManager.GetString("str2051")
+        Dim enter As Action = Sub() GetType(Control).GetMethod("OnPreviewKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main.Picture1, {New PreviewKeyDownEventArgs(Keys.Enter)})
+        currentindex = -1
+        Assert.Null(MessageBoxAnswer.Answer(cancel, enter, "frmGraphicsProperty"))
+        Dim rect As OBJECTDATA = Draw(MODE_RECT)
+        objectindex(currentindex).lock_Renamed = 1
+        Assert.Equal(VbD5500fml.My.Resources.ResourceManager.GetString("str2800"), MessageBoxAnswer.Answer(cancel, enter, "frmGraphicsProperty"))
+        Assert.Equal(rect.hpen, obj(objectindex(currentindex).objno).hpen)
+    End Sub
+
     ' Delete on a locked and an unlocked shape, selected together, deletes the unlocked one only;
     ' Undo brings it back.
     <Fact>

@@ -460,7 +460,7 @@ Friend Class frmBarcodeProperty
         If obj(barcodePageIdx).textPos <> comboTextPos.SelectedIndex Then
             obj(barcodePageIdx).textPos = comboTextPos.SelectedIndex
             tempObj.textPos = obj(barcodePageIdx).textPos
-            wndChange = True
+            modForm.bChange = True
         End If
         pTextPos = 1
         Me.Close()
@@ -1021,7 +1021,9 @@ Friend Class frmBarcodeProperty
         End If
 
 
-        Select Case obj(barcodePageIdx).barcodeType
+        ' The list offers types 0 to 3 and 5 (positions 0 to 4); a type it does not offer is shown
+        ' as the first, as Case Else does.
+        Select Case If(comboBarcodeType.Items.Count > 5 Or obj(barcodePageIdx).barcodeType < 6, obj(barcodePageIdx).barcodeType, 255)
             Case 0, 1, 2, 3
                 comboBarcodeType.SelectedIndex = obj(barcodePageIdx).barcodeType
             Case 5, 6

@@ -98,7 +98,7 @@ Friend Class frmImageProperty
 		Dim fname As String
 		Dim i As Short
 		Dim loc As Integer
-		Dim t As Double
+		Dim t As Date
 		Dim res As System.Windows.Forms.DialogResult
 		Dim oldcursor As System.Windows.Forms.Cursor
 		
@@ -129,7 +129,7 @@ Friend Class frmImageProperty
 			.ShowReadOnly = False
 			.Filter = My.Resources.str5303 + "|" + My.Resources.str5305
 			.FilterIndex = 2
-			fname = .FileName
+			.FileName = fname
 			On Error GoTo 0
 		End With 'dlgCommonDialogOpen
 		res = dlgCommonDialogOpen.ShowDialog
@@ -137,10 +137,13 @@ Friend Class frmImageProperty
 			Case System.Windows.Forms.DialogResult.Cancel
 				Exit Sub
 		End Select
-		t = DateAndTime.Timer
+		fname = dlgCommonDialogOpen.FileName
+		' A clock time, so that the wait ends past midnight too.
+		t = Now.AddSeconds(1)
 		Do 
 			System.Windows.Forms.Application.DoEvents()
-			If DateAndTime.Timer > t + 1 Then Exit Do
+			If Now > t Then Exit Do
+			System.Threading.Thread.Sleep(10)
 		Loop 
 		
 		oldcursor = Me.Cursor
@@ -156,13 +159,13 @@ Friend Class frmImageProperty
 			.ShowReadOnly = False
 			.Filter = My.Resources.str5303 + "|" + My.Resources.str5304
 			.FilterIndex = 2
-			textFileName.Text = .FileName
 		End With 'dlgCommonDialogOpen
-		res = dlgCommonDialogSave.ShowDialog
+		res = dlgCommonDialogOpen.ShowDialog
 		Select Case res
 			Case System.Windows.Forms.DialogResult.Cancel
 				Exit Sub
 		End Select
+		textFileName.Text = dlgCommonDialogOpen.FileName
 		Exit Sub
 	End Sub
 	

@@ -308,9 +308,10 @@ Partial Friend Class frmMain
 			objectindex(i) = undoObjectindex(i)
 		Next 
 		currentindex = undoIndexNumber(0)
-		If nUndoObject > 1 Then
-			' When more than one object was selected, the selection returns to group mode (100)
-			' with the saved group rectangle.
+		If nUndoObject > 1 Or currentindex < 0 Then
+			' When more than one object was selected (a group has no current index, whatever of
+			' it was locked), the selection returns to group mode (100) with the saved group
+			' rectangle.
 			LogInvalidateRect(undoGroupMinRect, undoMaxPenWidth, 0, Picture1)
 			currentindex = -1
 			selobjtype = 100

@@ -522,6 +522,7 @@ Partial Friend Class frmMain
             Case MODE_LINE1, MODE_LINE2, MODE_RECT, MODE_CIRCLE
                 f4 = New frmGraphicsProperty
                 f4.ShowDialog()
+                f4.Dispose()
 
             Case MODE_IMAGE
                 ' The old rectangle is captured before the dialog, so the area the object covered
@@ -529,6 +530,7 @@ Partial Friend Class frmMain
                 r = obj(objectindex(currentindex).objno).r
                 f3 = New frmImageProperty
                 f3.ShowDialog()
+                f3.Dispose()
 
                 '2010 Autumn ver1.2.0.4K11 K12
                 If bChange Then
@@ -539,6 +541,7 @@ Partial Friend Class frmMain
                 r = obj(objectindex(currentindex).objno).r
                 f2 = New frmBarcodeProperty
                 f2.ShowDialog()
+                f2.Dispose()
 
                 '2009 Autumn ver1.2.05K20K21-27 2010 Mid 2K02-4
                 If bChange = True And obj(objectindex(currentindex).objno).barcodeType = 8 Then
@@ -547,6 +550,7 @@ Partial Friend Class frmMain
             Case MODE_TEXT
                 f = New frmTextProperty
                 f.ShowDialog()
+                f.Dispose()
         End Select
 
         ' bChange is set by the property dialogs. It is cleared here so the next edit starts from
@@ -790,8 +794,8 @@ Partial Friend Class frmMain
                         point.X = CInt(x)
                         point.Y = CInt(y)
                         point = GetGridAdjustPoint(point)
-                        prevx = point.X = orgx
-                        prevy = point.Y = orgy
+                        orgx = point.X : prevx = orgx
+                        orgy = point.Y : prevy = orgy
                         bFirst = True
                     End If
                 Case MODE_LINE1, MODE_LINE2, MODE_RECT, MODE_CIRCLE, MODE_BARCODE, MODE_TEXT

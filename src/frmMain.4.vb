@@ -264,7 +264,7 @@ Partial Friend Class frmMain
                                 End If
                                 WrkPen = SelectObject(hdc, WrkPen)
                                 OldROP2 = SetROP2(hdc, OldROP2)
-                                ObjectPositionDisp(selobjtype, temprect)
+                                ObjectPositionDisp(selobjtype, New RECT With {.Left_Renamed = BasePoint.X, .Top = BasePoint.Y, .Right_Renamed = RectPoint.X, .Bottom = RectPoint.Y})
                                 bFirst = False
                             End If
                         ' The first Rectangle erases temprect with no bFirst check, so temprect

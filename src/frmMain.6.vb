@@ -211,9 +211,10 @@ Partial Friend Class frmMain
 
         obj(NewIndex).r.Left_Renamed = 0
         obj(NewIndex).r.Top = 0
-        ' Both sides are converted with PrinterDpiX, and the image is placed at the form origin.
+        ' Each side is converted with the printer's resolution along it, and the image is placed at
+        ' the form origin.
         obj(NewIndex).r.Right_Renamed = PixelToTwips(obj(NewIndex).bmw, PrinterDpiX * 10)   ' 96.11.07
-        obj(NewIndex).r.Bottom = PixelToTwips(obj(NewIndex).bmh, PrinterDpiX * 10)   ' 96.11.07
+        obj(NewIndex).r.Bottom = PixelToTwips(obj(NewIndex).bmh, PrinterDpiY * 10)   ' 96.11.07
 
         obj(NewIndex).fieldName = ""                '96.11.06
         groupMinRect = obj(NewIndex).r
@@ -421,7 +422,8 @@ Partial Friend Class frmMain
             '(ver2.2)
             readCnt = ObjCopyCnt
             readVCnt = ObjCopyVFieldCnt '2008.01.18
-            readBarcodeCnt = ObjCopyBarcodeCnt  '2008.01.18
+            ' The barcode counter starts at the layout's own barcodes; each pasted one adds to it.
+            readBarcodeCnt = GetBarcodeObjectCount()  '2008.01.18
 
             If readCnt <> 0 Then     '(ver2.2)
                 rtnFlag = False

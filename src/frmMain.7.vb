@@ -29,7 +29,7 @@ Partial Friend Class frmMain
         hdc = g.GetHdc
         Try
         nResult = AskFormSave()
-        If nResult = vbCancel Then Exit Sub
+        If nResult = vbCancel Then MRUFlag = -1 : Exit Sub
         Dim LongFileName As String
         ' A command-line file takes precedence over a recent-files pick. It is cleared at once, so
         ' later opens fall back to the recent list or the dialog.
@@ -333,10 +333,12 @@ Partial Friend Class frmMain
         End With
 
         ' Window messages are pumped for about one second, so the closed dialog's area can repaint
-        ' before the save blocks the UI thread.
-        Dim stopTime As Double = VB.Timer() + 1#
-        Do Until VB.Timer() > stopTime
+        ' before the save blocks the UI thread. A clock time, so that the wait ends past midnight
+        ' too; between the pumps the thread sleeps.
+        Dim stopTime As Date = Now.AddSeconds(1)
+        Do Until Now > stopTime
             System.Windows.Forms.Application.DoEvents()
+            System.Threading.Thread.Sleep(10)
         Loop
         Dim saveCursor As System.Windows.Forms.Cursor
         saveCursor = fMainForm.Cursor

@@ -581,29 +581,30 @@ Partial Friend Class frmMain
                             Case 0 'top
                                 ' The rectangle is shifted, not resized: Top 500, Bottom 900 and
                                 ' reference 200 give Top 200, Bottom 600. grouperect holds the old
-                                ' values, so the order of the two assignments does not matter.
+                                ' values, so the order of the two assignments does not matter; the
+                                ' group's opposite edge takes the moved one.
                                 obj(objectindex(i).objno).r.Bottom = grouperect.Bottom + groupTopPosition - grouperect.Top
                                 obj(objectindex(i).objno).r.Top = groupTopPosition
                                 If obj(objectindex(i).objno).r.Bottom > groupMinRect.Bottom Then
-                                    groupMinRect.Bottom = grouperect.Bottom
+                                    groupMinRect.Bottom = obj(objectindex(i).objno).r.Bottom
                                 End If
                             Case 1 'left
                                 obj(objectindex(i).objno).r.Right_Renamed = grouperect.Right_Renamed + groupLeftPosition - grouperect.Left_Renamed
                                 obj(objectindex(i).objno).r.Left_Renamed = groupLeftPosition
                                 If obj(objectindex(i).objno).r.Right_Renamed > groupMinRect.Right_Renamed Then
-                                    groupMinRect.Right_Renamed = grouperect.Right_Renamed
+                                    groupMinRect.Right_Renamed = obj(objectindex(i).objno).r.Right_Renamed
                                 End If
                             Case 2 'bottom
                                 obj(objectindex(i).objno).r.Top = groupBottomPosition - grouperect.Bottom + grouperect.Top
                                 obj(objectindex(i).objno).r.Bottom = groupBottomPosition
                                 If obj(objectindex(i).objno).r.Top < groupMinRect.Top Then
-                                    groupMinRect.Top = grouperect.Top
+                                    groupMinRect.Top = obj(objectindex(i).objno).r.Top
                                 End If
                             Case 3 'right
                                 obj(objectindex(i).objno).r.Left_Renamed = groupRightPosition - grouperect.Right_Renamed + grouperect.Left_Renamed
                                 obj(objectindex(i).objno).r.Right_Renamed = groupRightPosition
                                 If obj(objectindex(i).objno).r.Left_Renamed < groupMinRect.Left_Renamed Then
-                                    groupMinRect.Left_Renamed = grouperect.Left_Renamed
+                                    groupMinRect.Left_Renamed = obj(objectindex(i).objno).r.Left_Renamed
                                 End If
                         End Select
 
@@ -623,7 +624,7 @@ Partial Friend Class frmMain
                                     obj(objectindex(i).objno).r.Bottom = grouperect.Bottom + MoveY
                                     obj(objectindex(i).objno).r.Top = groupTopPosition
                                     If obj(objectindex(i).objno).r.Bottom > groupMinRect.Bottom Then
-                                        groupMinRect.Bottom = grouperect.Bottom
+                                        groupMinRect.Bottom = obj(objectindex(i).objno).r.Bottom
                                     End If
 
                                 Else
@@ -632,7 +633,7 @@ Partial Friend Class frmMain
                                     obj(objectindex(i).objno).r.Bottom = groupTopPosition
                                     obj(objectindex(i).objno).r.Top = grouperect.Top + MoveY
                                     If obj(objectindex(i).objno).r.Top > groupMinRect.Bottom Then
-                                        groupMinRect.Bottom = grouperect.Top
+                                        groupMinRect.Bottom = obj(objectindex(i).objno).r.Top
                                     End If
                                 End If
 
@@ -645,7 +646,7 @@ Partial Friend Class frmMain
                                 obj(objectindex(i).objno).r.Right_Renamed = grouperect.Right_Renamed + MoveX
                                 obj(objectindex(i).objno).r.Left_Renamed = groupLeftPosition
                                 If obj(objectindex(i).objno).r.Right_Renamed > groupMinRect.Right_Renamed Then
-                                    groupMinRect.Right_Renamed = grouperect.Right_Renamed
+                                    groupMinRect.Right_Renamed = obj(objectindex(i).objno).r.Right_Renamed
                                 End If
 
                             Case 2 'bottom
@@ -656,7 +657,7 @@ Partial Friend Class frmMain
                                     obj(objectindex(i).objno).r.Top = grouperect.Top + MoveY
                                     obj(objectindex(i).objno).r.Bottom = groupBottomPosition
                                     If obj(objectindex(i).objno).r.Top < groupMinRect.Top Then
-                                        groupMinRect.Top = grouperect.Top
+                                        groupMinRect.Top = obj(objectindex(i).objno).r.Top
                                     End If
                                 Else
                                     MoveX = 0
@@ -664,7 +665,7 @@ Partial Friend Class frmMain
                                     obj(objectindex(i).objno).r.Top = groupBottomPosition
                                     obj(objectindex(i).objno).r.Bottom = grouperect.Bottom + MoveY
                                     If obj(objectindex(i).objno).r.Bottom < groupMinRect.Top Then
-                                        groupMinRect.Top = grouperect.Bottom
+                                        groupMinRect.Top = obj(objectindex(i).objno).r.Bottom
                                     End If
                                 End If
 
@@ -674,7 +675,7 @@ Partial Friend Class frmMain
                                 obj(objectindex(i).objno).r.Left_Renamed = grouperect.Left_Renamed + MoveX
                                 obj(objectindex(i).objno).r.Right_Renamed = groupRightPosition
                                 If obj(objectindex(i).objno).r.Left_Renamed < groupMinRect.Left_Renamed Then
-                                    groupMinRect.Left_Renamed = grouperect.Left_Renamed
+                                    groupMinRect.Left_Renamed = obj(objectindex(i).objno).r.Left_Renamed
                                 End If
                         End Select
                         nSelectObject = nSelectObject + 1

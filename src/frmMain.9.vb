@@ -741,7 +741,7 @@ ObjectMOvebreak:
         Dim i As Integer
 
         For i = 1 To nDim
-            obj(i).Preserve()
+            objectindex(i).Preserve()
         Next
 
     End Sub

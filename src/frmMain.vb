@@ -69,10 +69,10 @@ Partial Friend Class frmMain
     ''' </summary>
     Private Declare Function OSWinHelp Lib "user32" Alias "WinHelpA" (ByVal hWnd As Integer, ByVal HelpFile As String, ByVal wCommand As Short, ByRef dwData As UInteger) As Short
     'Method for showing the Table of Contents and the Index tabs
-    Private Declare Function HtmlHelp Lib "hhctrl.ocx" Alias "HtmlHelpA" (ByVal hWnd As Long,
+    Private Declare Function HtmlHelp Lib "hhctrl.ocx" Alias "HtmlHelpA" (ByVal hWnd As Integer,
                                                                           ByVal pszFile As String,
-                                                                          ByVal uCommand As Long,
-                                                                          ByVal dwData As Long) As Long
+                                                                          ByVal uCommand As Integer,
+                                                                          ByVal dwData As Integer) As Integer
 
     ''' <summary>
     ''' The debugger steps over this constructor, so breakpoints inside it may not stop unless Just

@@ -9,12 +9,12 @@ Friend Class frmPrintAdjust
 	End Sub
 	
 	Private Sub cmdOk_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOk.Click
-		' Vertical is saved before horizontal is checked; a bad horizontal entry leaves the dialog
-		' open with the vertical change kept.
+		' Both are checked before either is saved; a bad entry leaves the dialog open with nothing
+		' changed.
 		If Not CheckData(textVertAdjust, -100, 100) Then Exit Sub
+		If Not CheckData(textHorzAdjust, -100, 100) Then Exit Sub
 		' Stored in tenths: 12.3 becomes 123.
 		formheader.vertAdjust = CShort(Val(textVertAdjust.Text) * 10)
-		If Not CheckData(textHorzAdjust, -100, 100) Then Exit Sub
 		formheader.horzAdjust = CShort(Val(textHorzAdjust.Text) * 10)
 		Me.Close()
 	End Sub

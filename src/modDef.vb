@@ -58,8 +58,8 @@ Module modDef
     ''' </summary>
     Public Declare Function OpenClipboard Lib "user32" (ByVal hWnd As Integer) As Integer
     Public Declare Function CloseClipboard Lib "user32" () As Integer
-    Public Declare Function SetClipboardData Lib "user32" Alias "SetClipboardDataA" (ByVal wFormat As Integer, ByVal hMem As Integer) As Integer
-    Public Declare Function GetClipboardData Lib "user32" Alias "GetClipboardDataA" (ByVal wFormat As Integer) As Integer
+    Public Declare Function SetClipboardData Lib "user32" (ByVal wFormat As Integer, ByVal hMem As Integer) As Integer
+    Public Declare Function GetClipboardData Lib "user32" (ByVal wFormat As Integer) As Integer
     Public Declare Function GetStockObject Lib "gdi32" (ByVal nIndex As Integer) As Integer
     Public Declare Function CreatePen Lib "gdi32" (ByVal nPenStyle As Integer, ByVal nWidth As Integer, ByVal crColor As Integer) As Integer
     Public Declare Function CreateBitmap Lib "gdi32" (ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal nPlanes As Integer, ByVal nBitCount As Integer, ByRef lpBits As PATTERN) As Integer
@@ -712,12 +712,12 @@ Module modDef
             ReDim mark(8)
         End Sub
         ''' <summary>
-        ''' Same as Initialize: both reallocate reserve and mark without Preserve, so existing marks
-        ''' are cleared.
+        ''' Unlike Initialize, this keeps the existing reserve values and marks and only ensures
+        ''' their upper bounds. On arrays that are Nothing it simply allocates them.
         ''' </summary>
         Public Sub [Preserve]()
-            ReDim reserve(4)
-            ReDim mark(8)
+            ReDim Preserve reserve(4)
+            ReDim Preserve mark(8)
         End Sub
     End Structure
 

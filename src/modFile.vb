@@ -5,20 +5,22 @@ Module modFile
 	Sub FontCardInfoSet()
 
 		Dim b As Short
-		b = GetPrivateProfileString("FONT CARD 1", "NAME", "NULL", New String(fCard(0).font), 128, IniFileName)
-		b = GetPrivateProfileString("FONT CARD 1", "DISPLAY FONT", "NULL", New String(fCard(0).displayfont), 128, IniFileName)
+		' Each value is read into buf and its b characters are kept in the card.
+		Dim buf As String = Space(128)
+		b = GetPrivateProfileString("FONT CARD 1", "NAME", "NULL", buf, 128, IniFileName) : fCard(0).font = buf.ToCharArray(0, b)
+		b = GetPrivateProfileString("FONT CARD 1", "DISPLAY FONT", "NULL", buf, 128, IniFileName) : fCard(0).displayfont = buf.ToCharArray(0, b)
 		fCard(0).fSize = GetPrivateProfileInt("FONT CARD 1", "SIZE", 48, IniFileName)
-		b = GetPrivateProfileString("FONT CARD 2", "NAME", "NULL", New String(fCard(1).font), 128, IniFileName)
-		b = GetPrivateProfileString("FONT CARD 2", "DISPLAY FONT", "NULL", New String(fCard(1).displayfont), 128, IniFileName)
+		b = GetPrivateProfileString("FONT CARD 2", "NAME", "NULL", buf, 128, IniFileName) : fCard(1).font = buf.ToCharArray(0, b)
+		b = GetPrivateProfileString("FONT CARD 2", "DISPLAY FONT", "NULL", buf, 128, IniFileName) : fCard(1).displayfont = buf.ToCharArray(0, b)
 		fCard(1).fSize = GetPrivateProfileInt("FONT CARD 2", "SIZE", 48, IniFileName)
-		b = GetPrivateProfileString("FONT CARD 3", "NAME", "NULL", New String(fCard(2).font), 128, IniFileName)
-		b = GetPrivateProfileString("FONT CARD 3", "DISPLAY FONT", "NULL", New String(fCard(2).displayfont), 128, IniFileName)
+		b = GetPrivateProfileString("FONT CARD 3", "NAME", "NULL", buf, 128, IniFileName) : fCard(2).font = buf.ToCharArray(0, b)
+		b = GetPrivateProfileString("FONT CARD 3", "DISPLAY FONT", "NULL", buf, 128, IniFileName) : fCard(2).displayfont = buf.ToCharArray(0, b)
 		fCard(2).fSize = GetPrivateProfileInt("FONT CARD 3", "SIZE", 48, IniFileName)
-		b = GetPrivateProfileString("FONT CARD 4", "NAME", "NULL", New String(fCard(3).font), 128, IniFileName)
-		b = GetPrivateProfileString("FONT CARD 4", "DISPLAY FONT", "NULL", New String(fCard(3).displayfont), 128, IniFileName)
+		b = GetPrivateProfileString("FONT CARD 4", "NAME", "NULL", buf, 128, IniFileName) : fCard(3).font = buf.ToCharArray(0, b)
+		b = GetPrivateProfileString("FONT CARD 4", "DISPLAY FONT", "NULL", buf, 128, IniFileName) : fCard(3).displayfont = buf.ToCharArray(0, b)
 		fCard(3).fSize = GetPrivateProfileInt("FONT CARD 4", "SIZE", 48, IniFileName)
-		b = GetPrivateProfileString("FONT CARD 5", "NAME", "NULL", New String(fCard(4).font), 128, IniFileName)
-		b = GetPrivateProfileString("FONT CARD 5", "DISPLAY FONT", "NULL", New String(fCard(4).displayfont), 128, IniFileName)
+		b = GetPrivateProfileString("FONT CARD 5", "NAME", "NULL", buf, 128, IniFileName) : fCard(4).font = buf.ToCharArray(0, b)
+		b = GetPrivateProfileString("FONT CARD 5", "DISPLAY FONT", "NULL", buf, 128, IniFileName) : fCard(4).displayfont = buf.ToCharArray(0, b)
 		fCard(4).fSize = GetPrivateProfileInt("FONT CARD 5", "SIZE", 48, IniFileName)
 
 	End Sub
@@ -285,13 +287,13 @@ Normal:
         For j = 0 To formheader.nObject - 1
             Select Case objectindex(j).objtype
                 Case 50
-                    bci = BarcodeInfoSet(j)
-                    obj(j).barcodewidth = GetBarcodeWidth(obj(j).s, bci, (0), (0))
-                    obj(j).barHeight = GetBarcodeHeight(bci, obj(j).barcodeHeight, obj(j).s)
-                    ret = GetFontInfo(hDC, obj(j).windowsFontFaceName, lf)
+                    bci = BarcodeInfoSet(objectindex(j).objno)
+                    obj(objectindex(j).objno).barcodewidth = GetBarcodeWidth(obj(objectindex(j).objno).s, bci, (0), (0))
+                    obj(objectindex(j).objno).barHeight = GetBarcodeHeight(bci, obj(objectindex(j).objno).barcodeHeight, obj(objectindex(j).objno).s)
+                    ret = GetFontInfo(hDC, obj(objectindex(j).objno).windowsFontFaceName, lf)
                     If ret <> 0 Then
-                        obj(j).windowsFontCharSet = lf.lfCharSet
-                        obj(j).windowsFontPitchAndFamily = lf.lfPitchAndFamily
+                        obj(objectindex(j).objno).windowsFontCharSet = lf.lfCharSet
+                        obj(objectindex(j).objno).windowsFontPitchAndFamily = lf.lfPitchAndFamily
                     End If
                     Select Case obj(objectindex(j).objno).barcodeType
                         Case 0, 1, 3
@@ -304,13 +306,13 @@ Normal:
                     End Select
 
                 Case 40
-                    obj(j).imageUpdate = 1
+                    obj(objectindex(j).objno).imageUpdate = 1
 
                 Case 60
-                    ret = GetFontInfo(hDC, obj(j).windowsFontFaceName, lf)
+                    ret = GetFontInfo(hDC, obj(objectindex(j).objno).windowsFontFaceName, lf)
                     If ret <> 0 Then
-                        obj(j).windowsFontCharSet = lf.lfCharSet
-                        obj(j).windowsFontPitchAndFamily = lf.lfPitchAndFamily
+                        obj(objectindex(j).objno).windowsFontCharSet = lf.lfCharSet
+                        obj(objectindex(j).objno).windowsFontPitchAndFamily = lf.lfPitchAndFamily
                     End If
 
             End Select
@@ -696,6 +698,8 @@ Err_Sever:
                 On Error Resume Next
                 imageFileName = GetImagePath(imageFile, 1)
                 imageChars = imageFile.ToCharArray(0, imageFile.Length - 1)
+                ' The previous image is released first, so its file is not held.
+                If pic.Image IsNot Nothing Then pic.Image.Dispose() : pic.Image = Nothing
                 pic.Image = System.Drawing.Image.FromFile(New String(imageChars))
 
                 If Err.Number <> 0 Then
@@ -1132,7 +1136,7 @@ Err_Sever:
     Sub PreserveObjectindexArray(ByVal nDim As Integer)
         Dim i_k41 As Integer
         For i_k41 = 1 To nDim
-            obj(i_k41).Preserve()
+            objectindex(i_k41).Preserve()
         Next i_k41
     End Sub
 End Module

@@ -660,6 +660,8 @@ Module modForm
 			
 			newRgn = CreatePolygonRgn(pt(0), 4, WINDING)
 		Else
+			' An upward or right-to-left line is ordered first, so the band reaches past both ends.
+			r = SearchRectGet(r, False)
 			pt(0).X = r.Left_Renamed - pw * one - pw * other
 			pt(0).Y = r.Top - pw * one - pw * other
 			

@@ -1482,8 +1482,8 @@ TextPaintExit1:
         Dim winScrPy As Single
 
 
-        Dim formHeigh As Short
-        Dim formWidth As Short
+        Dim formHeigh As Integer
+        Dim formWidth As Integer
         If formheader.printOrientation = 0 Then
             formWidth = formheader.paperWidth
             formHeigh = formheader.paperHeight
@@ -1497,10 +1497,9 @@ TextPaintExit1:
         result = GetClientRect(pic.Handle.ToInt32, winRec)
         orgPoint = New Point(CInt(orgx), CInt(orgy))
 
-        ' CShort throws OverflowException when the converted size exceeds 32767, which MMToTwips
-        ' reaches for sizes above 5779.
-        formWidth = CShort(MMToTwips(formWidth))
-        formHeigh = CShort(MMToTwips(formHeigh))
+        ' The converted sizes are kept as Integers, as they pass 32767 for sizes above 5779.
+        formWidth = CInt(MMToTwips(formWidth))
+        formHeigh = CInt(MMToTwips(formHeigh))
         ' Each call doubles the resolution of the current view. ExpandDisp calls this only when
         ' dispmode is 0, so the zoom is twice the fit-to-window resolution.
         DpiX = DpiX * 2
@@ -1669,7 +1668,7 @@ TextPaintExit1:
             winSrcWide = PixelToTwips(winRec.Right_Renamed, DpiX)
             winSrcLong = PixelToTwips(winRec.Bottom, DpiX)
             If formWide > winSrcWide Then
-                hscr.Maximum = CInt(formWide)
+                hscr.Maximum = CInt(formWide - winSrcWide + 16)
                 hscr.Minimum = 0
                 hscr.Enabled = True
                 hscr.LargeChange = CInt(hscr.Maximum / 15)
@@ -1677,7 +1676,7 @@ TextPaintExit1:
                 hscr.Value = hscr.Minimum
                 logOrgX = TwipsToPixel(8, DpiX)
             Else
-                logOrgX = TwipsToPixel(CInt((winSrcWide - formWidth) / 2), DpiX)
+                logOrgX = TwipsToPixel(CInt((winSrcWide - MMToTwips(formWidth)) / 2), DpiX)
                 hscr.Enabled = False
             End If
             If formLong > winSrcLong Then
@@ -1689,7 +1688,7 @@ TextPaintExit1:
                 vscr.Value = vscr.Minimum
                 logOrgY = TwipsToPixel(8, DpiY)
             Else
-                logOrgY = TwipsToPixel(CInt((winSrcLong - formHeigh) / 2), DpiY)
+                logOrgY = TwipsToPixel(CInt((winSrcLong - MMToTwips(formHeigh)) / 2), DpiY)
                 vscr.Enabled = False
             End If
             giPreXscrPos = hscr.Value

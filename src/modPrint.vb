@@ -144,8 +144,6 @@ Module modPrint
         Dim hnewDC As Integer
         Dim hbmp As Integer
         Dim hOldBmp As Integer
-        Dim pd As Printing.PrintDocument
-        Dim pg As Graphics
         Dim haco As Integer
 
         handleGraphics = Graphics.FromHwnd(fMainForm.Picture2.Handle)
@@ -168,6 +166,7 @@ Module modPrint
             End Select
         Next nObj
         If nYesData = 0 Then
+            handleGraphics.ReleaseHdc(hDC) : handleGraphics.Dispose()
             Exit Sub 'イメージオブジェクトが一つもない場合
         End If
         ' ReDim with upper bound nYesData gives nYesData + 1 slots.
@@ -223,6 +222,8 @@ Module modPrint
         If beemp = 0 Then
             Call MsgBox(My.Resources.str5111, MsgBoxStyle.Exclamation Or MsgBoxStyle.OKOnly, appTitle)
             FileClose(1)
+            SaveImgFilename = ""
+            handleGraphics.ReleaseHdc(hDC) : handleGraphics.Dispose()
             Exit Sub
         End If
         i1 = 0
@@ -287,10 +288,8 @@ Module modPrint
                     '- bmp
                     hnewDC = CreateCompatibleDC(hDC)
                     hbmp = BitmapFromDib(telly)
-                    pd = New Printing.PrintDocument
-                    pd.PrinterSettings.PrinterName = "BJ LOGO UTILITY"
-                    pg = pd.PrinterSettings.CreateMeasurementGraphics
-                    haco = pg.GetHdc
+                    ' Drawn on the job's page, which NewPage and EndDoc below write to fName1.
+                    haco = bjPrinter.hDC
                     hOldBmp = SelectObject(hnewDC, hbmp)
                     fresult = StretchBlt(haco, 0, 0, nWidth, nHeight, hnewDC, 0, 0, nWindowBmp, wck, SRCCOPY)
                     ' The previous bitmap is reselected before DeleteObject, so the bitmap is not
@@ -359,10 +358,7 @@ Module modPrint
                     bjPrinter.CurrentY = 0
 
                     '- bmp
-                    pd = New Printing.PrintDocument
-                    pd.PrinterSettings.PrinterName = "使いたいプリンタ名"
-                    pg = pd.PrinterSettings.CreateMeasurementGraphics
-                    haco = pg.GetHdc
+                    haco = bjPrinter.hDC
                     h1 = True
 
                     Dim xt, yt As Integer
@@ -407,10 +403,14 @@ Module modPrint
             Call MsgBox(My.Resources.str5120, MsgBoxStyle.Exclamation Or MsgBoxStyle.OKOnly, appTitle)
         End If
         On Error GoTo 0
+        handleGraphics.ReleaseHdc(hDC) : handleGraphics.Dispose()
         Exit Sub
-' SaveImgFilename is cleared so that no companion file is reported after a failure.
+' SaveImgFilename is cleared so that no companion file is reported after a failure, and the
+' files are closed.
 filteOpenErr:
         SaveImgFilename = ""
+        FileClose()
+        handleGraphics.ReleaseHdc(hDC) : handleGraphics.Dispose()
         Call MsgBox(My.Resources.str5118, MsgBoxStyle.Exclamation Or MsgBoxStyle.OKOnly, appTitle)
     End Sub
 	'-------------------------------------------------------------------------------

@@ -90,7 +90,7 @@ Module modPrint2
 			End Select
 		Next n
 		' With no qualifying objects, no image file is written and SaveImgFilename stays empty.
-		If nCountImg = 0 Then Exit Sub
+		If nCountImg = 0 Then cGraphic.ReleaseHdc(hdc) : cGraphic.Dispose() : Exit Sub
 		
 		ReDim Preserve imgindex(nCountImg)
 		
@@ -261,9 +261,11 @@ Module modPrint2
 			End Select
 		Next n
 		
+		' The header is written again with the count of images actually written, and the index
+		' last, directly after the header, once every offset and size is known.
+		imgheader.nObject = nCountImg
+		FilePut(1, imgheader, 1)
 		nOutLen = Len(imgheader) + 1
-		' The index is written last, directly after the header, once every offset and size is
-		' known.
 		For k = 0 To nCountImg - 1
 			FilePut(1, imgindex(k), nOutLen)
 			nOutLen = nOutLen + Len(imgindex(0))
@@ -275,11 +277,13 @@ Module modPrint2
 			MsgBox((My.Resources.str5120), MsgBoxStyle.Exclamation, appTitle)
 		End If
 		On Error GoTo 0
+		cGraphic.ReleaseHdc(hdc) : cGraphic.Dispose()
 		Exit Sub
 skip: 
 		
 		FileClose()
 		SaveImgFilename = ""
+		cGraphic.ReleaseHdc(hdc) : cGraphic.Dispose()
 		MsgBox((My.Resources.str5118), MsgBoxStyle.Exclamation, appTitle)
 		
 	End Sub
@@ -431,9 +435,11 @@ skip:
 		If rtn1 > 0 Then
 			
 			ReDim BuffCMYK(nWidth * nHeight * 4)
-			' The formula record and the parameter record are handed to the library by reference
-			' to their first element.
-			rtn2 = CLibCMM(CLibFormula.fRgb2Cmyk.fRgb_k(0), BuffRGB(0), BuffCMYK(0), CShort(nWidth), CShort(nHeight))
+			' The library reads each record whole, so it gets the bytes of the record in one
+			' block: the formula as Formula.bin holds it, the parameters below Short by Short in
+			' field order.
+			Dim formula() As Byte = System.IO.File.ReadAllBytes(formDirectory & "\" & "Formula.bin")
+			rtn2 = CLibCMM(formula(0), BuffRGB(0), BuffCMYK(0), CShort(nWidth), CShort(nHeight))
 			
 			Erase BuffRGB
 			
@@ -445,9 +451,16 @@ skip:
 			' The error-diffusion parameters are set again for every image. EDParameter.Initialize
 			' must already have run, or its arrays are Nothing.
 			Call SetEDParam()
+			Dim param As New List(Of Short)(EDParameter.fCMYKPixelSize)
+			param.AddRange(EDParameter.fCMYKLevel) : param.AddRange(EDParameter.fCMYKErrInt)
+			For Each info As CLib_EDInfo In EDParameter.EDInfomation
+				param.AddRange(info.fdestValue) : param.AddRange(info.fThreshold)
+			Next
+			Dim paramBytes(param.Count * 2 - 1) As Byte
+			Buffer.BlockCopy(param.ToArray(), 0, paramBytes, 0, paramBytes.Length)
 			
-			rtn2 = CLibEDInit(EDParameter.fCMYKPixelSize(0), EDErrorBuf(0), CShort(nWidth))
-			rtn2 = CLibED(EDParameter.fCMYKPixelSize(0), EDErrorBuf(0), BuffCMYK(0), BuffOut1(0), CShort(nWidth), CShort(nHeight))
+			rtn2 = CLibEDInit(paramBytes(0), EDErrorBuf(0), CShort(nWidth))
+			rtn2 = CLibED(paramBytes(0), EDErrorBuf(0), BuffCMYK(0), BuffOut1(0), CShort(nWidth), CShort(nHeight))
 			
 			Erase BuffCMYK
 			Erase EDErrorBuf
@@ -550,11 +563,13 @@ skip:
 			GlobalFree((hDIB_Img))
 		End If
 		
-		MsgBox((My.Resources.str5112) & " " & sImg & " " & My.Resources.str5113, MsgBoxStyle.Exclamation, appTitle)
+		' The file is reported only when it was written.
+		If nLenOutputImage > 0 Then MsgBox((My.Resources.str5112) & " " & sImg & " " & My.Resources.str5113, MsgBoxStyle.Exclamation, appTitle)
 		
 		On Error GoTo 0
 		Exit Sub
 errCantWrite: 
+		FileClose(1)
 		MsgBox((My.Resources.str5118), MsgBoxStyle.Exclamation, appTitle)
 		
 	End Sub

@@ -15,6 +15,8 @@ Namespace Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6
         Public Property CurrentY As Single
         Public Property TwipsPerPixelX As Single = 15
         Public Property TwipsPerPixelY As Single = 15
+        ' The page's device context: none here, as nothing is drawn.
+        Public ReadOnly Property hDC As Integer = 0
 
         Public Sub Print(ByVal ParamArray args() As Object)
         End Sub

@@ -103,6 +103,27 @@ Public Class BarcodeImageTests
         Assert.Equal({20, 30}, {bi.biWidth, bi.biHeight})
     End Sub
 
+    ' In a layout whose objects were reordered (a barcode sent backward), the barcode gets its size
+    ' on open.
+    <Fact>
+    Public Sub ReorderedBarcodeGetsItsSizeOnOpen()
+        Images(2)
+        objectindex(0).objtype = 50
+        objectindex(0).objno = 1
+        objectindex(1).objtype = 30
+        objectindex(1).objno = 0
+        obj(1).s = "ABC" & Chr(0)
+        obj(1).narrowBarSize = 24
+        obj(1).narrowPerWide = 2
+        obj(1).barcodeHeight = 1440
+        dh.Initialize()
+        Dim file As String = IO.Path.Combine(TempDir(), "layout.lif")
+        Assert.True(SaveFormFile(file))
+        Assert.True(OpenFormFile(file, 0))
+        Assert.True(obj(1).barcodewidth > 0)
+        Assert.Equal(0, obj(0).barcodewidth)
+    End Sub
+
     <Fact>
     Public Sub FitModeTextIsSizedToItsField()
         ReDim obj(0)

@@ -1,5 +1,6 @@
 ' Line and shape properties (frmGraphicsProperty, opened by a double-click on a line or shape),
-' and deleting shapes.
+' barcode properties, and editing the objects of the page: delete, send backward and undo, copy
+' and paste, insert an image.
 Public Class GraphicsPropertyTests
     Implements IDisposable
 
@@ -31,6 +32,10 @@ Public Class GraphicsPropertyTests
         Dim r As New RECT With {.Left_Renamed = 1440, .Top = 1440, .Right_Renamed = 4320, .Bottom = 2880}
         GetType(frmMain).GetMethod("GraphicsAdd", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, New Object() {r, objtype})
         Return obj(objectindex(currentindex).objno)
+    End Function
+
+    Private Function Invoke(ByVal name As String, ParamArray args() As Object) As Object
+        Return GetType(frmMain).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, args)
     End Function
 
     ' Clicks swatch n in the colour table that the button opens, then its OK.
@@ -127,6 +132,84 @@ Public Class GraphicsPropertyTests
         Assert.Equal({30, 1}, {objectindex(0).objtype, objectindex(0).lock_Renamed})
         main.mnuEditUndo_Click(main.mnuEditUndo, EventArgs.Empty)
         Assert.Equal(2, formheader.nObject)
+    End Sub
+
+    ' Undo of Send Backward on a selection holding a locked shape gives back the group.
+    <Fact>
+    Public Sub UndoOfSendBackwardOnASelectionWithALockedShape()
+        Draw(MODE_RECT)
+        Draw(MODE_CIRCLE)
+        objectindex(0).lock_Renamed = 1
+        objectindex(0).GrpNo = 1
+        objectindex(1).GrpNo = 1
+        currentindex = -1
+        nSelectObject = 2
+        selobjtype = SelGroup3
+        Invoke("tsbEditBackside_Click", Nothing, EventArgs.Empty)
+        main.mnuEditUndo_Click(main.mnuEditUndo, EventArgs.Empty)
+        Assert.Equal({30, 70}, {objectindex(0).objtype, objectindex(1).objtype})
+        Assert.Equal(100, CInt(selobjtype))
+        Assert.Equal(-1S, currentindex)
+    End Sub
+
+    ' The arrays of a layout grow by ten; every new index entry has its handles and reserve.
+    <Fact>
+    Public Sub GrownLayoutHasWholeIndexEntries()
+        Draw(MODE_RECT)
+        Draw(MODE_RECT)
+        Assert.Equal(10, nDim)
+        Assert.All(objectindex, Sub(e) Assert.Equal({4, 8}, {e.reserve.GetUpperBound(0), e.mark.GetUpperBound(0)}))
+    End Sub
+
+    ' Eleven barcodes copied together are all pasted into an empty layout (the limit is 20).
+    <Fact>
+    Public Sub PasteTakesEveryCopiedBarcodeUpToTheLimit()
+        For i As Integer = 1 To 11
+            Invoke("BarcodeAdd", New RECT With {.Left_Renamed = 1440, .Top = 1440 * i, .Right_Renamed = 4320, .Bottom = 1440 * i + 720})
+        Next
+        main.mnuEditSelectAll_Click(Nothing, EventArgs.Empty)
+        main.mnuEditCopy_Click(Nothing, EventArgs.Empty)
+        formheader.nObject = 0
+        nDim = 0
+        ReDim obj(0), objectindex(0)
+        Assert.Null(MessageBoxAnswer.Answer("OK", Sub() main.mnuEditPaste_Click(Nothing, EventArgs.Empty)))
+        Assert.Equal(11, formheader.nObject)
+    End Sub
+
+    ' The barcode dialog opens on a type its list does not offer, showing the first type; a text
+    ' position changed alone is a change.
+    <Fact>
+    Public Sub BarcodeDialogTakesAnyTypeAndATextPositionChange()
+        Invoke("BarcodeAdd", New RECT With {.Left_Renamed = 1440, .Top = 1440, .Right_Renamed = 4320, .Bottom = 2880})
+        Dim n As Integer = objectindex(currentindex).objno
+        obj(n).s = "ABC" & Chr(0)
+        obj(n).barcodeType = 9
+        Dim f As New frmBarcodeProperty
+        f.Show()
+        Assert.Equal(0, f.comboBarcodeType.SelectedIndex)
+        f.Close()
+        obj(n).barcodeType = 0
+        bChange = False
+        f = New frmBarcodeProperty
+        f.Show()
+        f.comboTextPos.SelectedIndex = (f.comboTextPos.SelectedIndex + 1) Mod 3
+        f.cmdOk.PerformClick()
+        Assert.True(bChange)
+    End Sub
+
+    ' An inserted image is sized by the printer's resolution along each side.
+    <Fact>
+    Public Sub InsertedImageTakesThePrintersResolutionOnEachSide()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".bmp")
+        Using b As New Drawing.Bitmap(30, 20)
+            b.Save(file, Drawing.Imaging.ImageFormat.Bmp)
+        End Using
+        PrinterDpiY = 300
+        Invoke("ImageAdd", file)
+        Dim r As RECT = obj(objectindex(currentindex).objno).r
+        Assert.Equal({PixelToTwips(30, PrinterDpiX * 10), PixelToTwips(20, 3000)}, {r.Right_Renamed, r.Bottom})
+        PrinterDpiY = PrinterDpiX
+        IO.File.Delete(file)
     End Sub
 
     <Fact>

@@ -71,6 +71,28 @@ Public Class MainWindowTests
         Assert.InRange(logOrgY, TwipsToPixel(8 - value - 72, DpiY) - 1, TwipsToPixel(8 - value - 72, DpiY) + 1)
     End Sub
 
+    ' A zoomed page that the window, made larger, holds whole is centred in it.
+    <Fact>
+    Public Sub ZoomedPageThatFitsAfterAResizeIsCentred()
+        formheader.paperWidth = 0
+        MessageBoxAnswer.Answer(VbD5500fml.My.Resources.ResourceManager.GetString("str2050"), Sub() main.mnuFileNew.PerformClick(), "frmPageset2")
+        main.ClientSize = New Drawing.Size(400, 300)
+        orgx = 0 : orgy = 0
+        main.mnuViewExpandDisp_Click(Nothing, EventArgs.Empty)
+        main.ClientSize = New Drawing.Size(1200, 1000)
+        Assert.InRange(logOrgX + MMToPixel(formheader.paperWidth, DpiX) / 2, main.Picture1.ClientSize.Width / 2 - 2, main.Picture1.ClientSize.Width / 2 + 2)
+        Assert.InRange(logOrgY + MMToPixel(formheader.paperHeight, DpiY) / 2, main.Picture1.ClientSize.Height / 2 - 2, main.Picture1.ClientSize.Height / 2 + 2)
+    End Sub
+
+    ' The progress window shows its bar whole.
+    <Fact>
+    Public Sub ProgressWindowShowsItsBar()
+        Dim progress As New frmProgressBar
+        progress.Show()
+        Assert.InRange(progress.ProgressBar1.Bottom, 1, progress.ClientSize.Height)
+        progress.Close()
+    End Sub
+
     ' Without the help file beside the program, Help > Contents and Index say so; with it, the
     ' help path is set for them.
     <Fact>
@@ -107,6 +129,12 @@ Public Class MainWindowTests
         Assert.Equal("/tmp/a.LIF", main.mnuFileMRU(0).Text)
         Assert.Equal("/tmp/b.LIF", main.mnuFileMRU(1).Text)
         Assert.False(main.mnuFileMRU(2).Available)
+        ' A recent file picked over a modified layout whose save prompt is cancelled is not kept
+        ' for the next Open.
+        bFormModify = True
+        MessageBoxAnswer.Answer("Cancel", Sub() main.mnuFileMRU(1).PerformClick())
+        Assert.Equal(-1S, MRUFlag)
+        bFormModify = False
         main.Close()
         Dim restarted As New frmMain
         restarted.Show()

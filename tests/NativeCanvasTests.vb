@@ -66,6 +66,25 @@ Public Class NativeCanvasTests
         Assert.Equal(0S, Click(21000, 9000))
     End Sub
 
+    ' Dragging a handle of the selected frame starts from the pressed point and shows the new
+    ' size while it moves, the size that the release gives the frame.
+    <Fact>
+    Public Sub HandleDragShowsTheNewSizeAndGivesIt()
+        Draw(MODE_RECT, 15000, 3000, 27000, 15000)
+        obj(0).brushStyle = 1
+        Click(21000, 9000)
+        Dim handle As RECT = objectindex(0).mark(4)
+        Dim press As New MouseEventArgs(MouseButtons.Left, 1, (handle.Left_Renamed + handle.Right_Renamed) \ 300, (handle.Top + handle.Bottom) \ 300, 0)
+        Dim drag As New MouseEventArgs(MouseButtons.Left, 1, press.X + 20, press.Y + 10, 0)
+        GetType(frmMain).GetMethod("Picture1_MouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, New Object() {main.Picture1, press})
+        Assert.Equal(orgx, prevx)
+        GetType(frmMain).GetMethod("Picture1_MouseMove", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, New Object() {main.Picture1, drag})
+        Dim shown As String = main.sbStatusBar.Panels(3).Text
+        GetType(frmMain).GetMethod("Picture1_MouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, New Object() {main.Picture1, drag})
+        Assert.NotEqual(15000 - 3000, obj(0).r.Bottom - obj(0).r.Top)
+        Assert.Equal(main.sbStatusBar.Panels(3).Text, shown)
+    End Sub
+
     <Fact>
     Public Sub SettingsWrittenAreReadBackAndMissingOnesDefault()
         GetApplInfo()

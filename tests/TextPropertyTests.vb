@@ -97,6 +97,15 @@ Public Class TextPropertyTests
         Assert.Equal(before.hfont, obj(n).hfont)
     End Sub
 
+    ' Font cards 1 to 5 (device fonts 8 to 12) take their name and display face from the INI; a
+    ' card that is not set is "NULL".
+    <Fact>
+    Public Sub FontCardsAreReadFromTheIni()
+        IO.File.WriteAllText(ini, "[FONT CARD 1]" & vbLf & "NAME=Card A" & vbLf & "DISPLAY FONT=Sans" & vbLf)
+        FontCardInfoSet()
+        Assert.Equal({"Card A", "Sans", "NULL"}, {New String(fCard(0).font), New String(fCard(0).displayfont), New String(fCard(1).font)})
+    End Sub
+
     ' The name of a variable field must be a number, fit in 20 bytes and be unused; a refused
     ' name leaves the dialog open and the object unchanged.
     <Fact>

@@ -186,15 +186,9 @@ Partial Friend Class frmMain
             End If
             ' A layout without a file name yet goes through Save As.
             If Len(CurrentFormFile) <> 0 Then
-                ' A .FMT layout is saved as .LIF from now on. CurrentFormFile is changed so the
-                ' title and later saves use the new name.
-                If CurrentFormFile.ToUpper.EndsWith(".FMT") Then
-                    CurrentFormFile = Path.ChangeExtension(CurrentFormFile, ".LIF")
-
-                    Dim fileobject As New DirectoryInfo(CurrentFormFile)
-                    FileNameOnly = fileobject.Name
-                    Me.Text = appTitle & " - " & FileNameOnly
-                End If
+                ' A .FMT layout is saved as .LIF from now on. Once the .LIF is written, SaveFormFile
+                ' makes it CurrentFormFile, so the title and later saves use the new name.
+                Dim fmtFile As Boolean = CurrentFormFile.ToUpper.EndsWith(".FMT")
                 'waitcursor
                 Dim holdcursor As System.Windows.Forms.Cursor = fMainForm.Cursor
                 fMainForm.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -202,8 +196,13 @@ Partial Friend Class frmMain
                 frmProgressBar.Cursor = System.Windows.Forms.Cursors.WaitCursor
                 System.Windows.Forms.Application.DoEvents()
                 ' The form file, the .ofe file and the .IDF data file all share the layout's base
-                ' name and are written in this order.
-                SaveFormFile(CurrentFormFile)
+                ' name and are written in this order; the last two only when the first was.
+                If SaveFormFile(If(fmtFile, Path.ChangeExtension(CurrentFormFile, ".LIF"), CurrentFormFile)) = True Then
+                If fmtFile Then
+                    Dim fileobject As New DirectoryInfo(CurrentFormFile)
+                    FileNameOnly = fileobject.Name
+                    Me.Text = appTitle & " - " & FileNameOnly
+                End If
 
                 sIdfFName = Path.ChangeExtension(CurrentFormFile, ".IDF")
                 '.ofe file save
@@ -211,6 +210,7 @@ Partial Friend Class frmMain
                 '.OFEファイルここから
                 makeOlf(1, 0, 0, 1, sOfeFName)
                 SaveDataFile(sIdfFName)
+                End If
                 frmProgressBar.Close()
                 'watiやめる
                 fMainForm.Cursor = holdcursor

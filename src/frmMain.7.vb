@@ -247,24 +247,24 @@ Partial Friend Class frmMain
 
         If Len(CurrentFormFile) <> 0 Then
             ' A .FMT layout is saved as a .LIF of the same name, so "a.FMT" becomes "a.LIF". The
-            ' .FMT file is not overwritten, and the title follows the new name.
-            If CurrentFormFile.ToUpper.EndsWith(".FMT") Then
-                CurrentFormFile = System.IO.Path.ChangeExtension(CurrentFormFile, ".LIF")
-                Me.Text = appTitle & " - " & (New System.IO.DirectoryInfo(CurrentFormFile)).Name
-            End If
+            ' .FMT file is not overwritten, and once the .LIF is written (SaveFormFile makes it the
+            ' current file) the title follows the new name.
+            Dim fmtFile As Boolean = CurrentFormFile.ToUpper.EndsWith(".FMT")
             Dim saveCursor As System.Windows.Forms.Cursor
             saveCursor = fMainForm.Cursor
             fMainForm.Cursor = System.Windows.Forms.Cursors.WaitCursor
             VB6.ShowForm(frmProgressBar, , Me)
             frmProgressBar.Cursor = Cursors.WaitCursor
             System.Windows.Forms.Application.DoEvents()
-            SaveFormFile(CurrentFormFile)
             ' Companion files share the base name, so "a.LIF" gets "a.IDF" and "a.ofe". They are
-            ' written after the layout file, in this order.
-            Dim IDFFile As String = System.IO.Path.ChangeExtension(CurrentFormFile, ".IDF")
-            Dim olfFile As String = System.IO.Path.ChangeExtension(CurrentFormFile, ".ofe")
-            makeOlf(1, 0, 0, 1, olfFile)
-            SaveDataFile(IDFFile)
+            ' written after the layout file, in this order, and only when it was written.
+            If SaveFormFile(If(fmtFile, System.IO.Path.ChangeExtension(CurrentFormFile, ".LIF"), CurrentFormFile)) = True Then
+                If fmtFile Then Me.Text = appTitle & " - " & (New System.IO.DirectoryInfo(CurrentFormFile)).Name
+                Dim IDFFile As String = System.IO.Path.ChangeExtension(CurrentFormFile, ".IDF")
+                Dim olfFile As String = System.IO.Path.ChangeExtension(CurrentFormFile, ".ofe")
+                makeOlf(1, 0, 0, 1, olfFile)
+                SaveDataFile(IDFFile)
+            End If
             frmProgressBar.Close()
             fMainForm.Cursor = saveCursor
         Else

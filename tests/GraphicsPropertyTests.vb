@@ -38,6 +38,18 @@ Public Class GraphicsPropertyTests
         Return GetType(frmMain).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, args)
     End Function
 
+    ' A rectangle, locked, and an ellipse, selected together.
+    Private Sub SelectLockedRectangleAndEllipse()
+        Draw(MODE_RECT)
+        Draw(MODE_CIRCLE)
+        objectindex(0).lock_Renamed = 1
+        objectindex(0).GrpNo = 1
+        objectindex(1).GrpNo = 1
+        currentindex = -1
+        nSelectObject = 2
+        selobjtype = SelGroup3
+    End Sub
+
     ' Clicks swatch n in the colour table that the button opens, then its OK.
     Private Sub PickColour(ByVal button As Button, ByVal n As Short)
         Dim timer As New Timer With {.Interval = 50}
@@ -119,14 +131,7 @@ Public Class GraphicsPropertyTests
     ' Undo brings it back.
     <Fact>
     Public Sub DeleteKeepsTheLockedShapeOfASelection()
-        Draw(MODE_RECT)
-        Draw(MODE_CIRCLE)
-        objectindex(0).lock_Renamed = 1
-        objectindex(0).GrpNo = 1
-        objectindex(1).GrpNo = 1
-        currentindex = -1
-        nSelectObject = 2
-        selobjtype = SelGroup3
+        SelectLockedRectangleAndEllipse()
         main.mnuObjectDelete_Click(main.mnuObjectDelete, EventArgs.Empty)
         Assert.Equal(1, formheader.nObject)
         Assert.Equal({30, 1}, {objectindex(0).objtype, objectindex(0).lock_Renamed})
@@ -137,14 +142,7 @@ Public Class GraphicsPropertyTests
     ' Undo of Send Backward on a selection holding a locked shape gives back the group.
     <Fact>
     Public Sub UndoOfSendBackwardOnASelectionWithALockedShape()
-        Draw(MODE_RECT)
-        Draw(MODE_CIRCLE)
-        objectindex(0).lock_Renamed = 1
-        objectindex(0).GrpNo = 1
-        objectindex(1).GrpNo = 1
-        currentindex = -1
-        nSelectObject = 2
-        selobjtype = SelGroup3
+        SelectLockedRectangleAndEllipse()
         Invoke("tsbEditBackside_Click", Nothing, EventArgs.Empty)
         main.mnuEditUndo_Click(main.mnuEditUndo, EventArgs.Empty)
         Assert.Equal({30, 70}, {objectindex(0).objtype, objectindex(1).objtype})

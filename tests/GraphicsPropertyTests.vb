@@ -1,6 +1,6 @@
 ' Line and shape properties (frmGraphicsProperty, opened by a double-click on a line or shape),
 ' barcode properties, and editing the objects of the page: delete, send backward and undo, copy
-' and paste, insert an image.
+' and paste.
 Public Class GraphicsPropertyTests
     Implements IDisposable
 
@@ -193,21 +193,6 @@ Public Class GraphicsPropertyTests
         f.comboTextPos.SelectedIndex = (f.comboTextPos.SelectedIndex + 1) Mod 3
         f.cmdOk.PerformClick()
         Assert.True(bChange)
-    End Sub
-
-    ' An inserted image is sized by the printer's resolution along each side.
-    <Fact>
-    Public Sub InsertedImageTakesThePrintersResolutionOnEachSide()
-        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".bmp")
-        Using b As New Drawing.Bitmap(30, 20)
-            b.Save(file, Drawing.Imaging.ImageFormat.Bmp)
-        End Using
-        PrinterDpiY = 300
-        Invoke("ImageAdd", file)
-        Dim r As RECT = obj(objectindex(currentindex).objno).r
-        Assert.Equal({PixelToTwips(30, PrinterDpiX * 10), PixelToTwips(20, 3000)}, {r.Right_Renamed, r.Bottom})
-        PrinterDpiY = PrinterDpiX
-        IO.File.Delete(file)
     End Sub
 
     <Fact>

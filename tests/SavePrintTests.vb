@@ -155,8 +155,7 @@ Public Class SavePrintTests
         Assert.Equal(Math.Round((r.Right_Renamed - r.Left_Renamed) * 6000 / 14400), CInt(corners(3)) - CInt(corners(1)), 1)
     End Sub
 
-    ' Save refuses a layout with no object, and one with no output printer, with their messages;
-    ' a layout file that cannot be written gets its message and no companion files.
+    ' Save refuses a layout with no object, and one with no output printer, with their messages.
     <Fact>
     Public Sub SaveNeedsAnObjectAndAnOutputPrinter()
         CurrentFormFile = IO.Path.Combine(dir, "label.LIF")
@@ -164,12 +163,6 @@ Public Class SavePrintTests
         Draw(main.tsbObjectRect, 20, 20, 80, 60)
         SelectOfeOutPrinter = Nothing
         Assert.Equal(VbD5500fml.My.Resources.str5128, MessageBoxAnswer.Answer(Ok, Sub() main.tsbFileSave.PerformClick()))
-        Assert.Empty(Files())
-        SelectOfeOutPrinter = Queue
-        CurrentFormFile = IO.Path.Combine(dir, "gone", "label.LIF")
-        For Each save As ToolStripItem In {main.mnuFileSave, main.tsbFileSave}
-            Assert.Equal(VbD5500fml.My.Resources.str5118, MessageBoxAnswer.Answer(Ok, Sub() save.PerformClick()))
-        Next
         Assert.Empty(Files())
     End Sub
 

@@ -179,8 +179,8 @@ Module modPrint
         If CurrentFormFile = "" Then
             imgfilename = "TempImageFile.fim"
         Else
-            ' Matching is case-insensitive. "Label.FMT" becomes "Label.fim".
-            idx = InStr(1, CurrentFormFile, ".fmt", CompareMethod.Text)
+            ' The extension is replaced: "Label.FMT" becomes "Label.fim", "Label.LIF" too.
+            idx = InStrRev(CurrentFormFile, ".")
             imgfilename = Left(CurrentFormFile, idx - 1)
             imgfilename = imgfilename & ".fim"
         End If

@@ -101,9 +101,8 @@ Module modPrint2
 			fnum = "TempImageFile.fim"
 		Else
 			Dim pos As Integer
-			' CurrentFormFile is expected to contain ".fmt", matched without regard to case. The
-			' image file name is everything before it plus ".fim".
-			pos = InStr(1, CurrentFormFile, ".fmt", 1)
+			' The image file name is everything before the extension (".fmt" or ".LIF") plus ".fim".
+			pos = InStrRev(CurrentFormFile, ".")
 			fnum = Left(CurrentFormFile, pos - 1)
 			fnum = fnum & ".fim"
 		End If

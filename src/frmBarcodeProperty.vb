@@ -1021,9 +1021,9 @@ Friend Class frmBarcodeProperty
         End If
 
 
-        ' The list offers types 0 to 3 and 5 (positions 0 to 4); a type it does not offer is shown
-        ' as the first, as Case Else does.
-        Select Case If(comboBarcodeType.Items.Count > 5 Or obj(barcodePageIdx).barcodeType < 6, obj(barcodePageIdx).barcodeType, 255)
+        ' The list above offers types 0 to 3 and 5 (positions 0 to 4); a type above 5 is not offered
+        ' and is shown as the first, as Case Else does.
+        Select Case If(obj(barcodePageIdx).barcodeType <= 5, obj(barcodePageIdx).barcodeType, 255)
             Case 0, 1, 2, 3
                 comboBarcodeType.SelectedIndex = obj(barcodePageIdx).barcodeType
             Case 5, 6

@@ -30,7 +30,7 @@ Public Class GraphicsPropertyTests
     ' The shape a drag with that tool draws (GraphicsAdd); it becomes the current object.
     Private Function Draw(ByVal objtype As Byte) As OBJECTDATA
         Dim r As New RECT With {.Left_Renamed = 1440, .Top = 1440, .Right_Renamed = 4320, .Bottom = 2880}
-        GetType(frmMain).GetMethod("GraphicsAdd", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, New Object() {r, objtype})
+        Invoke("GraphicsAdd", r, objtype)
         Return obj(objectindex(currentindex).objno)
     End Function
 

@@ -44,13 +44,13 @@ Friend Class frmGraphicsProperty
 		' Every check comes before any write, so a refused value leaves the object, its field
 		' type and the undo history as they were. A line needs a width; a rectangle or ellipse
 		' of width 0 gets a PS_NULL pen and no outline.
-		If objtype = MODE_LINE1 Or objtype = MODE_LINE2 Then
+		If objtype = LINEOBJECT1 Or objtype = LINEOBJECT2 Then
 			If CheckData(textPenWidth, 1, 99) = False Then Exit Sub
 		Else
 			If CheckData(textPenWidth, 0, 99) = False Then Exit Sub
 		End If
 		' A corner size of 0 draws square corners.
-		If objtype = MODE_RECT And checkRoundRect.Checked Then
+		If objtype = RECTOBJECT And checkRoundRect.Checked Then
 			If CheckData2(textCornerSize, 0, 999) = False Then Exit Sub
 		End If
 		' FieldInfoGet sets bChange for the field alone, so it comes before the changes below.
@@ -88,7 +88,7 @@ Friend Class frmGraphicsProperty
 			bChange = True
 		End If
 
-		If objtype = MODE_RECT Or objtype = MODE_CIRCLE Then
+		If objtype = RECTOBJECT Or objtype = CIRCLEOBJECT Then
 			If obj(i).brushStyle <> comboBrushStyle.SelectedIndex Then
 				obj(i).brushStyle = comboBrushStyle.SelectedIndex
 				tempObj.brushStyle = obj(i).brushStyle
@@ -115,7 +115,7 @@ Friend Class frmGraphicsProperty
 				bChange = True
 			End If
 			' Rounded corners: roundRectMode 1, the corner size in reserve(0) (GraphicsPaint).
-			If objtype = MODE_RECT Then
+			If objtype = RECTOBJECT Then
 				If (obj(i).roundRectMode = 1) <> checkRoundRect.Checked Then
 					obj(i).roundRectMode = checkRoundRect.CheckState
 					tempRoundRectMode = obj(i).roundRectMode
@@ -201,11 +201,11 @@ Friend Class frmGraphicsProperty
 		Next k
 
 		Select Case objectindex(currentindex).objtype
-			Case MODE_RECT, MODE_CIRCLE
+			Case RECTOBJECT, CIRCLEOBJECT
 				labelLineType.Enabled = False
 				comboLineType.Enabled = False
 				comboBrushStyle.SelectedIndex = obj(i).brushStyle
-				If objectindex(currentindex).objtype = MODE_RECT Then
+				If objectindex(currentindex).objtype = RECTOBJECT Then
 					checkRoundRect.Checked = (obj(i).roundRectMode = 1)
 					textCornerSize.Text = CornerSizeText(obj(i).reserve(0))
 				Else

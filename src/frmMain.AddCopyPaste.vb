@@ -29,12 +29,12 @@ Partial Friend Class frmMain
         formheader.nObject = formheader.nObject + 1
         objectindex(currentindex).fieldType = tempFieldType
         objectindex(currentindex).objno = NewIndex
-        objectindex(currentindex).objtype = 60      'text object
+        objectindex(currentindex).objtype = TEXTOBJECT      'text object
         objectindex(currentindex).lock_Renamed = 0    'unlock
 
         mnuObjectLine2.Checked = False
 
-        selobjtype = 60                          'add 96.11.07
+        selobjtype = TEXTOBJECT                          'add 96.11.07
 
         objectindex(currentindex).GrpNo = 1      '96.11.07
         nSelectObject = 1
@@ -166,7 +166,7 @@ Partial Friend Class frmMain
         Call CreateUseFont(currentindex)
         Call MarkSet(currentindex, True, Picture1)
 
-        Call ObjectPositionDisp(60, r)                   ' add 96.10.15
+        Call ObjectPositionDisp(TEXTOBJECT, r)                   ' add 96.10.15
         ' Undo is recorded only after the object is fully built and marked.
         Call UndoInfoSet(1)                                     'add 97.02.20
     End Sub
@@ -202,7 +202,7 @@ Partial Friend Class frmMain
 
         objectindex(currentindex).objno = NewIndex
         objectindex(currentindex).GrpNo = 1      '96.11.07
-        objectindex(currentindex).objtype = 40  '97.03.25
+        objectindex(currentindex).objtype = IMAGEOBJECT  '97.03.25
         objectindex(currentindex).lock_Renamed = 0    'unlock
         objectindex(currentindex).fieldType = 0  '2007.07.13
         ' The rectangle below reads bmw and bmh after CreateDDB has run, so it must stay after
@@ -219,9 +219,9 @@ Partial Friend Class frmMain
         obj(NewIndex).fieldName = ""                '96.11.06
         groupMinRect = obj(NewIndex).r
         Call MarkSet(currentindex, True, Picture1)
-        selobjtype = 40
+        selobjtype = IMAGEOBJECT
 
-        Call ObjectPositionDisp(40, obj(NewIndex).r)    ' add 96.10.15
+        Call ObjectPositionDisp(IMAGEOBJECT, obj(NewIndex).r)    ' add 96.10.15
         Call UndoInfoSet(1)                             'add 97.02.20
     End Sub
     Private Sub Picture1_Paint(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.PaintEventArgs) Handles Picture1.Paint
@@ -342,7 +342,7 @@ Partial Friend Class frmMain
         ' Images (objtype 40) are never copied; this first pass only checks that the selection
         ' holds something else. If it does not, the previous copy table is kept.
         For writeindex = 0 To formheader.nObject - 1
-            If (objectindex(writeindex).GrpNo > 0) And (objectindex(writeindex).objtype <> 40) Then
+            If (objectindex(writeindex).GrpNo > 0) And (objectindex(writeindex).objtype <> IMAGEOBJECT) Then
                 writeObjCnt = writeObjCnt + 1
             End If
         Next writeindex
@@ -363,14 +363,14 @@ Partial Friend Class frmMain
 
             writeObjCnt = 0
             For writeindex = 0 To formheader.nObject - 1
-                If (objectindex(writeindex).GrpNo > 0) And (objectindex(writeindex).objtype <> 40) Then
+                If (objectindex(writeindex).GrpNo > 0) And (objectindex(writeindex).objtype <> IMAGEOBJECT) Then
 
                     ObjindexCopyTbl.Add(objectindex(writeindex))           'ver2.2 
                     ObjCopyTbl.Add(obj(objectindex(writeindex).objno))     'ver2.2 
                     ObjCopyCnt = ObjCopyCnt + 1                            'ver2.2
                     ' Barcodes (50) and variable fields (1) are counted apart so paste can check
                     ' their own limits.
-                    If objectindex(writeindex).objtype = 50 Then ObjCopyBarcodeCnt = ObjCopyBarcodeCnt + 1
+                    If objectindex(writeindex).objtype = BARCODEOBJECT Then ObjCopyBarcodeCnt = ObjCopyBarcodeCnt + 1
                     If objectindex(writeindex).objtype = 1 Then ObjCopyVFieldCnt = ObjCopyVFieldCnt + 1 '2008.01.18
                     writeObjCnt = writeObjCnt + 1
                 End If
@@ -403,7 +403,7 @@ Partial Friend Class frmMain
         If My.Computer.Clipboard.ContainsText() Then
 
             ' Text paste is refused at 254 objects, the same limit the table paste checks.
-            If formheader.nObject >= 254 Then
+            If formheader.nObject >= MAXOBJECT Then
                 MsgBox(My.Resources.str5105, MsgBoxStyle.Exclamation, appTitle)
                 Exit Sub
             End If
@@ -427,7 +427,7 @@ Partial Friend Class frmMain
 
             If readCnt <> 0 Then     '(ver2.2)
                 rtnFlag = False
-                If readCnt + formheader.nObject <= 254 Then
+                If readCnt + formheader.nObject <= MAXOBJECT Then
                     ' If either the 254-object or the 200-variable-field limit would be passed,
                     ' nothing is pasted and no message is shown, but UndoInfoSet(2) still runs
                     ' below.
@@ -458,12 +458,12 @@ Partial Friend Class frmMain
                             ' Once the barcode counter reaches 20, rtnFlag stays True and every
                             ' later barcode in the copy table is skipped, while other object types
                             ' are still pasted; the message is shown after the loop.
-                            If objindex1.objtype = 50 And Not rtnFlag Then                                  '2008.01.18
+                            If objindex1.objtype = BARCODEOBJECT And Not rtnFlag Then                                  '2008.01.18
                                 If readBarcodeCnt >= 20 Then rtnFlag = True                                 '2008.01.18
                                 If Not rtnFlag Then readBarcodeCnt = readBarcodeCnt + 1                     '2008.02.08
                             End If                                                                          '2008.01.18
 
-                            If objindex1.objtype <> 50 Or (objindex1.objtype = 50 And Not rtnFlag) Then      '2008.01.18
+                            If objindex1.objtype <> BARCODEOBJECT Or (objindex1.objtype = BARCODEOBJECT And Not rtnFlag) Then      '2008.01.18
                                 ' Slots are indexed by writeCnt, not readindex, so skipped
                                 ' barcodes leave no gaps and the pasted objects fill nObject
                                 ' onward in order.
@@ -492,7 +492,7 @@ Partial Friend Class frmMain
                                 If (groupMinRect.Right_Renamed < fromRect.Right_Renamed) Then groupMinRect.Right_Renamed = fromRect.Right_Renamed
                                 If (groupMinRect.Bottom < fromRect.Bottom) Then groupMinRect.Bottom = fromRect.Bottom
                                 ' Only types 10 and 20 feed maxPenWidth.
-                                If objectindex(formheader.nObject + writeCnt).objtype = 10 Or objectindex(formheader.nObject + writeCnt).objtype = 20 Then
+                                If objectindex(formheader.nObject + writeCnt).objtype = LINEOBJECT1 Or objectindex(formheader.nObject + writeCnt).objtype = LINEOBJECT2 Then
                                     If obj(formheader.nObject + writeCnt).penWidth > maxPenWidth Then maxPenWidth = obj(formheader.nObject + writeCnt).penWidth
                                 End If
 
@@ -510,7 +510,7 @@ Partial Friend Class frmMain
                             selobjtype = objectindex(currentindex).objtype
                         ElseIf writeCnt > 1 Then        ' 1997.4.10
                             currentindex = -1
-                            selobjtype = 100
+                            selobjtype = SelGroup3
                         End If
 
                         ' nObject is raised only after the loop, because every slot in the loop is

@@ -37,7 +37,7 @@ Partial Friend Class frmMain
 							currentindex = 0
 							' Types 10 and 20 are repainted with their pen width in pixels. All
 							' other types use a fixed margin of 10.
-							If (objectindex(currentindex).objtype <> 10) And (objectindex(currentindex).objtype <> 20) Then
+							If (objectindex(currentindex).objtype <> LINEOBJECT1) And (objectindex(currentindex).objtype <> LINEOBJECT2) Then
 								LogInvalidateRect(obj(objectindex(currentindex).objno).r, 10, 0, Picture1)
 							Else
 								LogInvalidateRect(obj(objectindex(currentindex).objno).r, TwipsToPixel(obj(objectindex(currentindex).objno).penWidth, modDef.DpiX), 1, Picture1)
@@ -86,7 +86,7 @@ Partial Friend Class frmMain
 						objectindex(formheader.nObject - 1) = objindex
 						If nSelectObject = 1 Then
 							currentindex = CShort(formheader.nObject - 1)
-							If (objectindex(currentindex).objtype <> 10) And (objectindex(currentindex).objtype <> 20) Then
+							If (objectindex(currentindex).objtype <> LINEOBJECT1) And (objectindex(currentindex).objtype <> LINEOBJECT2) Then
 								LogInvalidateRect(obj(objectindex(currentindex).objno).r, 10, 0, Picture1)
 							Else
 								LogInvalidateRect(obj(objectindex(currentindex).objno).r, TwipsToPixel(obj(objectindex(currentindex).objno).penWidth, modDef.DpiX), 1, Picture1)
@@ -154,7 +154,7 @@ Partial Friend Class frmMain
 						obj(objIndex2).r.Top = obj(objIndex2).r.Top + difPosition
 						obj(objIndex2).r.Bottom = r2.Bottom
 				End Select
-				If (objectindex(i2).objtype <> 10) And (objectindex(i2).objtype <> 20) Then
+				If (objectindex(i2).objtype <> LINEOBJECT1) And (objectindex(i2).objtype <> LINEOBJECT2) Then
 					LogInvalidateRect(obj(objIndex2).r, 10, 0, Picture1)
 				Else
 					LogInvalidateRect(obj(objIndex2).r, TwipsToPixel(obj(objIndex2).penWidth, modDef.DpiX), 1, Picture1)
@@ -180,7 +180,7 @@ Partial Friend Class frmMain
 		bFormModify = True
 		' Repaints the area the group occupied before the move.
 		LogInvalidateRect(r2, 10, 0, Picture1)
-		ObjectPositionDisp((100), groupMinRect)
+		ObjectPositionDisp(GROUPOBJECT, groupMinRect)
 	End Sub
 	
 	Public Sub mnuEditLeft_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuEditLeft.Click
@@ -292,7 +292,7 @@ Partial Friend Class frmMain
 				objectPennWidthSave = obj(objectindex(undoIndexNumber(i)).objno).penWidth
 				ObjectDelete(undoIndexNumber(i), (1))
 				modflag = True
-				If (wObjectTypeSave <> 10) And (wObjectTypeSave <> 20) Then
+				If (wObjectTypeSave <> LINEOBJECT1) And (wObjectTypeSave <> LINEOBJECT2) Then
 					LogInvalidateRect((objectRectSave), (10), (0), Picture1)
 				Else
 					LogInvalidateRect((objectRectSave), (TwipsToPixel(objectPennWidthSave, modDef.DpiX)), (1), Picture1)
@@ -314,11 +314,11 @@ Partial Friend Class frmMain
 			' rectangle.
 			LogInvalidateRect(undoGroupMinRect, undoMaxPenWidth, 0, Picture1)
 			currentindex = -1
-			selobjtype = 100
+			selobjtype = SelGroup3
 			groupMinRect = undoGroupMinRect
 			maxPenWidth = undoMaxPenWidth
 		Else
-			If (objectindex(currentindex).objtype <> 10) And (objectindex(currentindex).objtype <> 20) Then
+			If (objectindex(currentindex).objtype <> LINEOBJECT1) And (objectindex(currentindex).objtype <> LINEOBJECT2) Then
 				LogInvalidateRect(obj(objectindex(currentindex).objno).r, 10, 0, Picture1)
 			Else
 				LogInvalidateRect(obj(objectindex(currentindex).objno).r, TwipsToPixel(obj(objectindex(currentindex).objno).penWidth, modDef.DpiX), 1, Picture1)
@@ -344,8 +344,8 @@ Partial Friend Class frmMain
 			ObjectPositionDisp(objectindex(currentindex).objtype, obj(objectindex(currentindex).objno).r)
 		Else
 			currentindex = -1
-			selobjtype = 100
-			ObjectPositionDisp((100), undoGroupMinRect)
+			selobjtype = SelGroup3
+			ObjectPositionDisp(GROUPOBJECT, undoGroupMinRect)
 			groupMinRect = undoGroupMinRect
 			maxPenWidth = undoMaxPenWidth
 			groupLeftPosition = undoGroupLeftPosition
@@ -377,7 +377,7 @@ Partial Friend Class frmMain
 			undoObjectindex(i).objno = formheader.nObject
 			objectindex(undoIndexNumber(i)) = undoObjectindex(i)
 			formheader.nObject = formheader.nObject + 1
-			If objectindex(undoIndexNumber(i)).objtype <> 40 Then
+			If objectindex(undoIndexNumber(i)).objtype <> IMAGEOBJECT Then
 				CreateResource2(undoIndexNumber(i), (Picture2), (1), (0))
 			End If
 			MarkSet((undoIndexNumber(i)), True, Picture1)
@@ -388,8 +388,8 @@ Partial Friend Class frmMain
 			ObjectPositionDisp(objectindex(currentindex).objtype, obj(formheader.nObject - 1).r)
 		Else
 			currentindex = -1
-			selobjtype = 100
-			ObjectPositionDisp((100), undoGroupMinRect)
+			selobjtype = SelGroup3
+			ObjectPositionDisp(GROUPOBJECT, undoGroupMinRect)
 			groupMinRect = undoGroupMinRect
 			maxPenWidth = undoMaxPenWidth
 			groupLeftPosition = undoGroupLeftPosition
@@ -436,28 +436,28 @@ Partial Friend Class frmMain
 	
 	Public Sub mnuObjectBarcode_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuObjectBarcode.Click
 		Select Case mode
-			Case 1
+			Case MODE_SELECT
 				mnuObjectSelect.Checked = False
 				tsbObjectSelect.Checked = False
-			Case 10
+			Case MODE_LINE1
 				mnuObjectLine1.Checked = False
 				tsbObjectLine1.Checked = False
-			Case 20
+			Case MODE_LINE2
 				mnuObjectLine2.Checked = False
 				tsbObjectLine2.Checked = False
-			Case 30
+			Case MODE_RECT
 				mnuObjectRect.Checked = False
 				tsbObjectRect.Checked = False
-			Case 70
+			Case MODE_CIRCLE
 				mnuObjectCircle.Checked = False
 				tsbObjectCircle.Checked = False
 			' VB does not fall through, so choosing the barcode tool again unchecks nothing.
-			Case 50
-			Case 60
+			Case MODE_BARCODE
+			Case MODE_TEXT
 				mnuObjectText.Checked = False
 				tsbObjectText.Checked = False
 		End Select
-		mode = 50
+		mode = MODE_BARCODE
 		mnuObjectBarcode.Checked = True
 		tsbObjectBarcode.Checked = True
 	End Sub
@@ -485,7 +485,7 @@ Partial Friend Class frmMain
 			wObjectTypeSave = objectindex(currentindex).objtype
 			objectPennWidthSave = obj(objectindex(currentindex).objno).penWidth
 			ObjectDelete(currentindex, (0))
-			If (wObjectTypeSave <> 10) And (wObjectTypeSave <> 20) Then
+			If (wObjectTypeSave <> LINEOBJECT1) And (wObjectTypeSave <> LINEOBJECT2) Then
 				LogInvalidateRect((objectRectSave), (10), (0), Picture1)
 			Else
 				LogInvalidateRect((objectRectSave), (TwipsToPixel(objectPennWidthSave, modDef.DpiX)), (1), Picture1)
@@ -505,7 +505,7 @@ Partial Friend Class frmMain
 						wObjectTypeSave = objectindex(i).objtype
 						objectPennWidthSave = obj(objectindex(i).objno).penWidth
 						ObjectDelete(i, (0))
-						If (wObjectTypeSave <> 10) And (wObjectTypeSave <> 20) Then
+						If (wObjectTypeSave <> LINEOBJECT1) And (wObjectTypeSave <> LINEOBJECT2) Then
 							LogInvalidateRect((objectRectSave), (10), (0), Picture1)
 						Else
 							LogInvalidateRect((objectRectSave), (TwipsToPixel(objectPennWidthSave, modDef.DpiX)), (1), Picture1)

@@ -148,7 +148,7 @@ Partial Friend Class frmMain
         Me.tsbObjectLock.Checked = False
         ' The selection tool is restored in both the menu and the toolbar; the two sets of check
         ' marks must stay in step.
-        mode = 1
+        mode = MODE_SELECT
         Me.mnuObjectSelect.Checked = True
         Me.mnuObjectLine1.Checked = False
         Me.mnuObjectLine2.Checked = False

@@ -71,7 +71,7 @@ Partial Friend Class frmMain
 
             ' Every mode except MOVE snaps the pointer to the grid here. Resize handles snap again
             ' below, and whole moves go through GetMoveCount instead.
-            If mode <> 1 Then ' Not MOVE mode
+            If mode <> MODE_SELECT Then ' Not MOVE mode
                 real_point(0).X = X
                 real_point(0).Y = Y
                 real_point(0) = GetGridAdjustPoint(real_point(0))
@@ -87,7 +87,7 @@ Partial Friend Class frmMain
             End If
 
             Select Case mode
-                Case 1 ' MOVE mode
+                Case MODE_SELECT ' MOVE mode
 
                     Select Case markpos
                         Case 0 ' Move Mode
@@ -100,7 +100,7 @@ Partial Friend Class frmMain
                                 ' temprect keeps its last accepted position. Example: a Left of
                                 ' -29500 moved by -600 gives -30100 and is rejected.
                                 bwrk = False ' Check Range
-                                If selobjtype <> 100 Then
+                                If selobjtype <> SelGroup3 Then
                                     If obj(objno).r.Left_Renamed + movec.X <= -30000 Then
                                         bwrk = True
                                     End If
@@ -137,7 +137,7 @@ Partial Friend Class frmMain
                                     ' skipped; erasing then would leave a stray inverted outline.
                                     If Not bFirst Then
                                         Select Case selobjtype
-                                            Case 10, 20
+                                            Case LINEOBJECT1, LINEOBJECT2
                                                 retv = MoveToEx(hdc, temprect.Left_Renamed, temprect.Top, real_point(0))
                                                 retv = LineTo(hdc, temprect.Right_Renamed, temprect.Bottom)
                                             Case Else
@@ -158,7 +158,7 @@ Partial Friend Class frmMain
                                     ' not from the raw difference used in the range check above.
                                     movec = GetMoveCount(real_point(0), base, MoveAdjust)
 
-                                    If selobjtype <> 100 Then
+                                    If selobjtype <> SelGroup3 Then
                                         temprect.Left_Renamed = obj(objno).r.Left_Renamed + movec.X
                                         temprect.Top = obj(objno).r.Top + movec.Y
                                         temprect.Right_Renamed = obj(objno).r.Right_Renamed + movec.X
@@ -170,7 +170,7 @@ Partial Friend Class frmMain
                                         temprect.Bottom = groupMinRect.Bottom + movec.Y
                                     End If
                                     Select Case selobjtype
-                                        Case 10, 20
+                                        Case LINEOBJECT1, LINEOBJECT2
                                             retv = MoveToEx(hdc, temprect.Left_Renamed, temprect.Top, real_point(0))
                                             retv = LineTo(hdc, temprect.Right_Renamed, temprect.Bottom)
                                         Case Else
@@ -193,18 +193,18 @@ Partial Friend Class frmMain
                                 WrkPen = SelectObject(hdc, hBlackDotPen)
                                 OldROP2 = SetROP2(hdc, 6)
                                 If Not bFirst Then
-                                    If objectindex(currentindex).objtype <> 10 And objectindex(currentindex).objtype <> 20 Then
+                                    If objectindex(currentindex).objtype <> LINEOBJECT1 And objectindex(currentindex).objtype <> LINEOBJECT2 Then
                                         retv = Rectangle(hdc, BasePoint.X, BasePoint.Y, RectPoint.X, RectPoint.Y)
                                     Else
                                         retv = MoveToEx(hdc, BasePoint.X, BasePoint.Y, real_point(0))
                                         retv = LineTo(hdc, RectPoint.X, RectPoint.Y)
                                     End If
                                 End If
-                                If objectindex(currentindex).objtype <> 20 Then ' For Not LineTo
+                                If objectindex(currentindex).objtype <> LINEOBJECT2 Then ' For Not LineTo
                                     ' Type 40 with bShiftKey = 0 resizes freely. Otherwise the
                                     ' size follows the bmw:bmh ratio along the axis the handle
                                     ' moves.
-                                    If objectindex(currentindex).objtype <> 40 Or (objectindex(currentindex).objtype = 40 And bShiftKey = 0) Then ' big change size
+                                    If objectindex(currentindex).objtype <> IMAGEOBJECT Or (objectindex(currentindex).objtype = IMAGEOBJECT And bShiftKey = 0) Then ' big change size
                                         Select Case markpos
                                             ' Handles 5 and 6 move only the Y edge, 7 and 8 only
                                             ' the X edge, and the corners move both.
@@ -256,7 +256,7 @@ Partial Friend Class frmMain
                                 End If
                                 prevx = endx
                                 prevy = endy
-                                If objectindex(currentindex).objtype <> 10 And objectindex(currentindex).objtype <> 20 Then
+                                If objectindex(currentindex).objtype <> LINEOBJECT1 And objectindex(currentindex).objtype <> LINEOBJECT2 Then
                                     retv = Rectangle(hdc, BasePoint.X, BasePoint.Y, RectPoint.X, RectPoint.Y)
                                 Else
                                     retv = MoveToEx(hdc, BasePoint.X, BasePoint.Y, real_point(0))
@@ -280,17 +280,17 @@ Partial Friend Class frmMain
                             WrkPen = SelectObject(hdc, WrkPen)
                             sbStatusBar.Panels.Item(3).Text = ""
                     End Select
-                Case 10, 20, 30, 50, 60, 70
+                Case MODE_LINE1, MODE_LINE2, MODE_RECT, MODE_BARCODE, MODE_TEXT, MODE_CIRCLE
                     ' New objects are drawn with the solid pen, lines for modes 10 and 20 and
                     ' rectangles for the rest. Each move erases the previous outline and draws the
                     ' new one.
                     WrkPen = SelectObject(hdc, hBlackPen)
                     OldROP2 = SetROP2(hdc, 6)
                     Select Case mode
-                        Case 10, 20
+                        Case MODE_LINE1, MODE_LINE2
                             retv = MoveToEx(hdc, temprect.Left_Renamed, temprect.Top, real_point(0))
                             retv = LineTo(hdc, temprect.Right_Renamed, temprect.Bottom)
-                            If mode = 10 Then
+                            If mode = MODE_LINE1 Then
                                 temprect.Right_Renamed = X
                                 temprect.Bottom = Y
                             Else
@@ -306,7 +306,7 @@ Partial Friend Class frmMain
                             End If
                             retv = MoveToEx(hdc, temprect.Left_Renamed, temprect.Top, real_point(0))
                             retv = LineTo(hdc, temprect.Right_Renamed, temprect.Bottom)
-                        Case 30, 50, 60, 70
+                        Case MODE_RECT, MODE_BARCODE, MODE_TEXT, MODE_CIRCLE
                             retv = Rectangle(hdc, temprect.Left_Renamed, temprect.Top, temprect.Right_Renamed, temprect.Bottom)
                             temprect.Right_Renamed = X
                             temprect.Bottom = Y
@@ -330,7 +330,7 @@ Partial Friend Class frmMain
             If currentindex >= 0 Then  ' view select rect
                 objno = objectindex(currentindex).objno
                 temprect = SearchRectGet(obj(objno).r, 0)
-                If objectindex(currentindex).objtype <> 10 And objectindex(currentindex).objtype <> 20 And objectindex(currentindex).objtype <> 30 And objectindex(currentindex).objtype <> 70 Then
+                If objectindex(currentindex).objtype <> LINEOBJECT1 And objectindex(currentindex).objtype <> LINEOBJECT2 And objectindex(currentindex).objtype <> RECTOBJECT And objectindex(currentindex).objtype <> CIRCLEOBJECT Then
                     ' The comparisons are strict, so a pointer exactly on the border is not
                     ' inside. This body test runs before the handle loop, so a handle lying inside
                     ' the body shows SizeAll.
@@ -340,13 +340,13 @@ Partial Friend Class frmMain
                     End If
                 End If
 
-                If objectindex(currentindex).objtype = 30 Or objectindex(currentindex).objtype = 70 Then
+                If objectindex(currentindex).objtype = RECTOBJECT Or objectindex(currentindex).objtype = CIRCLEOBJECT Then
                     If SelectRect(currentindex, X, Y) = True Then
                         Picture1.Cursor = System.Windows.Forms.Cursors.SizeAll
                         Exit Sub
                     End If
 
-                ElseIf objectindex(currentindex).objtype = 10 Or objectindex(currentindex).objtype = 20 Then
+                ElseIf objectindex(currentindex).objtype = LINEOBJECT1 Or objectindex(currentindex).objtype = LINEOBJECT2 Then
                     If SelectLine(obj(objno).r, obj(objno).penWidth, X, Y) = True Then
                         Picture1.Cursor = System.Windows.Forms.Cursors.SizeAll
                         Exit Sub

@@ -77,7 +77,7 @@ Partial Friend Class frmMain
 
 			' Selection mode is not snapped here. Moves snap through GetMoveCount and resizes at
 			' the handle case below.
-			If mode <> 1 Then '2003.02.21 ADD
+			If mode <> MODE_SELECT Then '2003.02.21 ADD
 				point1.X = x
 				point1.Y = y
 				point1 = GetGridAdjustPoint(point1)
@@ -86,7 +86,7 @@ Partial Friend Class frmMain
 			End If
 
             Select Case mode
-                Case 1
+                Case MODE_SELECT
                     ' When no object is current, j stays 0 and obj(0) is the one examined.
                     If currentindex >= 0 Then j = objectindex(currentindex).objno
                     Select Case markpos
@@ -97,7 +97,7 @@ Partial Friend Class frmMain
                             ' at -30000.
                             point1.X = CInt(x - orgx)
                             point1.Y = CInt(y - orgy)
-                            If selobjtype <> 100 Then
+                            If selobjtype <> SelGroup3 Then
                                 If (obj(j).r.Left_Renamed + point1.X) <= (-30000) Then
                                     x = orgx - 30000 - obj(j).r.Left_Renamed
                                 End If
@@ -132,7 +132,7 @@ Partial Friend Class frmMain
                             ' position. It is added to every edge below.
                             point1 = GetMoveCount(point1, point2, MoveAdjust)
                             '移動した
-                            If selobjtype <> 100 Then
+                            If selobjtype <> SelGroup3 Then
                                 ' Only a rectangle that really changed is invalidated, recorded
                                 ' for undo and shifted. Keep UndoInfoSet before the coordinates
                                 ' are updated.
@@ -143,7 +143,7 @@ Partial Friend Class frmMain
                                 If obj(j).r.Left_Renamed <> tempRect1.Left_Renamed Or obj(j).r.Top <> tempRect1.Top Or obj(j).r.Right_Renamed <> tempRect1.Right_Renamed Or obj(j).r.Bottom <> tempRect1.Bottom Then
                                     'サンプル見本.fmlでサイズの（－）が利用できるようになり、Roundrectモードによる判定が出来なくなるため修正
                                     '2006.05.25 ADD
-                                    If objectindex(currentindex).objtype <> 10 And objectindex(currentindex).objtype <> 20 Then
+                                    If objectindex(currentindex).objtype <> LINEOBJECT1 And objectindex(currentindex).objtype <> LINEOBJECT2 Then
                                         ' Lines (10, 20) are invalidated with their pen width in
                                         ' pixels. Other types use a fixed margin of 10.
                                         LogInvalidateRect(obj(j).r, 10, 0, Picture1)
@@ -186,7 +186,7 @@ Partial Friend Class frmMain
                                     End If
                                 Next
                                 LogInvalidateRect(temprect, 10, 0, Picture1)
-                                ObjectPositionDisp(100, groupMinRect)
+                                ObjectPositionDisp(GROUPOBJECT, groupMinRect)
                             End If
                         ' Handles 1 to 8 resize the object. Rtemp is built from BasePoint and
                         ' RectPoint and compared with the rectangle saved in mark(0).
@@ -206,7 +206,7 @@ Partial Friend Class frmMain
 
                                 'サンプル見本.fmlでサイズの（－）が利用できるようになり、Roundrectモードによる判定が出来なくなるため修正
                                 '2006.05.25 ADD
-                                If objectindex(currentindex).objtype <> 10 And objectindex(currentindex).objtype <> 20 Then
+                                If objectindex(currentindex).objtype <> LINEOBJECT1 And objectindex(currentindex).objtype <> LINEOBJECT2 Then
                                     LogInvalidateRect(tempRect1, 10, 0, Picture1)
                                 Else
                                     'サンプル見本.fmlでサイズの（－）が利用できるようになり、Roundrectモードによる判定が出来なくなるため修正
@@ -215,7 +215,7 @@ Partial Friend Class frmMain
                                 End If
                                 ' A barcode (50) of barcodeType 8 is never resized. Only the new
                                 ' outline area is invalidated.
-                                If objectindex(currentindex).objtype <> 50 Or obj(j).barcodeType <> 8 Then '2005.03.04 ADD !もしものために
+                                If objectindex(currentindex).objtype <> BARCODEOBJECT Or obj(j).barcodeType <> 8 Then '2005.03.04 ADD !もしものために
                                     UndoInfoSet(5)
                                     obj(j).r = Rtemp
                                     bFormModify = True
@@ -241,21 +241,21 @@ Partial Friend Class frmMain
                             GroupRect = SearchRectGet(temprect, &H0S)
                             ObjectGroupCreate(0)
                     End Select
-                Case 10, 20, 30, 70 'ライン
+                Case MODE_LINE1, MODE_LINE2, MODE_RECT, MODE_CIRCLE 'ライン
                     Rtemp = SearchRectGet(temprect, mode)
                     ' Rectangles (30) and hexagons (70) need a non-empty area. Lines (10, 20) need
                     ' only one differing coordinate. Example: (100,200,500,200) is added as a line
                     ' but rejected as a rectangle.
-                    If ((IsRectEmpty(Rtemp) = 0 And mode = 30) Or (IsRectEmpty(Rtemp) = 0 And mode = 70)) Or (((Rtemp.Left_Renamed <> Rtemp.Right_Renamed) Or (Rtemp.Top <> Rtemp.Bottom)) And (mode = 10 Or mode = 20)) Then '2005.01.31 MOD
+                    If ((IsRectEmpty(Rtemp) = 0 And mode = MODE_RECT) Or (IsRectEmpty(Rtemp) = 0 And mode = MODE_CIRCLE)) Or (((Rtemp.Left_Renamed <> Rtemp.Right_Renamed) Or (Rtemp.Top <> Rtemp.Bottom)) And (mode = MODE_LINE1 Or mode = MODE_LINE2)) Then '2005.01.31 MOD
                         '長方形矩形幅０に制限  2005.01.25
                         GraphicsAdd(Rtemp, mode)
                     End If
-                Case 50 'バーコード
+                Case MODE_BARCODE 'バーコード
                     Rtemp = SearchRectGet(temprect, mode)
                     If IsRectEmpty(Rtemp) = 0 Then
                         BarcodeAdd(Rtemp)
                     End If
-                Case 60 'テキスト
+                Case MODE_TEXT 'テキスト
                     Rtemp = SearchRectGet(temprect, mode)
                     If IsRectEmpty(Rtemp) = 0 Then
                         TextAdd(Rtemp, "")
@@ -265,26 +265,26 @@ Partial Friend Class frmMain
             ' The creation tool is unchecked and mode returns to 1 whether or not an object was
             ' added.
             Select Case mode
-                Case 10 '水平線の処理
+                Case MODE_LINE1 '水平線の処理
                     mnuObjectLine1.Checked = False
                     tsbObjectLine1.Checked = False
-                Case 20 '垂直、斜線
+                Case MODE_LINE2 '垂直、斜線
                     mnuObjectLine2.Checked = False
                     tsbObjectLine2.Checked = False
-                Case 30 '四角形処理
+                Case MODE_RECT '四角形処理
                     mnuObjectRect.Checked = False
                     tsbObjectRect.Checked = False
-                Case 70 'もしも 六角形処理 '2004.12.22 ADD
+                Case MODE_CIRCLE 'もしも 六角形処理 '2004.12.22 ADD
                     mnuObjectCircle.Checked = False
                     tsbObjectCircle.Checked = False
-                Case 50
+                Case MODE_BARCODE
                     mnuObjectBarcode.Checked = False
                     tsbObjectBarcode.Checked = False
-                Case 60 'テキスト
+                Case MODE_TEXT 'テキスト
                     mnuObjectText.Checked = False
                     tsbObjectText.Checked = False
 			End Select
-			mode = 1
+			mode = MODE_SELECT
             mnuObjectSelect.Checked = True
             tsbObjectSelect.Checked = True
 
@@ -343,7 +343,7 @@ Partial Friend Class frmMain
         groupMinRect = temprect '2004.06.14 ADD
 
         'objtypeにより代入部分を変更
-        If objtype <> 30 And objtype <> 70 Then '四角形・六角形以外で幅０を初期値に
+        If objtype <> RECTOBJECT And objtype <> CIRCLEOBJECT Then '四角形・六角形以外で幅０を初期値に
             '2005.02.22
             If tempObj.penWidth = 0 Then tempObj.penWidth = PixelToTwips(1, PrinterDpiX * 10)
         End If
@@ -371,7 +371,7 @@ Partial Friend Class frmMain
 
         End If
 
-        If objtype = 30 Or objtype = 70 Then '四角形・六角形用 '2004.12.22 MOD
+        If objtype = RECTOBJECT Or objtype = CIRCLEOBJECT Then '四角形・六角形用 '2004.12.22 MOD
             obj(indx).brushStyle = tempObj.brushStyle
             obj(indx).brushColor = tempObj.brushColor
             If obj(indx).brushColor = 8 Then
@@ -451,10 +451,10 @@ Partial Friend Class frmMain
 		formheader.nObject = CShort(formheader.nObject + 1)
 		objectindex(currentindex).fieldType = tempFieldType '2016.08.26 ADD
 		objectindex(currentindex).objno = CByte(indx)
-		objectindex(currentindex).objtype = 50
+		objectindex(currentindex).objtype = BARCODEOBJECT
 		objectindex(currentindex).lock_Renamed = 0
 		mnuObjectLine2.Checked = False
-		selobjtype = 50
+		selobjtype = BARCODEOBJECT
 		objectindex(currentindex).GrpNo = 1
 		nSelectObject = 1
 		obj(indx).r = r
@@ -540,7 +540,7 @@ Partial Friend Class frmMain
         End If
         MarkSet(currentindex, True, Picture1)
         '2005.03.30
-        ObjectPositionDisp(50, r)
+        ObjectPositionDisp(BARCODEOBJECT, r)
         UndoInfoSet(1)
     End Sub
 End Class

@@ -17,7 +17,7 @@ Partial Friend Class frmMain
 
         If nSelectObject > 0 Then
             sdat = ""
-            If objtype <> 100 Then
+            If objtype <> GROUPOBJECT Then
                 If objectindex(currentindex).fieldType = 0 Then
                     sdat = My.Resources.str5313 & " "
                 Else
@@ -26,19 +26,19 @@ Partial Friend Class frmMain
             End If
 
             Select Case objtype
-                Case 10, 20
+                Case LINEOBJECT1, LINEOBJECT2
                     sdat = sdat & My.Resources.str5307
-                Case 30
+                Case RECTOBJECT
                     sdat = sdat & My.Resources.str5308
-                Case 70
+                Case CIRCLEOBJECT
                     sdat = sdat & My.Resources.str5318
-                Case 40
+                Case IMAGEOBJECT
                     sdat = sdat & My.Resources.str5309
-                Case 50
+                Case BARCODEOBJECT
                     sdat = sdat & My.Resources.str5310
-                Case 60
+                Case TEXTOBJECT
                     sdat = sdat & My.Resources.str5311
-                Case 100 'グループ
+                Case GROUPOBJECT 'グループ
                     sdat = My.Resources.str5312
                 Case Else
             End Select
@@ -229,10 +229,10 @@ Partial Friend Class frmMain
         Dim buf, pixx, pixy, pr, cntX, cntY, i As Integer
         Dim Index2 As Short
 
-        If selobjtype <> 100 And currentindex >= 0 Then
+        If selobjtype <> SelGroup3 And currentindex >= 0 Then
             objno = objectindex(currentindex).objno
             ' Barcodes with barcodeType 8 are never resized from the keyboard.
-            If bS And objectindex(currentindex).objtype = 50 And obj(objectindex(currentindex).objno).barcodeType = 8 Then Exit Sub
+            If bS And objectindex(currentindex).objtype = BARCODEOBJECT And obj(objectindex(currentindex).objno).barcodeType = 8 Then Exit Sub
         End If
 
         If dir_Renamed = 0 Or dir_Renamed = 1 Then
@@ -241,10 +241,10 @@ Partial Friend Class frmMain
             moveAxis = 0
         End If
 
-        If bS And selobjtype = 100 Then
+        If bS And selobjtype = SelGroup3 Then
             Exit Sub
         End If
-        If bS And selobjtype = 20 Then
+        If bS And selobjtype = LINEOBJECT2 Then
             ' A vertical leader line cannot be resized left or right, and a horizontal one not up
             ' or down, since either would make it diagonal.
             If (obj(objno).r.Left_Renamed = obj(objno).r.Right_Renamed And (dir_Renamed = 2 Or dir_Renamed = 3)) Or (obj(objno).r.Top = obj(objno).r.Bottom And (dir_Renamed = 0 Or dir_Renamed = 1)) Then
@@ -263,7 +263,7 @@ Partial Friend Class frmMain
             uny = 1
         End If
 
-        If selobjtype = 100 Then
+        If selobjtype = SelGroup3 Then
             cr = groupMinRect
         Else
             cr = obj(objno).r
@@ -409,24 +409,24 @@ Partial Friend Class frmMain
         ' and high.
         If bS Then
             Select Case selobjtype
-                Case 10 '線分
+                Case LINEOBJECT1 '線分
                     If nr.Left_Renamed = nr.Right_Renamed And nr.Top = nr.Bottom Then GoTo ObjectMOvebreak
                     If nr.Top <= nr.Bottom Then 'y軸がプラス
                         If nr.Right_Renamed < nr.Left_Renamed Or nr.Bottom < nr.Top Then GoTo ObjectMOvebreak
                     Else
                         If nr.Right_Renamed < nr.Left_Renamed Or nr.Bottom > nr.Top Then GoTo ObjectMOvebreak
                     End If
-                Case 20 '指示線
+                Case LINEOBJECT2 '指示線
                     If nr.Left_Renamed <> nr.Right_Renamed And nr.Top <> nr.Bottom Then GoTo ObjectMOvebreak
                     If nr.Left_Renamed = nr.Right_Renamed And nr.Top = nr.Bottom Then GoTo ObjectMOvebreak
                 Case Else
                     If nr.Left_Renamed + 5 >= nr.Right_Renamed Or nr.Top + 5 >= nr.Bottom Then GoTo ObjectMOvebreak
             End Select
         End If
-        If selobjtype <> 100 Then		'単体
+        If selobjtype <> SelGroup3 Then		'単体
             MarkFree(-1, False)
             tmpr = obj(objno).r
-            If objectindex(currentindex).objtype <> 10 And objectindex(currentindex).objtype <> 20 Then
+            If objectindex(currentindex).objtype <> LINEOBJECT1 And objectindex(currentindex).objtype <> LINEOBJECT2 Then
                 obj(objno).r = nr
                 LogInvalidateRect(tmpr, 0, 0, Picture1)
                 LogInvalidateRect(obj(objno).r, 0, 0, Picture1)
@@ -453,7 +453,7 @@ Partial Friend Class frmMain
             Next Index2
 
             groupMinRect = nr
-            ObjectPositionDisp(100, groupMinRect)
+            ObjectPositionDisp(GROUPOBJECT, groupMinRect)
             LogInvalidateRect(nr, TwipsToPixel(maxPenWidth, DpiX), 0, Picture1)
         End If
 
@@ -666,27 +666,27 @@ ObjectMOvebreak:
         ' Clears the check on the tool that was active before. mode holds the same codes as
         ' objtype, with 70 for the circle.
         Select Case mode
-            Case 1
+            Case MODE_SELECT
                 mnuObjectSelect.Checked = False
                 tsbObjectSelect.Checked = False
-            Case 10
+            Case MODE_LINE1
                 mnuObjectLine1.Checked = False
                 tsbObjectLine1.Checked = False
-            Case 20
+            Case MODE_LINE2
                 mnuObjectLine2.Checked = False
                 tsbObjectLine2.Checked = False
-            Case 30
+            Case MODE_RECT
                 mnuObjectRect.Checked = False
                 tsbObjectRect.Checked = False
-            Case 70
-            Case 50
+            Case MODE_CIRCLE
+            Case MODE_BARCODE
                 mnuObjectBarcode.Checked = False
                 tsbObjectBarcode.Checked = False
-            Case 60
+            Case MODE_TEXT
                 mnuObjectText.Checked = False
                 tsbObjectText.Checked = False
         End Select
-        mode = 70
+        mode = MODE_CIRCLE
         mnuObjectCircle.Checked = True
         tsbObjectCircle.Checked = True
     End Sub

@@ -26,7 +26,7 @@ Partial Friend Class frmMain
         End If
 
         '画像ブロックが削除されているので、画像ブロックが１ブロック減ります。
-        If objectindex(Index).objtype = 40 Then
+        If objectindex(Index).objtype = IMAGEOBJECT Then
             nImage = nImage - 1
         End If
 
@@ -94,7 +94,7 @@ Partial Friend Class frmMain
 
         ' The 254-object cap applies here before any dialog is shown. Hitting it puts the editor
         ' back in select mode.
-        If formheader.nObject >= 254 Then
+        If formheader.nObject >= MAXOBJECT Then
             MsgBox(My.Resources.str5105, MsgBoxStyle.Exclamation, appTitle)
             mode = MODE_SELECT
             mnuObjectSelect.Checked = True
@@ -519,12 +519,12 @@ Partial Friend Class frmMain
         bLeftButtonClick = False
 
         Select Case objectindex(currentindex).objtype
-            Case MODE_LINE1, MODE_LINE2, MODE_RECT, MODE_CIRCLE
+            Case LINEOBJECT1, LINEOBJECT2, RECTOBJECT, CIRCLEOBJECT
                 f4 = New frmGraphicsProperty
                 f4.ShowDialog()
                 f4.Dispose()
 
-            Case MODE_IMAGE
+            Case IMAGEOBJECT
                 ' The old rectangle is captured before the dialog, so the area the object covered
                 ' can be invalidated after a change.
                 r = obj(objectindex(currentindex).objno).r
@@ -537,7 +537,7 @@ Partial Friend Class frmMain
                     Call LogInvalidateRect(r, 10, 0, Picture1)
                 End If
 
-            Case MODE_BARCODE
+            Case BARCODEOBJECT
                 r = obj(objectindex(currentindex).objno).r
                 f2 = New frmBarcodeProperty
                 f2.ShowDialog()
@@ -547,7 +547,7 @@ Partial Friend Class frmMain
                 If bChange = True And obj(objectindex(currentindex).objno).barcodeType = 8 Then
                     Call LogInvalidateRect(r, 10, 0, Picture1)
                 End If
-            Case MODE_TEXT
+            Case TEXTOBJECT
                 f = New frmTextProperty
                 f.ShowDialog()
                 f.Dispose()
@@ -801,7 +801,7 @@ Partial Friend Class frmMain
                 Case MODE_LINE1, MODE_LINE2, MODE_RECT, MODE_CIRCLE, MODE_BARCODE, MODE_TEXT
                     ' New objects are capped at 254, the same limit the image command checks, and
                     ' barcodes are capped at 20.
-                    If formheader.nObject >= 254 Then
+                    If formheader.nObject >= MAXOBJECT Then
                         MsgBox(My.Resources.str5105, MsgBoxStyle.Exclamation, appTitle)
                         mode = MODE_SELECT
                         mnuObjectSelect.Checked = True

@@ -59,7 +59,7 @@ Partial Friend Class frmMain
                     ' Types 30 and 70 are tested through SelectRect, and 10 and 20 against the
                     ' line with its pen width. All other types use inclusive containment in the
                     ' search rectangle.
-                    If objectindex(currentindex).objtype = 30 Or objectindex(currentindex).objtype = 70 Then
+                    If objectindex(currentindex).objtype = RECTOBJECT Or objectindex(currentindex).objtype = CIRCLEOBJECT Then
                         If SelectRect(currentindex, X, Y) = True Then
                             bTrack = True
                             ' markpos 0 means the body was hit, not a handle.
@@ -67,7 +67,7 @@ Partial Friend Class frmMain
                             temprect = obj(MarkObj).r
                             selobjtype = objectindex(currentindex).objtype
                         End If
-                    ElseIf objectindex(currentindex).objtype = 10 Or objectindex(currentindex).objtype = 20 Then
+                    ElseIf objectindex(currentindex).objtype = LINEOBJECT1 Or objectindex(currentindex).objtype = LINEOBJECT2 Then
                         If SelectLine(obj(MarkObj).r, obj(MarkObj).penWidth, X, Y) = True Then
                             bTrack = True
                             markpos = 0
@@ -88,20 +88,20 @@ Partial Friend Class frmMain
                 For i = 0 To formheader.nObject - 1
                     If objectindex(i).GrpNo = 1 Then
 
-                        If objectindex(i).objtype = 30 Or objectindex(i).objtype = 70 Then
+                        If objectindex(i).objtype = RECTOBJECT Or objectindex(i).objtype = CIRCLEOBJECT Then
                             If SelectRect(i, X, Y) = True Then
                                 bTrack = True
                                 markpos = 0
                                 temprect = groupMinRect
-                                selobjtype = 100
+                                selobjtype = SelGroup3
                                 Exit For
                             End If
-                        ElseIf objectindex(i).objtype = 10 Or objectindex(i).objtype = 20 Then
+                        ElseIf objectindex(i).objtype = LINEOBJECT1 Or objectindex(i).objtype = LINEOBJECT2 Then
                             If SelectLine(obj(objectindex(i).objno).r, obj(objectindex(i).objno).penWidth, X, Y) = True Then
                                 bTrack = True
                                 markpos = 0
                                 temprect = groupMinRect
-                                selobjtype = 100
+                                selobjtype = SelGroup3
                                 Exit For
                             End If
                         Else
@@ -109,7 +109,7 @@ Partial Friend Class frmMain
                                 bTrack = True
                                 markpos = 0
                                 temprect = groupMinRect
-                                selobjtype = 100
+                                selobjtype = SelGroup3
                                 Exit For
                             End If
                         End If
@@ -149,9 +149,9 @@ Partial Friend Class frmMain
                         ' selects them.
                         If objectindex(i).lock_Renamed = 0 Or bCtrlKey = False Then
                             temprect = SearchRectGet(obj(MarkObj).r, objectindex(i).objtype)
-                            If objectindex(i).objtype = 10 Or objectindex(i).objtype = 20 Then
+                            If objectindex(i).objtype = LINEOBJECT1 Or objectindex(i).objtype = LINEOBJECT2 Then
                                 bSearchingFlg = SelectLine(temprect, obj(MarkObj).penWidth, X, Y)
-                            ElseIf objectindex(i).objtype = 30 Or objectindex(i).objtype = 70 Then
+                            ElseIf objectindex(i).objtype = RECTOBJECT Or objectindex(i).objtype = CIRCLEOBJECT Then
                                 bSearchingFlg = SelectRect(i, X, Y)
                             Else
                                 If temprect.Left_Renamed <= X And temprect.Top <= Y And temprect.Right_Renamed >= X And temprect.Bottom >= Y Then
@@ -189,7 +189,7 @@ Partial Friend Class frmMain
                             If nSelectObject > 1 Then
                                 currentindex = -1
                                 markpos = 0
-                                selobjtype = 100
+                                selobjtype = SelGroup3
                             ElseIf nSelectObject = 1 Then
                                 markpos = 0
                                 selobjtype = objectindex(currentindex).objtype
@@ -256,7 +256,7 @@ Partial Friend Class frmMain
                         groupMinRect.Bottom = itemRect.Bottom
                     End If
 
-                    If objectindex(j).objtype = 10 Or objectindex(j).objtype = 20 Then
+                    If objectindex(j).objtype = LINEOBJECT1 Or objectindex(j).objtype = LINEOBJECT2 Then
                         If obj(objectindex(j).objno).penWidth > maxPenWidth Then
                             maxPenWidth = obj(objectindex(j).objno).penWidth
                         End If
@@ -383,7 +383,7 @@ Partial Friend Class frmMain
                     End If
                     If j = 8 Then
                         ' Lines pass their pen width converted to pixels instead of the fixed 10.
-                        If objectindex(i).objtype <> 10 And objectindex(i).objtype <> 20 Then
+                        If objectindex(i).objtype <> LINEOBJECT1 And objectindex(i).objtype <> LINEOBJECT2 Then
                             LogInvalidateRect(temprect, 10, 0, Picture1)
                         Else
                             LogInvalidateRect(temprect, TwipsToPixel(obj(objectindex(i).objno).penWidth, DpiX), 1, Picture1)
@@ -405,7 +405,7 @@ Partial Friend Class frmMain
 
     End Sub
     Private Sub VScroll1_Change(ByVal newScrollValue As Integer)
-        If dispmode = 1 Then
+        If dispmode = EXPAND_DISP Then
             ' The change since the last scroll value is converted to pixels. A larger scroll value
             ' lowers logOrgY.
             logOrgY = logOrgY + TwipsToPixel(giPreYscrPos - newScrollValue, DpiY)
@@ -418,7 +418,7 @@ Partial Friend Class frmMain
         End If
     End Sub
     Private Sub HScroll1_Change(ByVal newScrollValue As Integer)
-        If dispmode = 1 Then
+        If dispmode = EXPAND_DISP Then
             ' Same rule as the vertical bar, applied to X.
             logOrgX = logOrgX + TwipsToPixel(giPreXscrPos - newScrollValue, DpiX)
             giPreXscrPos = newScrollValue
@@ -448,7 +448,7 @@ Partial Friend Class frmMain
         For i = 0 To formheader.nObject - 1
             Select Case objectindex(i).objtype
                 ' Only these object types can be grouped; others are ignored.
-                Case 10, 20, 30, 40, 50, 60, 70
+                Case LINEOBJECT1, LINEOBJECT2, RECTOBJECT, IMAGEOBJECT, BARCODEOBJECT, TEXTOBJECT, CIRCLEOBJECT
 
                     temprect = SearchRectGet(obj(objectindex(i).objno).r, 0)
                     ' And binds tighter than Or, so mode 1 takes every object of these types
@@ -466,7 +466,7 @@ Partial Friend Class frmMain
                         index = i
 
                         ' Lines pass True to MarkSet, all other types False.
-                        If objectindex(i).objtype = 10 Or objectindex(i).objtype = 20 Then
+                        If objectindex(i).objtype = LINEOBJECT1 Or objectindex(i).objtype = LINEOBJECT2 Then
                             MarkSet(i, True, Picture1)
                         Else
                             MarkSet(i, False, Picture1)
@@ -489,7 +489,7 @@ Partial Friend Class frmMain
                             groupMinRect.Bottom = temprect.Bottom
                         End If
 
-                        If objectindex(i).objtype = 10 Or objectindex(i).objtype = 20 Then
+                        If objectindex(i).objtype = LINEOBJECT1 Or objectindex(i).objtype = LINEOBJECT2 Then
                             If obj(objectindex(i).objno).penWidth > maxPenWidth Then
                                 maxPenWidth = obj(objectindex(i).objno).penWidth
                             End If
@@ -501,7 +501,7 @@ Partial Friend Class frmMain
         currentindex = -1
 
         If nSelectObject > 1 Then
-            selobjtype = 100
+            selobjtype = SelGroup3
             If gflag = True Then
                 mnuObjectLock.Checked = True
                 tsbObjectLock.Checked = True
@@ -510,7 +510,7 @@ Partial Friend Class frmMain
                 tsbObjectLock.Checked = False
             End If
 
-            ObjectPositionDisp(100, groupMinRect)
+            ObjectPositionDisp(GROUPOBJECT, groupMinRect)
         ElseIf nSelectObject = 1 Then
             If gflag = True Then
                 mnuObjectLock.Checked = True
@@ -575,7 +575,7 @@ Partial Friend Class frmMain
         For i = 0 To formheader.nObject - 1
             If objectindex(i).GrpNo = 1 Then
                 Select Case objectindex(i).objtype
-                    Case 30, 40, 50, 60, 70
+                    Case RECTOBJECT, IMAGEOBJECT, BARCODEOBJECT, TEXTOBJECT, CIRCLEOBJECT
                         grouperect = obj(objectindex(i).objno).r
                         Select Case bdir
                             Case 0 'top
@@ -609,7 +609,7 @@ Partial Friend Class frmMain
                         End Select
 
                         nSelectObject = nSelectObject + 1
-                    Case 10, 20
+                    Case LINEOBJECT1, LINEOBJECT2
                         grouperect = obj(objectindex(i).objno).r
 
                         Select Case bdir

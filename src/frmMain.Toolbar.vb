@@ -241,27 +241,27 @@ Partial Friend Class frmMain
 		' and 60 text. Each tool handler unchecks the menu item and button of the current mode,
 		' then checks its own, so only one tool shows as active.
 		Select Case mode
-			Case 1
-			Case 10
+			Case MODE_SELECT
+			Case MODE_LINE1
 				mnuObjectLine1.Checked = False
 				tsbObjectLine1.Checked = False
-			Case 20
+			Case MODE_LINE2
 				mnuObjectLine2.Checked = False
 				tsbObjectLine2.Checked = False
-			Case 30
+			Case MODE_RECT
 				mnuObjectRect.Checked = False
 				tsbObjectRect.Checked = False
-			Case 70
+			Case MODE_CIRCLE
 				mnuObjectCircle.Checked = False
 				tsbObjectCircle.Checked = False
-			Case 50
+			Case MODE_BARCODE
 				mnuObjectBarcode.Checked = False
 				tsbObjectBarcode.Checked = False
-			Case 60
+			Case MODE_TEXT
 				mnuObjectText.Checked = False
 				tsbObjectText.Checked = False
 		End Select
-		mode = 1
+		mode = MODE_SELECT
 		
 		mnuObjectSelect.Checked = True
 		tsbObjectSelect.Checked = True
@@ -270,27 +270,27 @@ Partial Friend Class frmMain
 	
 	Private Sub tsbObjectLine1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbObjectLine1.Click
 		Select Case mode
-			Case 1
+			Case MODE_SELECT
 				mnuObjectSelect.Checked = False
 				tsbObjectSelect.Checked = False
-			Case 10
-			Case 20
+			Case MODE_LINE1
+			Case MODE_LINE2
 				mnuObjectLine2.Checked = False
 				tsbObjectLine2.Checked = False
-			Case 30
+			Case MODE_RECT
 				mnuObjectRect.Checked = False
 				tsbObjectRect.Checked = False
-			Case 70
+			Case MODE_CIRCLE
 				mnuObjectCircle.Checked = False
 				tsbObjectCircle.Checked = False
-			Case 50
+			Case MODE_BARCODE
 				mnuObjectBarcode.Checked = False
 				tsbObjectBarcode.Checked = False
-			Case 60
+			Case MODE_TEXT
 				mnuObjectText.Checked = False
 				tsbObjectText.Checked = False
 		End Select
-		mode = 10
+		mode = MODE_LINE1
 		
 		mnuObjectLine1.Checked = True
 		tsbObjectLine1.Checked = True
@@ -299,27 +299,27 @@ Partial Friend Class frmMain
 	
 	Private Sub tsbObjectLine2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbObjectLine2.Click
 		Select Case mode
-			Case 1
+			Case MODE_SELECT
 				mnuObjectSelect.Checked = False
 				tsbObjectSelect.Checked = False
-			Case 10
+			Case MODE_LINE1
 				mnuObjectLine1.Checked = False
 				tsbObjectLine1.Checked = False
-			Case 20
-			Case 30
+			Case MODE_LINE2
+			Case MODE_RECT
 				mnuObjectRect.Checked = False
 				tsbObjectRect.Checked = False
-			Case 70
+			Case MODE_CIRCLE
 				mnuObjectCircle.Checked = False
 				tsbObjectCircle.Checked = False
-			Case 50
+			Case MODE_BARCODE
 				mnuObjectBarcode.Checked = False
 				tsbObjectBarcode.Checked = False
-			Case 60
+			Case MODE_TEXT
 				mnuObjectText.Checked = False
 				tsbObjectText.Checked = False
 		End Select
-		mode = 20
+		mode = MODE_LINE2
 		
 		mnuObjectLine2.Checked = True
 		tsbObjectLine2.Checked = True
@@ -328,27 +328,27 @@ Partial Friend Class frmMain
 	
 	Private Sub tsbObjectRect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbObjectRect.Click
 		Select Case mode
-			Case 1
+			Case MODE_SELECT
 				mnuObjectSelect.Checked = False
 				tsbObjectSelect.Checked = False
-			Case 10
+			Case MODE_LINE1
 				mnuObjectLine1.Checked = False
 				tsbObjectLine1.Checked = False
-			Case 20
+			Case MODE_LINE2
 				mnuObjectLine2.Checked = False
 				tsbObjectLine2.Checked = False
-			Case 30
-			Case 70
+			Case MODE_RECT
+			Case MODE_CIRCLE
 				mnuObjectCircle.Checked = False
 				tsbObjectCircle.Checked = False
-			Case 50
+			Case MODE_BARCODE
 				mnuObjectBarcode.Checked = False
 				tsbObjectBarcode.Checked = False
-			Case 60
+			Case MODE_TEXT
 				mnuObjectText.Checked = False
 				tsbObjectText.Checked = False
 		End Select
-		mode = 30
+		mode = MODE_RECT
 		
 		mnuObjectRect.Checked = True
 		tsbObjectRect.Checked = True
@@ -357,27 +357,27 @@ Partial Friend Class frmMain
 	
 	Private Sub tsbObjectCircle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbObjectCircle.Click
 		Select Case mode
-			Case 1
+			Case MODE_SELECT
 				mnuObjectSelect.Checked = False
 				tsbObjectSelect.Checked = False
-			Case 10
+			Case MODE_LINE1
 				mnuObjectLine1.Checked = False
 				tsbObjectLine1.Checked = False
-			Case 20
+			Case MODE_LINE2
 				mnuObjectLine2.Checked = False
 				tsbObjectLine2.Checked = False
-			Case 30
+			Case MODE_RECT
 				mnuObjectRect.Checked = False
 				tsbObjectRect.Checked = False
-			Case 70
-			Case 50
+			Case MODE_CIRCLE
+			Case MODE_BARCODE
 				mnuObjectBarcode.Checked = False
 				tsbObjectBarcode.Checked = False
-			Case 60
+			Case MODE_TEXT
 				mnuObjectText.Checked = False
 				tsbObjectText.Checked = False
 		End Select
-		mode = 70
+		mode = MODE_CIRCLE
 		
 		mnuObjectCircle.Checked = True
 		tsbObjectCircle.Checked = True
@@ -389,33 +389,33 @@ Partial Friend Class frmMain
 
         ' The layout holds at most 254 objects, so at the limit the image tool falls back to
         ' select mode.
-        If formheader.nObject >= 254 Then
+        If formheader.nObject >= MAXOBJECT Then
             MsgBox(My.Resources.str5105, MsgBoxStyle.Exclamation, appTitle)
-            mode = 1
+            mode = MODE_SELECT
             mnuObjectSelect.Checked = True
             tsbObjectSelect.Checked = True
             Exit Sub
         End If
         Select Case mode
-        Case 1
+        Case MODE_SELECT
             mnuObjectSelect.Checked = False
             tsbObjectSelect.Checked = False
-        Case 10
+        Case MODE_LINE1
             mnuObjectLine1.Checked = False
             tsbObjectLine1.Checked = False
-        Case 20
+        Case MODE_LINE2
             mnuObjectLine2.Checked = False
             tsbObjectLine2.Checked = False
-        Case 30
+        Case MODE_RECT
             mnuObjectRect.Checked = False
             tsbObjectRect.Checked = False
-        Case 70
+        Case MODE_CIRCLE
             mnuObjectCircle.Checked = False
             tsbObjectCircle.Checked = False
-        Case 50
+        Case MODE_BARCODE
             mnuObjectBarcode.Checked = False
             tsbObjectBarcode.Checked = False
-        Case 60
+        Case MODE_TEXT
             mnuObjectText.Checked = False
             tsbObjectText.Checked = False
         End Select
@@ -428,7 +428,7 @@ Partial Friend Class frmMain
             dlg = dlgCommonDialogOpen.ShowDialog
             ' Cancelling the dialog returns to select mode without adding anything.
             If (dlg = System.Windows.Forms.DialogResult.Cancel) Then
-                mode = 1
+                mode = MODE_SELECT
                 mnuObjectSelect.Checked = True
                 tsbObjectSelect.Checked = True
                 Exit Sub
@@ -436,7 +436,7 @@ Partial Friend Class frmMain
             sFName = .FileName
         End With
 		Call ImageAdd(sFName)
-		mode = 1
+		mode = MODE_SELECT
 		mnuObjectSelect.Checked = True
 		tsbObjectSelect.Checked = True
 		
@@ -444,27 +444,27 @@ Partial Friend Class frmMain
 	
 	Private Sub tsbObjectBarcode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbObjectBarcode.Click
 		Select Case mode
-			Case 1
+			Case MODE_SELECT
 				mnuObjectSelect.Checked = False
 				tsbObjectSelect.Checked = False
-			Case 10
+			Case MODE_LINE1
 				mnuObjectLine1.Checked = False
 				tsbObjectLine1.Checked = False
-			Case 20
+			Case MODE_LINE2
 				mnuObjectLine2.Checked = False
 				tsbObjectLine2.Checked = False
-			Case 30
+			Case MODE_RECT
 				mnuObjectRect.Checked = False
 				tsbObjectRect.Checked = False
-			Case 70
+			Case MODE_CIRCLE
 				mnuObjectCircle.Checked = False
 				tsbObjectCircle.Checked = False
-			Case 50
-			Case 60
+			Case MODE_BARCODE
+			Case MODE_TEXT
 				mnuObjectText.Checked = False
 				tsbObjectText.Checked = False
 		End Select
-		mode = 50
+		mode = MODE_BARCODE
 		
 		mnuObjectBarcode.Checked = True
 		tsbObjectBarcode.Checked = True
@@ -473,27 +473,27 @@ Partial Friend Class frmMain
 	
 	Private Sub tsbObjectText_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbObjectText.Click
 		Select Case mode
-			Case 1
+			Case MODE_SELECT
 				mnuObjectSelect.Checked = False
 				tsbObjectSelect.Checked = False
-			Case 10
+			Case MODE_LINE1
 				mnuObjectLine1.Checked = False
 				tsbObjectLine1.Checked = False
-			Case 20
+			Case MODE_LINE2
 				mnuObjectLine2.Checked = False
 				tsbObjectLine2.Checked = False
-			Case 30
+			Case MODE_RECT
 				mnuObjectRect.Checked = False
 				tsbObjectRect.Checked = False
-			Case 70
+			Case MODE_CIRCLE
 				mnuObjectCircle.Checked = False
 				tsbObjectCircle.Checked = False
-			Case 50
+			Case MODE_BARCODE
 				mnuObjectBarcode.Checked = False
 				tsbObjectBarcode.Checked = False
-			Case 60
+			Case MODE_TEXT
 		End Select
-		mode = 60
+		mode = MODE_TEXT
 		
 		mnuObjectText.Checked = True
 		tsbObjectText.Checked = True
@@ -539,7 +539,7 @@ Partial Friend Class frmMain
 							currentindex = formheader.nObject - 1
 							' Lines (types 10 and 20) use their pen width in pixels as the redraw
 							' margin. Other objects use a fixed margin of 10.
-							If objectindex(currentindex).objtype <> 10 And objectindex(currentindex).objtype <> 20 Then
+							If objectindex(currentindex).objtype <> LINEOBJECT1 And objectindex(currentindex).objtype <> LINEOBJECT2 Then
 								LogInvalidateRect(obj(objectindex(currentindex).objno).r, 10, 0, Me.Picture1)
 							Else
 								LogInvalidateRect(obj(objectindex(currentindex).objno).r, TwipsToPixel(obj(objectindex(currentindex).objno).penWidth, DpiX), 1, Me.Picture1)
@@ -590,7 +590,7 @@ Partial Friend Class frmMain
 						objectindex(0) = objind
 						If nSelectObject = 1 Then
 							currentindex = 0
-							If objectindex(currentindex).objtype <> 10 And objectindex(currentindex).objtype <> 20 Then
+							If objectindex(currentindex).objtype <> LINEOBJECT1 And objectindex(currentindex).objtype <> LINEOBJECT2 Then
 								LogInvalidateRect(obj(objectindex(currentindex).objno).r, 10, 0, Me.Picture1)
 							Else
 								LogInvalidateRect(obj(objectindex(currentindex).objno).r, TwipsToPixel(obj(objectindex(currentindex).objno).penWidth, DpiX), 1, Me.Picture1)

@@ -102,7 +102,7 @@ Err_Sever:
 		imagecount = 0
 
 		For i = 0 To formheader.nObject - 1
-			If objectindex(i).objtype = 40 Then
+			If objectindex(i).objtype = IMAGEOBJECT Then
 				dh.hDib(imagecount) = obj(objectindex(i).objno).hDib
 				imagecount = imagecount + 1
 			End If
@@ -121,7 +121,7 @@ Err_Sever:
         imagecount = 0
 
         For i = 0 To formheader.nObject - 1
-            If objectindex(i).objtype = 40 Then
+            If objectindex(i).objtype = IMAGEOBJECT Then
                 imagecount = imagecount + 1
             End If
         Next i
@@ -286,7 +286,7 @@ Normal:
 		nVariableField = 0
         For j = 0 To formheader.nObject - 1
             Select Case objectindex(j).objtype
-                Case 50
+                Case BARCODEOBJECT
                     bci = BarcodeInfoSet(objectindex(j).objno)
                     obj(objectindex(j).objno).barcodewidth = GetBarcodeWidth(obj(objectindex(j).objno).s, bci, (0), (0))
                     obj(objectindex(j).objno).barHeight = GetBarcodeHeight(bci, obj(objectindex(j).objno).barcodeHeight, obj(objectindex(j).objno).s)
@@ -305,10 +305,10 @@ Normal:
 
                     End Select
 
-                Case 40
+                Case IMAGEOBJECT
                     obj(objectindex(j).objno).imageUpdate = 1
 
-                Case 60
+                Case TEXTOBJECT
                     ret = GetFontInfo(hDC, obj(objectindex(j).objno).windowsFontFaceName, lf)
                     If ret <> 0 Then
                         obj(objectindex(j).objno).windowsFontCharSet = lf.lfCharSet
@@ -345,12 +345,12 @@ Err_Sever:
         For i = 0 To formheader.nObject - 1
             Select Case objectindex(i).objtype
 
-                Case 10, 20
+                Case LINEOBJECT1, LINEOBJECT2
                     If obj(objectindex(i).objno).hpen > 0 Then
                         ret = DeleteObject(obj(objectindex(i).objno).hpen)
                     End If
 
-                Case 30, 70
+                Case RECTOBJECT, CIRCLEOBJECT
                     If obj(objectindex(i).objno).hpen > 0 Then
                         ret = DeleteObject(obj(objectindex(i).objno).hpen)
                     End If
@@ -359,7 +359,7 @@ Err_Sever:
                         ret = DeleteObject(obj(objectindex(i).objno).hbrush)
                     End If
 
-                Case 40
+                Case IMAGEOBJECT
                     If objectindex(i).fieldType <> 0 Or mode <> 1 Then
                         If obj(objectindex(i).objno).hDib > 0 Then
                             ret = GlobalFree(obj(objectindex(i).objno).hDib)
@@ -367,12 +367,12 @@ Err_Sever:
                         End If
                     End If
 
-                Case 50
+                Case BARCODEOBJECT
                     If obj(objectindex(i).objno).hfont > 0 Then
                         ret = DeleteObject(obj(objectindex(i).objno).hfont)
                     End If
 
-                Case 60
+                Case TEXTOBJECT
 
                     If obj(objectindex(i).objno).hfont > 0 Then
                         ret = DeleteObject(obj(objectindex(i).objno).hfont)
@@ -420,7 +420,7 @@ Err_Sever:
 		no = objectindex(i).objno
 
 		Select Case objectindex(i).objtype
-			Case 10, 20, 30, 70
+			Case LINEOBJECT1, LINEOBJECT2, RECTOBJECT, CIRCLEOBJECT
 
 				obj(no).hDib = 0
 				obj(no).hfont = 0
@@ -448,7 +448,7 @@ Err_Sever:
                 End If
 
 
-                If objectindex(i).objtype = 30 Or objectindex(i).objtype = 70 Then
+                If objectindex(i).objtype = RECTOBJECT Or objectindex(i).objtype = CIRCLEOBJECT Then
                     tempObj.brushColor = obj(no).brushColor
                     tempObj.brushStyle = obj(no).brushStyle
                     If obj(no).brushColor = 8 Then
@@ -492,7 +492,7 @@ Err_Sever:
 
                 End If
 
-            Case 50
+            Case BARCODEOBJECT
                 If bEnglish AndAlso obj(no).barcodeType = 8 Then
                     obj(no).barcodeType = 0
                 End If
@@ -504,7 +504,7 @@ Err_Sever:
                 tempObj.deviceFontSize = obj(no).deviceFontSize
                 Call CreateUseFont(i)
 
-            Case 40
+            Case IMAGEOBJECT
                 If mode2 = 0 Then
                     If dh.hDib(nImage) > 0 Then
                         obj(no).hDib = dh.hDib(nImage)
@@ -518,7 +518,7 @@ Err_Sever:
                 End If
                 nImage = nImage + 1
 
-            Case 60
+            Case TEXTOBJECT
                 obj(no).hDib = 0
                 obj(no).hpen = 0
 
@@ -809,7 +809,7 @@ Err_Sever:
 
         fontOrientation = obj(no).fontOrientation
         fontAngle = obj(no).fontEscapement
-        If objectindex(Index).objtype = 60 And obj(no).deviceFontNumber > 5 And obj(no).windowsFont = 0 Then
+        If objectindex(Index).objtype = TEXTOBJECT And obj(no).deviceFontNumber > 5 And obj(no).windowsFont = 0 Then
             If (fontAngle < 2 And (fontOrientation = 1 Or fontOrientation = 3)) Or (fontAngle > 1 And (fontOrientation = 0 Or fontOrientation = 2)) Then
                 fTate = 1
                 sTate = "@"
@@ -817,7 +817,7 @@ Err_Sever:
                 If fontOrientation > 3 Then fontOrientation = fontOrientation - 4
             End If
         End If
-        If objectindex(Index).objtype <> 50 Then
+        If objectindex(Index).objtype <> BARCODEOBJECT Then
             lf.lfOrientation = 0
             Select Case fontOrientation
                 Case 0

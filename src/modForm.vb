@@ -345,7 +345,7 @@ Module modForm
 			' Lines (objtype 10 or 20) get only two handles, centred on the stored start and end
 			' points and inflateValue wide. The other six are zeroed so the IsRectEmpty test in
 			' the drawing loop skips them.
-			If objectindex(indexpos).objtype = 10 Or objectindex(indexpos).objtype = 20 Then
+			If objectindex(indexpos).objtype = LINEOBJECT1 Or objectindex(indexpos).objtype = LINEOBJECT2 Then
 				For	i = 1 To 8
 					objectindex(indexpos).mark(i).Left_Renamed = 0
 					objectindex(indexpos).mark(i).Top = 0
@@ -417,7 +417,7 @@ Module modForm
 			' of the new and previous pen widths sets the margin, and oldPenWith is cleared only
 			' when the width stayed the same or shrank.
 			If bMode = True Then
-				If objectindex(indexpos).objtype <> 10 And objectindex(indexpos).objtype <> 20 Then
+				If objectindex(indexpos).objtype <> LINEOBJECT1 And objectindex(indexpos).objtype <> LINEOBJECT2 Then
 					Dim r As RECT = SearchRectGet(temprect, False)
 					LogInvalidateRect(r, 10, 0, pic)
 				Else
@@ -434,7 +434,7 @@ Module modForm
 			
 			oldBrush = SelectObject(hDC, hBlackBrush)
 			oldPen = SelectObject(hDC, hBlackPen)
-			If objectindex(indexpos).objtype = 10 Or objectindex(indexpos).objtype = 20 Then
+			If objectindex(indexpos).objtype = LINEOBJECT1 Or objectindex(indexpos).objtype = LINEOBJECT2 Then
 				rop = 6
 			Else
 				rop = 13
@@ -471,7 +471,7 @@ Module modForm
 		' Boxes are normalized per axis. Lines keep their endpoints paired: a line running right
 		' to left has both ends swapped together so its slope survives, e.g. (100,50)-(20,300)
 		' becomes (20,300)-(100,50). A vertical line is ordered top to bottom.
-		If objtype <> 10 And objtype <> 20 Then
+		If objtype <> LINEOBJECT1 And objtype <> LINEOBJECT2 Then
 			If ir.Left_Renamed <= ir.Right_Renamed Then
 				tempRect.Left_Renamed = ir.Left_Renamed
 				tempRect.Right_Renamed = ir.Right_Renamed

@@ -338,7 +338,7 @@ Module modPaint
 
         HPenOld = SelectObject(hDC, obj(objectindex(i).objno).hpen)
 
-        If objectindex(i).objtype = 30 Then 'rectangle
+        If objectindex(i).objtype = RECTOBJECT Then 'rectangle
             Dim bStyle As Short
             ' For brush styles other than 0 and 1 the text color is set to windowsFontBackColor.
             ' GDI paints the set bits of a monochrome pattern brush in the text color.
@@ -374,7 +374,7 @@ Module modPaint
                 crOldColor = SetTextColor(hDC, crOldColor)
             End If
 
-        ElseIf objectindex(i).objtype = 70 Then 'ellipse
+        ElseIf objectindex(i).objtype = CIRCLEOBJECT Then 'ellipse
             If obj(objectindex(i).objno).brushStyle <> 0 And obj(objectindex(i).objno).brushStyle <> 1 Then
                 crOldColor = SetTextColor(hDC, obj(objectindex(i).objno).windowsFontBackColor)
             End If
@@ -424,7 +424,7 @@ Module modPaint
             ImageNumber = ImageNumber + 1
             If ColorNumber <> 8 And ColorNumber <> 4 And ColorNumber <> 1 Then
                 For j = formheader.nObject - 1 To 0 Step -1
-                    If objectindex(j).objtype = 40 Then
+                    If objectindex(j).objtype = IMAGEOBJECT Then
                         If imagel = -1 Then
                             imagel = j
                         End If
@@ -570,7 +570,7 @@ TextPaintExit1:
             ' For device fonts above 5 with no Windows font, an odd orientation with escapement 0
             ' or 1, or an even orientation with escapement above 1, is turned one step, wrapping 3
             ' to 0, and 64 is added. Example: orientation 3 with escapement 0 becomes 64.
-            If objectindex(Index).objtype = 60 And obj(objno).deviceFontNumber > 5 And obj(objno).windowsFont = NULL Then
+            If objectindex(Index).objtype = TEXTOBJECT And obj(objno).deviceFontNumber > 5 And obj(objno).windowsFont = NULL Then
                 If (obj(objno).fontEscapement < 2 And (orientation = 1 Or orientation = 3)) Or (obj(objno).fontEscapement > 1 And (orientation = 0 Or orientation = 2)) Then
                     orientation = orientation + 1
                     If orientation > 3 Then
@@ -877,13 +877,13 @@ TextPaintExit1:
             For i = 0 To formheader.nObject - 1
                 If objectindex(i).fieldType = j Then
                     Select Case objectindex(i).objtype
-                        Case 10, 20, 30, 70
+                        Case LINEOBJECT1, LINEOBJECT2, RECTOBJECT, CIRCLEOBJECT
                             GraphicsPaint(hDC, i)
-                        Case 40
+                        Case IMAGEOBJECT
                             ImagePaint(hDC, i, nImage, bFrame)
-                        Case 50
+                        Case BARCODEOBJECT
                             BarcodePaint(hDC, i, Dpi, bFrame)
-                        Case 60
+                        Case TEXTOBJECT
                             TextPaint(hDC, i, bFrame)
                     End Select
                 End If
@@ -898,7 +898,7 @@ TextPaintExit1:
                     ' ROP2 6 is R2_NOT and 13 is R2_COPYPEN: handles on lines invert what lies
                     ' under them, other handles are solid black. SetROP2 returns the previous
                     ' mode, which is kept in Operation and restored after the handles.
-                    If objectindex(i).objtype = 10 Or objectindex(i).objtype = 20 Then
+                    If objectindex(i).objtype = LINEOBJECT1 Or objectindex(i).objtype = LINEOBJECT2 Then
                         Operation = 6
                     Else
                         Operation = 13
@@ -1453,7 +1453,7 @@ TextPaintExit1:
         bScrollClick = False
         ' This only switches from zoomed (1) to fit-to-window (0). When the view is already fitted
         ' it returns False and changes nothing.
-        If dispmode = 1 Then
+        If dispmode = EXPAND_DISP Then
             dispmode = 0
             allDisp2(pic, vscr, hscr)
             AllDisp = True
@@ -1590,7 +1590,7 @@ TextPaintExit1:
         ' This only switches from fit (0) to zoomed (1), so DpiX doubles once per zoom-in. When
         ' the view is already zoomed it returns False.
         If dispmode = 0 Then
-            dispmode = 1
+            dispmode = EXPAND_DISP
 
             ExpandDisp2(pic, vscr, hscr)
             ExpandDisp = True

@@ -155,11 +155,11 @@ Module modPrint
         ' below.
         For nObj = 0 To formheader.nObject - 1
             Select Case objectindex(nObj).objtype
-                Case 40       'フィールドオブジェクトの場合
+                Case IMAGEOBJECT       'フィールドオブジェクトの場合
                     If objectindex(nObj).fieldType = 0 Then
                         nYesData = nYesData + 1 'イメージオブジェクトの数を数える
                     End If
-                Case 60
+                Case TEXTOBJECT
                     If obj(objectindex(nObj).objno).windowsFont = 1 Then
                         nYesData = nYesData + 1
                     End If
@@ -232,7 +232,7 @@ Module modPrint
         nYesData = 0
         For nObj = 0 To formheader.nObject - 1
             objType = objectindex(nObj).objtype
-            If objType = 40 Then
+            If objType = IMAGEOBJECT Then
                 '   Pictureの時,印字するしないに関係なくあるもの
                 If objectindex(nObj).fieldType = 0 Then
                     nobj2 = objectindex(nObj).objno
@@ -328,7 +328,7 @@ Module modPrint
                     i1 = i1 + 1
                 End If
                 'TEXT オブジェクト
-            ElseIf objType = 60 Then
+            ElseIf objType = TEXTOBJECT Then
                 If obj(objectindex(nObj).objno).windowsFont = 1 Then
                     nobj2 = objectindex(nObj).objno
                     nWidth = (obj(nobj2).r.Right_Renamed - obj(nobj2).r.Left_Renamed) / 4

@@ -287,13 +287,13 @@ Module modSaveFile
             ' the data file.
             If objectindex(i).fieldType = 0 Then
                 Select Case objectindex(i).objtype
-                    Case 10, 20, 30, 70
+                    Case LINEOBJECT1, LINEOBJECT2, RECTOBJECT, CIRCLEOBJECT
                         GraphicsPaint(hDC, i)
-                    Case 40
+                    Case IMAGEOBJECT
                         ImagePaint(hDC, i, quality, bFrame)
-                    Case 50
+                    Case BARCODEOBJECT
                         BarcodePaint(hDC, i, Dpi, bFrame)
-                    Case 60
+                    Case TEXTOBJECT
                         TextPaint(hDC, i, bFrame)
                 End Select
             End If

@@ -52,7 +52,7 @@ Friend Class frmBarcodeProperty
         Dim barPageLeft As Integer
         Dim barPageTop As Integer
 		
-		FaceName = New VB6.FixedLengthString(32)
+		FaceName = New VB6.FixedLengthString(LF_FACESIZE)
 
         ptr = Me.comboFontName2.Handle
         g = System.Drawing.Graphics.FromHwnd(ptr)
@@ -815,7 +815,7 @@ Friend Class frmBarcodeProperty
         Dim barcodePageIdx As Short
 
         'set font
-        FaceName = New VB6.FixedLengthString(32)
+        FaceName = New VB6.FixedLengthString(LF_FACESIZE)
 
         ptr = Me.comboFontName2.Handle
         g = System.Drawing.Graphics.FromHwnd(ptr)

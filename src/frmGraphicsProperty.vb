@@ -81,7 +81,7 @@ Friend Class frmGraphicsProperty
 			End If
 			result = DeleteObject(obj(i).hpen)
 			If obj(i).penWidth <> 0 Then
-				obj(i).hpen = CreatePen(6, obj(i).penWidth, penColor)
+				obj(i).hpen = CreatePen(PS_INSIDEFRAME, obj(i).penWidth, penColor)
 			Else
 				obj(i).hpen = CreatePen(PS_NULL, obj(i).penWidth, penColor)
 			End If

@@ -64,7 +64,7 @@ Partial Friend Class frmMain
             retv = SetViewportExtEx(hdc, modDef.DpiX, modDef.DpiY, OldViewExt)
 
             ' Background mode 1 (TRANSPARENT) leaves the gaps of the dotted pen unpainted.
-            OldBkMode = SetBkMode(hdc, 1)
+            OldBkMode = SetBkMode(hdc, TRANSPARENT)
             ' Rectangles are drawn with hNullBrush selected. The previous object is kept in
             ' SSaveDC and put back at the end.
             SSaveDC = SelectObject(hdc, hNullBrush)
@@ -132,7 +132,7 @@ Partial Friend Class frmMain
                                     ' Raster op 6 inverts the pixels under the pen, so drawing the
                                     ' same outline a second time restores them. This is how each
                                     ' move erases the old outline before drawing the new one.
-                                    OldROP2 = SetROP2(hdc, 6)
+                                    OldROP2 = SetROP2(hdc, R2_NOT)
                                     ' Nothing has been drawn on the first move, so the erase is
                                     ' skipped; erasing then would leave a stray inverted outline.
                                     If Not bFirst Then
@@ -191,7 +191,7 @@ Partial Friend Class frmMain
                             endy = real_point(0).Y
                             If (prevx <> endx) Or (prevy <> endy) Then
                                 WrkPen = SelectObject(hdc, hBlackDotPen)
-                                OldROP2 = SetROP2(hdc, 6)
+                                OldROP2 = SetROP2(hdc, R2_NOT)
                                 If Not bFirst Then
                                     If objectindex(currentindex).objtype <> LINEOBJECT1 And objectindex(currentindex).objtype <> LINEOBJECT2 Then
                                         retv = Rectangle(hdc, BasePoint.X, BasePoint.Y, RectPoint.X, RectPoint.Y)
@@ -271,7 +271,7 @@ Partial Friend Class frmMain
                         ' must already hold the last drawn rectangle.
                         Case -1  ' View Mode on the Draw Object
                             WrkPen = SelectObject(hdc, hBlackDotPen)
-                            OldROP2 = SetROP2(hdc, 6)
+                            OldROP2 = SetROP2(hdc, R2_NOT)
                             retv = Rectangle(hdc, temprect.Left_Renamed, temprect.Top, temprect.Right_Renamed, temprect.Bottom)
                             temprect.Right_Renamed = X
                             temprect.Bottom = Y
@@ -285,7 +285,7 @@ Partial Friend Class frmMain
                     ' rectangles for the rest. Each move erases the previous outline and draws the
                     ' new one.
                     WrkPen = SelectObject(hdc, hBlackPen)
-                    OldROP2 = SetROP2(hdc, 6)
+                    OldROP2 = SetROP2(hdc, R2_NOT)
                     Select Case mode
                         Case MODE_LINE1, MODE_LINE2
                             retv = MoveToEx(hdc, temprect.Left_Renamed, temprect.Top, real_point(0))

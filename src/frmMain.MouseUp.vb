@@ -68,11 +68,11 @@ Partial Friend Class frmMain
 			' anisotropic (8) before the extents are set, because GDI ignores SetWindowExtEx and
 			' SetViewportExtEx in other modes.
 			i = SetViewportOrgEx(CInt(hDC), logOrgX, logOrgY, org)
-			l = SetMapMode(CInt(hDC), 8)
+			l = SetMapMode(CInt(hDC), MM_ANISOTROPIC)
 			' 14400 logical units span DpiX device pixels. At 96 DPI, one pixel covers 150 units.
 			i = SetWindowExtEx(CInt(hDC), 14400, 14400, wndExt)
 			i = SetViewportExtEx(CInt(hDC), DpiX, DpiY, q)
-			k = SetBkMode(CInt(hDC), 1)
+			k = SetBkMode(CInt(hDC), TRANSPARENT)
 			bTrack = False
 
 			' Selection mode is not snapped here. Moves snap through GetMoveCount and resizes at
@@ -233,7 +233,7 @@ Partial Friend Class frmMain
                             ' order of selection.
                             hOldPen = SelectObject(CInt(hDC), hBlackDotPen)
                             hOldBrush = SelectObject(CInt(hDC), hNullBrush)
-                            rop = SetROP2(CInt(hDC), 6)
+                            rop = SetROP2(CInt(hDC), R2_NOT)
                             i = Rectangle(CInt(hDC), temprect.Left_Renamed, temprect.Top, temprect.Right_Renamed, temprect.Bottom)
                             hOldBrush = SelectObject(CInt(hDC), hOldBrush)
                             rop = SetROP2(CInt(hDC), rop)
@@ -358,13 +358,13 @@ Partial Friend Class frmMain
             obj(indx).windowsFontColor = tempObj.windowsFontColor
             If obj(indx).penWidth <> 0 Then
                 ' Style 6 is PS_INSIDEFRAME, which keeps the stroke inside the bounding rectangle.
-                obj(indx).hpen = CreatePen(6, obj(indx).penWidth, obj(indx).windowsFontColor)
+                obj(indx).hpen = CreatePen(PS_INSIDEFRAME, obj(indx).penWidth, obj(indx).windowsFontColor)
             Else
                 obj(indx).hpen = CreatePen(PS_NULL, obj(indx).penWidth, obj(indx).windowsFontColor)
             End If
         Else
             If obj(indx).penWidth <> 0 Then
-                obj(indx).hpen = CreatePen(6, obj(indx).penWidth, colorTable(obj(indx).penColor))
+                obj(indx).hpen = CreatePen(PS_INSIDEFRAME, obj(indx).penWidth, colorTable(obj(indx).penColor))
             Else
                 obj(indx).hpen = CreatePen(PS_NULL, obj(indx).penWidth, colorTable(obj(indx).penColor))
             End If

@@ -520,7 +520,7 @@ ObjectMOvebreak:
             End If
             ' The region is deleted on every path, because a GDI region stays allocated until
             ' DeleteObject is called.
-            rgn = CreatePolygonRgn(sp(0), 4, 2)
+            rgn = CreatePolygonRgn(sp(0), 4, WINDING)
             If PtInRegion(rgn, selp.X, selp.Y) Then
                 DeleteObject(rgn)
                 SelectLine = True
@@ -532,7 +532,7 @@ ObjectMOvebreak:
             sp(1).X = r.Left_Renamed + (w * dX) + (w * dY) : sp(1).Y = r.Top + (w * dY) + (w * dX)
             sp(2).X = r.Right_Renamed + (w * dX) - (w * dY) : sp(2).Y = r.Bottom + (w * dY) - (w * dX)
             sp(3).X = r.Right_Renamed - (w * dX) - (w * dY) : sp(3).Y = r.Bottom - (w * dY) - (w * dX)
-            rgn = CreatePolygonRgn(sp(0), 4, 2)
+            rgn = CreatePolygonRgn(sp(0), 4, WINDING)
             If PtInRegion(rgn, selp.X, selp.Y) Then
                 DeleteObject(rgn)
                 SelectLine = True

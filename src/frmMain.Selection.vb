@@ -359,7 +359,7 @@ Partial Friend Class frmMain
         ' matches the scrolled drawing.
         Call SetViewportOrgEx(hDC, logOrgX, logOrgY, Org)
         prevMode = SetMapMode(hDC, 8)                               'MM_ANISOTROPIC
-        prevBKMode = SetBkMode(hDC, 1)                              '背景モード（TRANSPARENT）
+        prevBKMode = SetBkMode(hDC, TRANSPARENT)                              '背景モード（TRANSPARENT）
         ' 14400 logical units map onto DpiX by DpiY pixels, which is one inch. At 96 DPI one pixel
         ' is 150 units.
         Call SetWindowExtEx(hDC, 14400, 14400, GrpExt)

@@ -432,17 +432,17 @@ Err_Sever:
                     lb.lbColor = obj(no).windowsFontColor
 
                     If obj(no).penWidth <> 0 Then
-                        obj(no).hpen = CreatePen(6, obj(no).penWidth, obj(no).windowsFontColor)
+                        obj(no).hpen = CreatePen(PS_INSIDEFRAME, obj(no).penWidth, obj(no).windowsFontColor)
                     Else
-                        obj(no).hpen = CreatePen(5, obj(no).penWidth, obj(no).windowsFontColor)
+                        obj(no).hpen = CreatePen(PS_NULL, obj(no).penWidth, obj(no).windowsFontColor)
                     End If
                 Else
                     lb.lbColor = colorTable(obj(no).penColor)
 
                     If obj(no).penWidth <> 0 Then
-                        obj(no).hpen = CreatePen(6, obj(no).penWidth, colorTable(obj(no).penColor))
+                        obj(no).hpen = CreatePen(PS_INSIDEFRAME, obj(no).penWidth, colorTable(obj(no).penColor))
                     Else
-                        obj(no).hpen = CreatePen(5, obj(no).penWidth, colorTable(obj(no).penColor))
+                        obj(no).hpen = CreatePen(PS_NULL, obj(no).penWidth, colorTable(obj(no).penColor))
                     End If
 
                 End If
@@ -459,32 +459,32 @@ Err_Sever:
 
                     Select Case obj(no).brushStyle
                         Case 0
-                            lb.lbStyle = 1  'NULL FLUSH
+                            lb.lbStyle = BS_NULL  'NULL FLUSH
                             lb.lbHatch = 0
                         Case 1
-                            lb.lbStyle = 0  'SOLID
+                            lb.lbStyle = BS_SOLID  'SOLID
                             lb.lbHatch = 0
                         Case 2, 3, 4, 5, 6
-                            lb.lbStyle = 3  'DIB patten
+                            lb.lbStyle = BS_PATTERN  'DIB patten
                             lb.lbHatch = pattenBitmap(obj(no).brushStyle - 2)
                         Case 7
-                            lb.lbStyle = 2  'Hatching
-                            lb.lbHatch = 0
+                            lb.lbStyle = BS_HATCHED  'Hatching
+                            lb.lbHatch = HS_HORIZONTAL
                         Case 8
-                            lb.lbStyle = 2  'Hatching
-                            lb.lbHatch = 1
+                            lb.lbStyle = BS_HATCHED  'Hatching
+                            lb.lbHatch = HS_VERTICAL
                         Case 9
-                            lb.lbStyle = 2  'Hatching
-                            lb.lbHatch = 2
+                            lb.lbStyle = BS_HATCHED  'Hatching
+                            lb.lbHatch = HS_FDIAGONAL
                         Case 10
-                            lb.lbStyle = 2  'Hatching
-                            lb.lbHatch = 3
+                            lb.lbStyle = BS_HATCHED  'Hatching
+                            lb.lbHatch = HS_BDIAGONAL
                         Case 11
-                            lb.lbStyle = 2  'Hatching
-                            lb.lbHatch = 4
+                            lb.lbStyle = BS_HATCHED  'Hatching
+                            lb.lbHatch = HS_CROSS
                         Case 12
-                            lb.lbStyle = 2  'Hatching
-                            lb.lbHatch = 5
+                            lb.lbStyle = BS_HATCHED  'Hatching
+                            lb.lbHatch = HS_DIAGCROSS
                     End Select
                     obj(no).hbrush = CreateBrushIndirect(lb)
 
@@ -542,31 +542,31 @@ Err_Sever:
 
                     Select Case obj(no).brushStyle
                         Case 0
-                            lb.lbStyle = 1  'NULL FLUSH
+                            lb.lbStyle = BS_NULL  'NULL FLUSH
                             lb.lbHatch = 0
                         Case 1
-                            lb.lbStyle = 0  'SOLID
+                            lb.lbStyle = BS_SOLID  'SOLID
                             lb.lbHatch = 0
                         Case 7
-                            lb.lbStyle = 2  'Hatching
-                            lb.lbHatch = 0
+                            lb.lbStyle = BS_HATCHED  'Hatching
+                            lb.lbHatch = HS_HORIZONTAL
                         Case 8
-                            lb.lbStyle = 2  'Hatching
-                            lb.lbHatch = 1
+                            lb.lbStyle = BS_HATCHED  'Hatching
+                            lb.lbHatch = HS_VERTICAL
                         Case 9
-                            lb.lbStyle = 2  'Hatching
-                            lb.lbHatch = 2
+                            lb.lbStyle = BS_HATCHED  'Hatching
+                            lb.lbHatch = HS_FDIAGONAL
                         Case 10
-                            lb.lbStyle = 2  'Hatching
-                            lb.lbHatch = 3
+                            lb.lbStyle = BS_HATCHED  'Hatching
+                            lb.lbHatch = HS_BDIAGONAL
                         Case 11
-                            lb.lbStyle = 2  'Hatching
-                            lb.lbHatch = 4
+                            lb.lbStyle = BS_HATCHED  'Hatching
+                            lb.lbHatch = HS_CROSS
                         Case 12
-                            lb.lbStyle = 2  'Hatching
-                            lb.lbHatch = 5
+                            lb.lbStyle = BS_HATCHED  'Hatching
+                            lb.lbHatch = HS_DIAGCROSS
                         Case Else
-                            lb.lbStyle = 3  'DIB patten
+                            lb.lbStyle = BS_PATTERN  'DIB patten
                             lb.lbHatch = pattenBitmap(obj(no).brushStyle - 2)
                     End Select
                     obj(no).hbrush = CreateBrushIndirect(lb)
@@ -787,9 +787,9 @@ Err_Sever:
         no = objectindex(Index).objno
 
         If (obj(no).fontType And 1) Then
-            lf.lfWeight = 700
+            lf.lfWeight = FW_BOLD
         Else
-            lf.lfWeight = 400
+            lf.lfWeight = FW_NORMAL
         End If
 
         If (obj(no).fontType And 4) Then
@@ -848,9 +848,9 @@ Err_Sever:
             obj(no).deviceFontHeight = lf.lfHeight
 
             lf.lfStrikeOut = 0
-            lf.lfOutPrecision = 3
-            lf.lfClipPrecision = 2
-            lf.lfQuality = 1
+            lf.lfOutPrecision = OUT_STROKE_PRECIS
+            lf.lfClipPrecision = CLIP_STROKE_PRECIS
+            lf.lfQuality = DRAFT_QUALITY
 
         Else
 
@@ -859,9 +859,9 @@ Err_Sever:
             lf.lfStrikeOut = 0
             lf.lfCharSet = obj(no).windowsFontCharSet
             lf.lfCharSet = DEFAULT_CHARSET
-            lf.lfOutPrecision = 3
-            lf.lfClipPrecision = 2
-            lf.lfQuality = 1
+            lf.lfOutPrecision = OUT_STROKE_PRECIS
+            lf.lfClipPrecision = CLIP_STROKE_PRECIS
+            lf.lfQuality = DRAFT_QUALITY
             lf.lfPitchAndFamily = obj(no).windowsFontPitchAndFamily
 
             obj(no).windowsFontFaceName = obj(no).windowsFontFaceName.Trim
@@ -1045,13 +1045,13 @@ Err_Sever:
         Select Case fn
 
             Case 0
-                lf.lfCharSet = 0
+                lf.lfCharSet = ANSI_CHARSET
                 lf.lfPitchAndFamily = DEFAULT_PITCH
                 i = lstrcpy(lf.lfFaceName, "Courier New")
 
 
             Case 1, 2, 3, 4
-                lf.lfCharSet = 0
+                lf.lfCharSet = ANSI_CHARSET
                 lf.lfPitchAndFamily = DEFAULT_PITCH
                 i = lstrcpy(lf.lfFaceName, "Arial")
 

@@ -326,7 +326,7 @@ Module modForm
 		' A negative index draws nothing.
 		If indexpos < 0 Then
 		Else
-			inflateValue = 8
+			inflateValue = MARKSIZE
 			' The 8-pixel handle size is converted with PixelToTwips so it can be added to the
 			' object's coordinates.
 			inflateValue = PixelToTwips(inflateValue, DpiX)
@@ -407,11 +407,11 @@ Module modForm
 			' and DpiY down, offset by logOrgX and logOrgY; at DpiX 96 one pixel is 150 units.
 			' Each call returns the prior setting, which is put back after drawing.
 			bResult = SetViewportOrgEx(hDC, logOrgX, logOrgY, viewportOrg)
-			mapMode = SetMapMode(hDC, 8)
+			mapMode = SetMapMode(hDC, MM_ANISOTROPIC)
 			bResult = SetWindowExtEx(hDC, 14400, 14400, windowExt)
 			bResult = SetViewportExtEx(hDC, DpiX, DpiY, viewportExt)
 			
-			bkMode = SetBkMode(hDC, 1)
+			bkMode = SetBkMode(hDC, TRANSPARENT)
 			
 			' With bMode, the area around the object is marked for repaint. For lines, the wider
 			' of the new and previous pen widths sets the margin, and oldPenWith is cleared only
@@ -435,9 +435,9 @@ Module modForm
 			oldBrush = SelectObject(hDC, hBlackBrush)
 			oldPen = SelectObject(hDC, hBlackPen)
 			If objectindex(indexpos).objtype = LINEOBJECT1 Or objectindex(indexpos).objtype = LINEOBJECT2 Then
-				rop = 6
+				rop = R2_NOT
 			Else
-				rop = 13
+				rop = R2_COPYPEN
 			End If
 			' SetROP2 returns the previous mode, so after this line rop holds the mode to restore
 			' at the end. Mode 6 (R2_NOT) inverts pixels, so drawing a line's handles a second
@@ -527,8 +527,8 @@ Module modForm
 		' This is the same mapping as MarkSet, so LPtoDP turns the logical corners into device
 		' pixels for the invalidate calls.
 		bResult = SetViewportOrgEx(hDC, logOrgX, logOrgY, dc)
-		mapMode = SetMapMode(hDC, 8)
-		bkMode = SetBkMode(hDC, 1)
+		mapMode = SetMapMode(hDC, MM_ANISOTROPIC)
+		bkMode = SetBkMode(hDC, TRANSPARENT)
 		
 		bResult = SetWindowExtEx(hDC, 14400, 14400, windowExt)
 		bResult = SetViewportExtEx(hDC, DpiX, DpiY, viewportExt)

@@ -739,7 +739,7 @@ TextPaintExit1:
         Dim oldMode As Integer
         ' Mapping mode 8 is MM_ANISOTROPIC. In this mode the window extent must be set before the
         ' viewport extent. The 14400-to-Dpi ratio makes one logical unit 1/14400 inch.
-        oldMode = SetMapMode(hDC, 8)
+        oldMode = SetMapMode(hDC, MM_ANISOTROPIC)
         Dim oldBkMode As Integer
         ' A transparent background keeps the gaps in hatched fills and text cells from painting
         ' over what lies below.
@@ -899,9 +899,9 @@ TextPaintExit1:
                     ' under them, other handles are solid black. SetROP2 returns the previous
                     ' mode, which is kept in Operation and restored after the handles.
                     If objectindex(i).objtype = LINEOBJECT1 Or objectindex(i).objtype = LINEOBJECT2 Then
-                        Operation = 6
+                        Operation = R2_NOT
                     Else
-                        Operation = 13
+                        Operation = R2_COPYPEN
                     End If
                     hBrushOld = SelectObject(hDC, hBlackBrush)
                     list = SelectObject(hDC, hBlackPen)
@@ -955,7 +955,7 @@ TextPaintExit1:
         nImage = NULL
         bRightButtonClick = False
 
-        hMsgFont = CreateFont(200, 0, 0, 0, 400, False, False, False, SHIFTJIS_CHARSET, 3, 2, 1, 18, "ＭＳ Ｐ明朝")
+        hMsgFont = CreateFont(200, 0, 0, 0, FW_NORMAL, False, False, False, SHIFTJIS_CHARSET, OUT_STROKE_PRECIS, CLIP_STROKE_PRECIS, DRAFT_QUALITY, 18, "ＭＳ Ｐ明朝")
         hBlackPen = GetStockObject(BLACK_PEN)
         hBlackDotPen = CreatePen(PS_DOT, NULL, NULL)
         ' A width of 0 makes these pens one pixel wide whatever the mapping mode, so frames stay

@@ -81,7 +81,7 @@ Module modPrint
 		dcOrgY = logOrgY
 		
 		'///// 1999.04.12 /////
-		hBlackPen = GetStockObject(8)
+		hBlackPen = GetStockObject(NULL_PEN)
 		fi.FormOverlay = 1
 		fi.reserve(0) = 1
         hDC = PrintStart(SelectOfeOutPrinter, "TestPrint" & ".prn", fi)
@@ -108,7 +108,7 @@ Module modPrint
 		logOrgY = dcOrgY
 		
 		'///// 1999.04.12 /////
-		hBlackPen = GetStockObject(7)
+		hBlackPen = GetStockObject(BLACK_PEN)
 	End Sub
 	'-------------------------------------------------------------------------------
 	'    Function  : SaveImageData
@@ -450,7 +450,7 @@ filteOpenErr:
         If (obj(nObj).hbrush <> 0) Or (bFrame = True) Then
             newcolor = obj(nObj).windowsFontBackColor
             ' Stock object 8 is NULL_PEN, so Rectangle fills the background without an outline.
-            newPen = SelectObject(hDC, GetStockObject(8))
+            newPen = SelectObject(hDC, GetStockObject(NULL_PEN))
             oldcolor = SetTextColor(hDC, newcolor)
             ret = Rectangle(hDC, r.Left_Renamed, r.Top, r.Right_Renamed, r.Bottom)
             newPen = SelectObject(hDC, newPen)

@@ -162,7 +162,7 @@ Module modPrint2
 						
 						' Screen colour depth is bits per pixel times planes. 16- and 32-bit
 						' displays are requested as 24-bit DIBs.
-						nBitPerPixel = CShort(GetDeviceCaps(CInt(hdc), 12) * GetDeviceCaps(CInt(hdc), 14))
+						nBitPerPixel = CShort(GetDeviceCaps(CInt(hdc), BITSPIXEL) * GetDeviceCaps(CInt(hdc), PLANES))
 						If (nBitPerPixel = 16) Or (nBitPerPixel = 32) Then
 							nBitPerPixel = 24
 						End If
@@ -531,7 +531,7 @@ skip:
 		hBitDC = SelectObject(hDCMem, hBitmap)
 		' The object's bitmap is scaled from its stored size to the output pixel size by a plain
 		' source copy.
-		rtn = StretchBlt(cDC, 0, 0, lWidth, lHeight, hDCMem, 0, 0, obj(number).bmw, obj(number).bmh, &HCC0020)
+		rtn = StretchBlt(cDC, 0, 0, lWidth, lHeight, hDCMem, 0, 0, obj(number).bmw, obj(number).bmh, SRCCOPY)
 		hDIB_Img = DibFromBitmap(bmpHandle, 1)
 		hBitDC = SelectObject(hDCMem, hBitDC)
 		OldbmpHandle = SelectObject(cDC, OldbmpHandle)

@@ -170,7 +170,7 @@ Module modSaveFile
 
         ' In anisotropic mode, 14400 window units map to Dpi viewport units on both axes.
         pk = SetMapMode(hDC, 8) 'MM_ANISOTROPIC
-        pt = SetBkMode(hDC, 1)
+        pt = SetBkMode(hDC, TRANSPARENT)
         po = SetWindowExtEx(hDC, 14400, 14400, orgsize) '1440/inch
         po = SetViewportExtEx(hDC, Dpi, Dpi, sz)
 

@@ -37,20 +37,20 @@ Friend Class frmBarcodeProperty
 		Dim barSize As Integer
 		Dim windowsFontHeight As Integer
 		Dim rightCharPitch As Integer
-		Dim noSaveInfo As BARCODEINFO
+		Dim barInfo As BARCODEINFO
 		Dim lf As LOGFONT
 		Dim str As String
-		Dim delState As Integer
+		Dim ret As Integer
         Dim g As System.Drawing.Graphics
         Dim ptr As System.IntPtr
-		Dim ptrPreFont As System.IntPtr
-		Dim charFontOffset As Byte
+		Dim hDC As System.IntPtr
+		Dim dirColumn As Byte
 		Dim barcodeStartCodeSet As Short
 		Dim barcodeType As Byte
 		Dim FaceName As VB6.FixedLengthString
         Dim barcodePageIdx As Short
-        Dim barPageLeft As Integer
-        Dim barPageTop As Integer
+        Dim barRight As Integer
+        Dim barBottom As Integer
 		
 		FaceName = New VB6.FixedLengthString(LF_FACESIZE)
 
@@ -58,7 +58,7 @@ Friend Class frmBarcodeProperty
         g = System.Drawing.Graphics.FromHwnd(ptr)
         ' The device context of the font-name combo is used later by GetFontInfo to read the
         ' charset and pitch of a newly chosen face.
-        ptrPreFont = g.GetHdc()
+        hDC = g.GetHdc()
         Try
 
 		' Every check comes before any write to obj, so an Exit Sub here leaves the object and the
@@ -380,9 +380,9 @@ Friend Class frmBarcodeProperty
         ' after them. bChange is never cleared in this method, so a change flagged before this
         ' dialog also triggers recalculation.
         If modForm.bChange Then
-            noSaveInfo = BarcodeInfoSet(barcodePageIdx)
-            obj(barcodePageIdx).barcodewidth = modDef.GetBarcodeWidth(obj(barcodePageIdx).s, noSaveInfo, 0, 0)
-            obj(barcodePageIdx).barHeight = modDef.GetBarcodeHeight(noSaveInfo, obj(barcodePageIdx).barcodeHeight, obj(barcodePageIdx).s)
+            barInfo = BarcodeInfoSet(barcodePageIdx)
+            obj(barcodePageIdx).barcodewidth = modDef.GetBarcodeWidth(obj(barcodePageIdx).s, barInfo, 0, 0)
+            obj(barcodePageIdx).barHeight = modDef.GetBarcodeHeight(barInfo, obj(barcodePageIdx).barcodeHeight, obj(barcodePageIdx).s)
 		End If
 
         ' Device font changes only set wndChange. bChange is then set when the font is rebuilt
@@ -402,17 +402,17 @@ Friend Class frmBarcodeProperty
         If obj(barcodePageIdx).barcodeType = 8 Then
             ' Bit 0 of the direction is 0 for 0° and 180° and 1 for 90° and 270°. It chooses the
             ' column of the post-code area tables.
-            charFontOffset = obj(barcodePageIdx).barcodeDirection And &H1S
-            barPageLeft = obj(barcodePageIdx).r.Left_Renamed + postBarAreaX(comboPointSize.SelectedIndex, charFontOffset)
-            barPageTop = obj(barcodePageIdx).r.Top + postBarAreaY(comboPointSize.SelectedIndex, charFontOffset)
+            dirColumn = obj(barcodePageIdx).barcodeDirection And &H1S
+            barRight = obj(barcodePageIdx).r.Left_Renamed + postBarAreaX(comboPointSize.SelectedIndex, dirColumn)
+            barBottom = obj(barcodePageIdx).r.Top + postBarAreaY(comboPointSize.SelectedIndex, dirColumn)
             ' For post codes the right and bottom edges follow from left and top plus the table
             ' size, so changing the point size or direction resizes the object.
-            If obj(barcodePageIdx).r.Right_Renamed <> barPageLeft Then
-                obj(barcodePageIdx).r.Right_Renamed = barPageLeft
+            If obj(barcodePageIdx).r.Right_Renamed <> barRight Then
+                obj(barcodePageIdx).r.Right_Renamed = barRight
                 modForm.bChange = True
             End If
-            If obj(barcodePageIdx).r.Bottom <> barPageTop Then
-                obj(barcodePageIdx).r.Bottom = barPageTop
+            If obj(barcodePageIdx).r.Bottom <> barBottom Then
+                obj(barcodePageIdx).r.Bottom = barBottom
                 modForm.bChange = True
             End If
         End If
@@ -423,17 +423,17 @@ Friend Class frmBarcodeProperty
         If lstrcmp(obj(barcodePageIdx).windowsFontFaceName, str) <> 0 Then
             obj(barcodePageIdx).windowsFontFaceName = str
 			'default font file
-			delState = GetFontInfo(CInt(ptrPreFont), obj(barcodePageIdx).windowsFontFaceName, lf)
+			ret = GetFontInfo(CInt(hDC), obj(barcodePageIdx).windowsFontFaceName, lf)
             ' Charset and pitch are updated only when GetFontInfo returns nonzero. Otherwise the
             ' previous values stay beside the new face name.
-            If delState <> 0 Then
+            If ret <> 0 Then
                 obj(barcodePageIdx).windowsFontCharSet = lf.lfCharSet
                 tempObj.windowsFontCharSet = lf.lfCharSet
                 obj(barcodePageIdx).windowsFontPitchAndFamily = lf.lfPitchAndFamily
                 tempObj.windowsFontPitchAndFamily = lf.lfPitchAndFamily
             End If
 
-            delState = lstrcpy(tempObj.windowsFontFaceName, obj(barcodePageIdx).windowsFontFaceName)
+            ret = lstrcpy(tempObj.windowsFontFaceName, obj(barcodePageIdx).windowsFontFaceName)
             wndChange = True
         End If
 		
@@ -450,7 +450,7 @@ Friend Class frmBarcodeProperty
         ' previous handle behind. An object with no handle yet always gets one.
         If wndChange Or obj(barcodePageIdx).hfont = 0 Then
             If obj(barcodePageIdx).hfont <> 0 Then
-                delState = DeleteObject(obj(barcodePageIdx).hfont)
+                ret = DeleteObject(obj(barcodePageIdx).hfont)
 			End If
             ' The extra parentheses pass currentindex by value, so CreateUseFont cannot change it.
             Call modFile.CreateUseFont((currentindex))
@@ -466,7 +466,7 @@ Friend Class frmBarcodeProperty
         Me.Close()
 		
         Finally
-            g.ReleaseHdc(ptrPreFont) : g.Dispose()
+            g.ReleaseHdc(hDC) : g.Dispose()
         End Try
 	End Sub
 	Sub qrOptionVisible(ByRef bf As Boolean)
@@ -800,13 +800,13 @@ Friend Class frmBarcodeProperty
     Private Sub frmBarcodeProperty_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         'frmBarcode dialog box
         'Set form caption and load passed caption and load configuration
-        Dim newFontFlag As Boolean
+        Dim knownFace As Boolean
         Dim string1, string2 As String
         Dim ptr As System.IntPtr
         Dim g As System.Drawing.Graphics
-        Dim ptrPreFont As System.IntPtr
+        Dim hDC As System.IntPtr
         Dim i As Integer
-        Dim pointSize As Double
+        Dim barSize As Double
         Dim height As Single
         Dim oldFont As Integer
         Dim FaceName As VB6.FixedLengthString
@@ -819,7 +819,7 @@ Friend Class frmBarcodeProperty
 
         ptr = Me.comboFontName2.Handle
         g = System.Drawing.Graphics.FromHwnd(ptr)
-        ptrPreFont = g.GetHdc()
+        hDC = g.GetHdc()
         ' --- define strings for the combo lists
 
 		Call LoadCtrlStrings(Me)
@@ -838,25 +838,25 @@ Friend Class frmBarcodeProperty
             i = lstrcpy(FaceName.Value, tempObj.windowsFontFaceName)
         End If
 
-        newFontFlag = False
+        knownFace = False
         ' A face counts as known when any listed font name occurs inside the 32-character buffer.
         ' Otherwise the face is read back from the object's current font handle.
         For itemIndex = 0 To nFont - 1 'For loop
             comboFontName2.Items.Add(fontFaceName(itemIndex))
             If FaceName.Value.IndexOf(fontFaceName(itemIndex)) >= 0 Then
-                newFontFlag = True
+                knownFace = True
             End If
         Next itemIndex
-		If newFontFlag = True Then
+		If knownFace = True Then
             i = lstrcpy(FaceName.Value, obj(barcodePageIdx).windowsFontFaceName)
 		Else
             ' The object's font is selected only to read its face name, and the previous selection
             ' is restored right after.
-            oldFont = SelectObject(CInt(ptrPreFont), obj(barcodePageIdx).hfont)
-            i = GetTextFace(CInt(ptrPreFont), 32, FaceName.Value)
-            oldFont = SelectObject(CInt(ptrPreFont), oldFont)
+            oldFont = SelectObject(CInt(hDC), obj(barcodePageIdx).hfont)
+            i = GetTextFace(CInt(hDC), LF_FACESIZE, FaceName.Value)
+            oldFont = SelectObject(CInt(hDC), oldFont)
 		End If
-        g.ReleaseHdc(ptrPreFont) : g.Dispose()
+        g.ReleaseHdc(hDC) : g.Dispose()
 
 		'windowsFont
         Me.comboFontSize2.Items.Add("5.0") '{LoadResString}pt
@@ -1002,10 +1002,10 @@ Friend Class frmBarcodeProperty
         End If
         Me.textBarcodeHeight.Text = VB6.Format(height, "##0.0")
 
-        pointSize = obj(barcodePageIdx).narrowBarSize  '{barSizeget}point/10
+        barSize = obj(barcodePageIdx).narrowBarSize  '{barSizeget}point/10
         ' This reverses the save conversion, rounding up: 24 twips gives 10.0 + 0.999, so 10, and
         ' 25 twips gives 10.42 + 0.999, so 11.
-        height = pointSize * 10 * 600 / 14400 + 0.999
+        height = barSize * 10 * 600 / 14400 + 0.999
         height = Int(height)
         Me.textNarrowBar.Text = VB6.Format(height, "##0")
 

@@ -31,7 +31,7 @@ Friend Class frmColor
     ''' </summary>
     Private Sub frmColor_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         Dim X As Short
-        Dim height_Renamed, Width_Renamed As Integer
+        Dim swatchTop, swatchLeft As Integer
 
         LoadCtrlStrings(Me)
         ' Any nonzero ColorFlg selects 128 swatches, but colours for swatches 8 to 127 are set
@@ -184,8 +184,8 @@ Friend Class frmColor
 
         End If
 
-        height_Renamed = 240
-        Width_Renamed = 240
+        swatchTop = 240
+        swatchLeft = 240
         For X = 0 To colormax - 1
             With Picture1.Item(X)
                 ' Each swatch is 360 by 240 twips, which at 96 DPI (15 twips per pixel) is 24 by
@@ -193,18 +193,18 @@ Friend Class frmColor
                 ' assignment.
                 .Height = VB6.TwipsToPixelsY(240)
                 .Width = VB6.TwipsToPixelsX(360)
-                .Top = VB6.TwipsToPixelsY(height_Renamed)
-                .Left = VB6.TwipsToPixelsX(Width_Renamed)
+                .Top = VB6.TwipsToPixelsY(swatchTop)
+                .Left = VB6.TwipsToPixelsX(swatchLeft)
                 .Visible = True
             End With
             ' Every eighth swatch starts a new row: top moves down 240 twips and left returns to
             ' 240. With 128 swatches that makes 16 rows, and swatch 127 sits at top 3840, left
             ' 2760 twips.
             If (X + 1) Mod 8 = 0 Then
-                height_Renamed = height_Renamed + 240
-                Width_Renamed = 240
+                swatchTop = swatchTop + 240
+                swatchLeft = 240
             Else
-                Width_Renamed = Width_Renamed + 360
+                swatchLeft = swatchLeft + 360
             End If
         Next X
         If ColorFlg = 0 Then

@@ -1,7 +1,7 @@
 Partial Friend Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Private Sub TextAdd(ByRef r As RECT, ByRef str_Renamed As String)
+    Private Sub TextAdd(ByRef r As RECT, ByRef s As String)
 
         Dim NewIndex As Short
 
@@ -53,7 +53,7 @@ Partial Friend Class frmMain
 
         obj(NewIndex).internationalChar = tempObj.internationalChar '2007.08.29
         ' The string is stored with a trailing Chr(0) terminator.
-        obj(NewIndex).s = str_Renamed & Chr(&H0)                '96.11.02
+        obj(NewIndex).s = s & Chr(&H0)                '96.11.02
         obj(NewIndex).windowsFont = tempObj.windowsFont
         obj(NewIndex).usedBackColor = tempObj.usedBackColor
         obj(NewIndex).deviceFontBackColor = tempObj.deviceFontBackColor

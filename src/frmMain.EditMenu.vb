@@ -106,11 +106,11 @@ Partial Friend Class frmMain
 	''' 2 horizontal centre, 3 top, anything else bottom. Does nothing unless at least two objects
 	''' are selected.
 	''' </summary>
-	Private Sub objectSamePosition(ByRef Index As Short)
+	Private Sub objectSamePosition(ByRef alignment As Short)
 		Dim j As Short 
 		Dim difPosition As Short 
 		Dim i2 As Short 
-		Dim offset As Short 
+		Dim groupCenter As Short 
 		Dim objIndex2 As Short 
 		
 		Dim r2 As modDef.RECT 
@@ -126,7 +126,7 @@ Partial Friend Class frmMain
 		For i2 = 0 To formheader.nObject - 1
 			If objectindex(i2).GrpNo = 1 Then
 				objIndex2 = objectindex(i2).objno
-				Select Case Index
+				Select Case alignment
 					Case 0
 						difPosition = CShort(r2.Left_Renamed - obj(objIndex2).r.Left_Renamed)
 						obj(objIndex2).r.Right_Renamed = obj(objIndex2).r.Right_Renamed + difPosition
@@ -140,9 +140,9 @@ Partial Friend Class frmMain
 						' example, reference 100..500 gives a centre of 300, and an object at
 						' 50..150 has centre 100, so it shifts by 200 to 250..350. CShort throws
 						' if a value leaves the Short range.
-						offset = CShort((r2.Left_Renamed + (r2.Right_Renamed - r2.Left_Renamed) / 2))
+						groupCenter = CShort((r2.Left_Renamed + (r2.Right_Renamed - r2.Left_Renamed) / 2))
 						j = CShort((obj(objIndex2).r.Left_Renamed + (obj(objIndex2).r.Right_Renamed - obj(objIndex2).r.Left_Renamed) / 2))
-						difPosition = CShort(offset - j)
+						difPosition = CShort(groupCenter - j)
 						obj(objIndex2).r.Left_Renamed = obj(objIndex2).r.Left_Renamed + difPosition
 						obj(objIndex2).r.Right_Renamed = obj(objIndex2).r.Right_Renamed + difPosition
 					Case 3

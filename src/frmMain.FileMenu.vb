@@ -19,13 +19,13 @@ Partial Friend Class frmMain
         Dim complete As Boolean
         Dim hdc As IntPtr
         Dim nResult As Short
-        Dim intFF As Integer
+        Dim nameStart As Integer
         Dim g As System.Drawing.Graphics
         Dim FileName As String = Nothing
         Dim udtOfStruct As OFSTRUCT
         udtOfStruct.Initialize()
-        Dim desktopHandle As IntPtr = Me.Picture1.Handle
-        g = System.Drawing.Graphics.FromHwnd(desktopHandle)
+        Dim pictureHandle As IntPtr = Me.Picture1.Handle
+        g = System.Drawing.Graphics.FromHwnd(pictureHandle)
         hdc = g.GetHdc
         Try
         nResult = AskFormSave()
@@ -48,15 +48,15 @@ Partial Friend Class frmMain
                 Exit Sub
             End If
             ' This finds the position just after the last backslash. For "C:\forms\a.LIF", the
-            ' last "\" is at 9, so intFF is 10 and Right takes 14 - 10 + 1 = 5 characters, giving
-            ' "a.LIF". With no backslash, intFF stays 1 and the whole name is used.
-            intFF = 1
+            ' last "\" is at 9, so nameStart is 10 and Right takes 14 - 10 + 1 = 5 characters, giving
+            ' "a.LIF". With no backslash, nameStart stays 1 and the whole name is used.
+            nameStart = 1
             Do
-                nResult = InStr(intFF, LongFileName, "\", CompareMethod.Text)
+                nResult = InStr(nameStart, LongFileName, "\", CompareMethod.Text)
                 If nResult = 0 Then Exit Do
-                intFF = nResult + 1
+                nameStart = nResult + 1
             Loop
-            If intFF <> 0 Then FileName = VB.Right(LongFileName, Len(LongFileName) - intFF + 1)
+            If nameStart <> 0 Then FileName = VB.Right(LongFileName, Len(LongFileName) - nameStart + 1)
             MRUFlag = -1
         Else
             With dlgCommonDialogOpen

@@ -28,8 +28,8 @@ Partial Friend Class frmMain
         Dim bwrk As Boolean
         Dim OldROP2 As Integer
         Dim OldBkMode As Integer
-        Dim SSaveDC As Integer
-        Dim hdcMem As Integer
+        Dim OldBrush As Integer
+        Dim OldMapMode As Integer
 
         Dim p As Graphics = Graphics.FromHwnd(Picture1.Handle)
         Dim hdc As IntPtr = p.GetHdc()
@@ -59,15 +59,15 @@ Partial Friend Class frmMain
             ' Map mode 8 is MM_ANISOTROPIC, so the window and viewport extents below set the
             ' logical-to-pixel scale. The old values are kept so they can be restored after
             ' drawing.
-            hdcMem = SetMapMode(hdc, 8)
+            OldMapMode = SetMapMode(hdc, MM_ANISOTROPIC)
             retv = SetWindowExtEx(hdc, 14400, 14400, OldWinExt)
             retv = SetViewportExtEx(hdc, modDef.DpiX, modDef.DpiY, OldViewExt)
 
             ' Background mode 1 (TRANSPARENT) leaves the gaps of the dotted pen unpainted.
             OldBkMode = SetBkMode(hdc, TRANSPARENT)
             ' Rectangles are drawn with hNullBrush selected. The previous object is kept in
-            ' SSaveDC and put back at the end.
-            SSaveDC = SelectObject(hdc, hNullBrush)
+            ' OldBrush and put back at the end.
+            OldBrush = SelectObject(hdc, hNullBrush)
 
             ' Every mode except MOVE snaps the pointer to the grid here. Resize handles snap again
             ' below, and whole moves go through GetMoveCount instead.
@@ -318,9 +318,9 @@ Partial Friend Class frmMain
             End Select
             ' Puts back the brush, origin, map mode, extents and background mode in reverse order
             ' of setup, so the DC ends with the settings it had.
-            SSaveDC = SelectObject(hdc, SSaveDC)
+            OldBrush = SelectObject(hdc, OldBrush)
             retv = SetViewportOrgEx(hdc, CInt(adjp.X), CInt(adjp.Y), adjp)
-            hdcMem = SetMapMode(hdc, hdcMem)
+            OldMapMode = SetMapMode(hdc, OldMapMode)
             retv = SetWindowExtEx(hdc, OldWinExt.cx, OldWinExt.cy, OldWinExt)
             retv = SetViewportExtEx(hdc, OldViewExt.cx, OldViewExt.cy, OldViewExt)
             OldBkMode = SetBkMode(hdc, OldBkMode)

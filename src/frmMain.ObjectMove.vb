@@ -217,11 +217,11 @@ Partial Friend Class frmMain
     End Function
 
     ''' <summary>
-    ''' dir_Renamed is 0 up, 1 down, 2 left, 3 right. With bS False the whole rectangle steps to the
+    ''' direction is 0 up, 1 down, 2 left, 3 right. With bS False the whole rectangle steps to the
     ''' adjacent grid line. With bS True only the bottom or right edge moves, so up and left shrink
-    ''' and down and right grow. Because dir_Renamed is ByRef, the caller sees it set to -1.
+    ''' and down and right grow. Because direction is ByRef, the caller sees it set to -1.
     ''' </summary>
-    Private Sub ObjectMove(ByRef dir_Renamed As Short, ByRef bS As Boolean)
+    Private Sub ObjectMove(ByRef direction As Short, ByRef bS As Boolean)
         Dim objno As Short
         Dim moveAxis As Short
         Dim unx, uny As Integer
@@ -235,7 +235,7 @@ Partial Friend Class frmMain
             If bS And objectindex(currentindex).objtype = BARCODEOBJECT And obj(objectindex(currentindex).objno).barcodeType = 8 Then Exit Sub
         End If
 
-        If dir_Renamed = 0 Or dir_Renamed = 1 Then
+        If direction = 0 Or direction = 1 Then
             moveAxis = 1
         Else
             moveAxis = 0
@@ -247,7 +247,7 @@ Partial Friend Class frmMain
         If bS And selobjtype = LINEOBJECT2 Then
             ' A vertical leader line cannot be resized left or right, and a horizontal one not up
             ' or down, since either would make it diagonal.
-            If (obj(objno).r.Left_Renamed = obj(objno).r.Right_Renamed And (dir_Renamed = 2 Or dir_Renamed = 3)) Or (obj(objno).r.Top = obj(objno).r.Bottom And (dir_Renamed = 0 Or dir_Renamed = 1)) Then
+            If (obj(objno).r.Left_Renamed = obj(objno).r.Right_Renamed And (direction = 2 Or direction = 3)) Or (obj(objno).r.Top = obj(objno).r.Bottom And (direction = 0 Or direction = 1)) Then
                 Exit Sub
             End If
         End If
@@ -274,7 +274,7 @@ Partial Friend Class frmMain
 
         ' Movement stops when the edge being moved would reach ±30000 twips.
         If bS = False Then
-            Select Case dir_Renamed
+            Select Case direction
                 Case 0
                     buf = cr.Top
                     If buf - pixy <= -30000 Then GoTo ObjectMOvebreak
@@ -289,7 +289,7 @@ Partial Friend Class frmMain
                     If buf + pixx >= 30000 Then GoTo ObjectMOvebreak
             End Select
         Else
-            Select Case dir_Renamed
+            Select Case direction
                 Case 0, 1
                     buf = cr.Bottom
                     If buf + pixy >= 30000 Then GoTo ObjectMOvebreak
@@ -299,7 +299,7 @@ Partial Friend Class frmMain
             End Select
         End If
 
-        Select Case dir_Renamed
+        Select Case direction
             Case 0, 1
                 If bS = False Then
                     i = cr.Top
@@ -324,7 +324,7 @@ Partial Friend Class frmMain
                 ' For positive coordinates, moving up or left from a point already on a grid line
                 ' goes one whole step back. From between lines, the truncated quotient is already
                 ' the line behind. Moving down or right always takes the next line.
-                If dir_Renamed = 0 Then
+                If direction = 0 Then
                     If pr = 0 Then
                         cntY += -1
                     End If
@@ -354,7 +354,7 @@ Partial Friend Class frmMain
                 End If
                 pr = cntX Mod unx
                 cntX = cntX \ unx
-                If dir_Renamed = 2 Then
+                If direction = 2 Then
                     If pr = 0 Then
                         cntX += -1
                     End If
@@ -371,9 +371,9 @@ Partial Friend Class frmMain
             nr.Top = cr.Top + pixy
             nr.Right_Renamed = cr.Right_Renamed + pixx
             nr.Bottom = cr.Bottom + pixy
-            dir_Renamed = -1
+            direction = -1
         Else
-            Select Case dir_Renamed
+            Select Case direction
                 Case 0
                     nr.Left_Renamed = cr.Left_Renamed
                     nr.Top = cr.Top
@@ -399,7 +399,7 @@ Partial Friend Class frmMain
                     nr.Top = cr.Top
                     nr.Right_Renamed = cr.Right_Renamed
                     nr.Bottom = cr.Bottom
-                    dir_Renamed = -1
+                    direction = -1
             End Select
         End If
 

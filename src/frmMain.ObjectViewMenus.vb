@@ -8,7 +8,7 @@ Partial Friend Class frmMain
 
 
     '************************************************************************
-    Private Sub ObjectDelete(ByRef Index As Short, ByRef mode As Byte)
+    Private Sub ObjectDelete(ByRef Index As Short, ByRef freeDib As Byte)
         '************************************************************************
         Dim objNum As Short
         Dim objindexTemp As Short
@@ -30,8 +30,8 @@ Partial Friend Class frmMain
             nImage = nImage - 1
         End If
 
-        ' The DIB memory is freed only when mode is 1. With any other mode, hDib is left as it is.
-        If obj(objindexTemp).hDib > 0 And mode = 1 Then
+        ' The DIB memory is freed only when freeDib is 1. With any other value, hDib is left as it is.
+        If obj(objindexTemp).hDib > 0 And freeDib = 1 Then
             GlobalFree(obj(objindexTemp).hDib)
         End If
 

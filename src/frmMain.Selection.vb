@@ -428,14 +428,14 @@ Partial Friend Class frmMain
         End If
     End Sub
     ''' <summary>
-    ''' Groups objects lying strictly inside GroupRect, or all unlocked ones when mode is 1. It then
+    ''' Groups objects lying strictly inside GroupRect, or all unlocked ones when selectAll is 1. It then
     ''' sets the lock check marks and the selection type from the count.
     ''' </summary>
-    Private Sub ObjectGroupCreate(ByRef mode As Short)
+    Private Sub ObjectGroupCreate(ByRef selectAll As Short)
         'Data Definition
         Dim i, index As Integer
         Dim temprect As RECT
-        Dim gflag As Boolean
+        Dim bAllLocked As Boolean
         Dim objno As Integer
 
         nSelectObject = 0
@@ -443,7 +443,7 @@ Partial Friend Class frmMain
         groupMinRect.Top = 2147483647
         groupMinRect.Right_Renamed = -2147483648!
         groupMinRect.Bottom = -2147483648!
-        gflag = True
+        bAllLocked = True
         maxPenWidth = 0
         For i = 0 To formheader.nObject - 1
             Select Case objectindex(i).objtype
@@ -451,13 +451,13 @@ Partial Friend Class frmMain
                 Case LINEOBJECT1, LINEOBJECT2, RECTOBJECT, IMAGEOBJECT, BARCODEOBJECT, TEXTOBJECT, CIRCLEOBJECT
 
                     temprect = SearchRectGet(obj(objectindex(i).objno).r, 0)
-                    ' And binds tighter than Or, so mode 1 takes every object of these types
+                    ' And binds tighter than Or, so selectAll 1 takes every object of these types
                     ' whatever GroupRect is. The outer lock test still applies, so locked objects
                     ' are never grouped. Containment is strict, so an object touching the band
                     ' edge is left out.
-                    If (temprect.Left_Renamed > GroupRect.Left_Renamed And temprect.Top > GroupRect.Top And temprect.Right_Renamed < GroupRect.Right_Renamed And temprect.Bottom < GroupRect.Bottom Or mode = 1) And objectindex(i).lock_Renamed = 0 Then
+                    If (temprect.Left_Renamed > GroupRect.Left_Renamed And temprect.Top > GroupRect.Top And temprect.Right_Renamed < GroupRect.Right_Renamed And temprect.Bottom < GroupRect.Bottom Or selectAll = 1) And objectindex(i).lock_Renamed = 0 Then
                         If objectindex(i).lock_Renamed = 0 Then '2004.3.24
-                            gflag = False
+                            bAllLocked = False
                         End If
                         objectindex(i).GrpNo = 1
                         ' Counts only objects picked in this call.
@@ -502,7 +502,7 @@ Partial Friend Class frmMain
 
         If nSelectObject > 1 Then
             selobjtype = SelGroup3
-            If gflag = True Then
+            If bAllLocked = True Then
                 mnuObjectLock.Checked = True
                 tsbObjectLock.Checked = True
             Else
@@ -512,7 +512,7 @@ Partial Friend Class frmMain
 
             ObjectPositionDisp(GROUPOBJECT, groupMinRect)
         ElseIf nSelectObject = 1 Then
-            If gflag = True Then
+            If bAllLocked = True Then
                 mnuObjectLock.Checked = True
                 tsbObjectLock.Checked = True
             Else

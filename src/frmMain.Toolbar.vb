@@ -152,7 +152,7 @@ Partial Friend Class frmMain
         Dim FileNameOnly As String
         Dim searcher As ManagementObjectSearcher
         Dim coll As ManagementObjectCollection
-        Dim obj As ManagementObject
+        Dim wmiPrinter As ManagementObject
         ' Saving needs at least one object and a chosen output printer.
         If formheader.nObject <= 0 Then
             MsgBox(My.Resources.str5119, MsgBoxStyle.Exclamation, appTitle)
@@ -163,15 +163,15 @@ Partial Friend Class frmMain
             '-------プリンタオンライン状態検出------------
             searcher = New ManagementObjectSearcher("Select * from Win32_Printer")
             coll = searcher.Get()
-            Dim execStr As Boolean
-            execStr = False
+            Dim printerFound As Boolean
+            printerFound = False
 
-            For Each obj In coll
-                If SelectOfeOutPrinter.CompareTo(obj("Name")) = 0 Then
-                    execStr = True
+            For Each wmiPrinter In coll
+                If SelectOfeOutPrinter.CompareTo(wmiPrinter("Name")) = 0 Then
+                    printerFound = True
                     ' WorkOffline or a PrinterState of 1 counts as offline, and the save is
                     ' refused with the same message as for a missing printer.
-                    If obj("WorkOffline") = True Or obj("PrinterState") = 1 Then 'ワークオフライン状態の場合
+                    If wmiPrinter("WorkOffline") = True Or wmiPrinter("PrinterState") = 1 Then 'ワークオフライン状態の場合
                         MsgBox(My.Resources.str5128, MsgBoxStyle.Exclamation, appTitle)
                         Exit Sub
                     End If
@@ -180,7 +180,7 @@ Partial Friend Class frmMain
             Next
 
             ' No printer with that name was found.
-            If execStr = False Then
+            If printerFound = False Then
                 MsgBox(My.Resources.str5128, MsgBoxStyle.Exclamation, appTitle)
                 Exit Sub
             End If

@@ -583,7 +583,7 @@ Err_Sever:
         End Select
     End Sub
 
-    Function GetCurrentFilePath(ByRef str_Renamed As String) As String
+    Function GetCurrentFilePath(ByRef filePath As String) As String
 
         Dim tempPath As String
         Dim fName As String
@@ -606,10 +606,10 @@ Err_Sever:
             tempPath = ""
         End If
 
-        If lstrlen(str_Renamed) <> 0 Then
+        If lstrlen(filePath) <> 0 Then
             p = 1
             Do
-                d = InStr(p, str_Renamed, "\", CompareMethod.Text)
+                d = InStr(p, filePath, "\", CompareMethod.Text)
                 If d = 0 Then
                     Exit Do
                 Else
@@ -617,7 +617,7 @@ Err_Sever:
                 End If
             Loop
             If p <> 0 Then
-                fName = tempPath & Right(str_Renamed, Len(str_Renamed) - p + 1)
+                fName = tempPath & Right(filePath, Len(filePath) - p + 1)
             Else
                 fName = ""
             End If
@@ -1128,15 +1128,15 @@ Err_Sever:
     End Sub
 
     Sub PreserveObjArray(ByVal nDim As Integer)
-        Dim i_k40 As Integer
-        For i_k40 = 1 To nDim
-            obj(i_k40).Preserve()
-        Next i_k40
+        Dim i As Integer
+        For i = 1 To nDim
+            obj(i).Preserve()
+        Next i
     End Sub
     Sub PreserveObjectindexArray(ByVal nDim As Integer)
-        Dim i_k41 As Integer
-        For i_k41 = 1 To nDim
-            objectindex(i_k41).Preserve()
-        Next i_k41
+        Dim i As Integer
+        For i = 1 To nDim
+            objectindex(i).Preserve()
+        Next i
     End Sub
 End Module

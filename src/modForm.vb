@@ -180,7 +180,7 @@ Module modForm
 	
 	'Field情報取得
 	Function FieldInfoGet(ByRef fldType As Microsoft.VisualBasic.Compatibility.VB6.RadioButtonArray, ByRef fldName As System.Windows.Forms.TextBox) As Boolean
-		Dim tempClaim As New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString(20) 'UPGRADE_WARNING: String に宣言されているサイズ 20 は、Microsoft Visual Basic .NET で動作が異なります。 入力: 'FixedLengthString'
+		Dim tempFieldName As New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString(20) 'UPGRADE_WARNING: String に宣言されているサイズ 20 は、Microsoft Visual Basic .NET で動作が異なります。 入力: 'FixedLengthString'
 		
 		Dim index As Short
 		Dim tmpInt As Integer
@@ -196,8 +196,8 @@ Module modForm
 		End If
 		If fldName.Text <> "" Then
 			'VariableField Line Data設定
-			tempClaim.Value = Microsoft.VisualBasic.Compatibility.VB6.Format(fldName.Text, "#000") & Chr(0) 'UPGRADE_WARNING: レイアウト情報によって、String 型の大きさが変化します。 詳細については、ヘルプをクリックしてください。
-			tmpInt = lstrlen(tempClaim.Value)
+			tempFieldName.Value = Microsoft.VisualBasic.Compatibility.VB6.Format(fldName.Text, "#000") & Chr(0) 'UPGRADE_WARNING: レイアウト情報によって、String 型の大きさが変化します。 詳細については、ヘルプをクリックしてください。
+			tmpInt = lstrlen(tempFieldName.Value)
 			If tmpInt > 20 Then
 				MsgBox(My.Resources.str5109, MsgBoxStyle.Exclamation, appTitle)
 				fldName.Select()
@@ -208,7 +208,7 @@ Module modForm
 			' excluded, so keeping its own name passes.
 			For index = 0 To (formheader.nObject - 1)
 				If index <> currentindex Then
-					If lstrcmp(obj(objectindex(index).objno).fieldName, tempClaim.Value) = 0 Then
+					If lstrcmp(obj(objectindex(index).objno).fieldName, tempFieldName.Value) = 0 Then
 						MsgBox(My.Resources.str5110, MsgBoxStyle.Exclamation, appTitle)
 						fldName.Select()
 						FieldInfoGet = False
@@ -247,9 +247,9 @@ Module modForm
 		End If
 		
 		'VariableField Name設定
-		tempClaim.Value = Microsoft.VisualBasic.Compatibility.VB6.Format(tempClaim.Value, "#000") & Chr(0) 'UPGRADE_WARNING: レイアウト情報によって、String 型の大きさが変化します。 詳細については、ヘルプをクリックしてください。
-		If lstrcmp(obj(objectindex(currentindex).objno).fieldName, tempClaim.Value) <> 0 Then
-			obj(objectindex(currentindex).objno).fieldName = tempClaim.Value
+		tempFieldName.Value = Microsoft.VisualBasic.Compatibility.VB6.Format(tempFieldName.Value, "#000") & Chr(0) 'UPGRADE_WARNING: レイアウト情報によって、String 型の大きさが変化します。 詳細については、ヘルプをクリックしてください。
+		If lstrcmp(obj(objectindex(currentindex).objno).fieldName, tempFieldName.Value) <> 0 Then
+			obj(objectindex(currentindex).objno).fieldName = tempFieldName.Value
 			bChange = True
 		End If
 		FieldInfoGet = True
@@ -512,7 +512,7 @@ Module modForm
 		Dim hDC As IntPtr
 		'UPGRADE_WARNING: Graphics への参照を含むローカル変数 g を減らす必要があります。 詳細については、ヘルプをクリックしてください。
 		Dim g As System.Drawing.Graphics
-		Dim dc As POINTAPI
+		Dim viewportOrg As POINTAPI
 		Dim rc As RECT
 		Dim bResult As Short
 		Dim bkMode As Integer
@@ -526,7 +526,7 @@ Module modForm
 		
 		' This is the same mapping as MarkSet, so LPtoDP turns the logical corners into device
 		' pixels for the invalidate calls.
-		bResult = SetViewportOrgEx(hDC, logOrgX, logOrgY, dc)
+		bResult = SetViewportOrgEx(hDC, logOrgX, logOrgY, viewportOrg)
 		mapMode = SetMapMode(hDC, MM_ANISOTROPIC)
 		bkMode = SetBkMode(hDC, TRANSPARENT)
 		
@@ -565,7 +565,7 @@ Module modForm
 			bResult = CShort(InvalidateLine(rc, inflateValue, pic))
 		End If
 		
-		bResult = SetViewportOrgEx(hDC, dc.X, dc.Y, dc)
+		bResult = SetViewportOrgEx(hDC, viewportOrg.X, viewportOrg.Y, viewportOrg)
 		mapMode = SetMapMode(hDC, mapMode)
 		bResult = SetWindowExtEx(hDC, windowExt.cx, windowExt.cy, windowExt)
 		bResult = SetViewportExtEx(hDC, viewportExt.cx, viewportExt.cy, viewportExt)
@@ -578,7 +578,7 @@ Module modForm
 	'	機能：	指定された座標・幅の領域を更新
 	'----------------------------------------------------------------------
 	Private Function InvalidateLine(ByRef r As RECT, ByRef pw As Integer, ByRef pic As System.Windows.Forms.PictureBox) As Boolean
-		Dim tanx, tany As Double
+		Dim angle, tany As Double
 		Dim w, th As Integer
 		Dim one, other, rs As Short
 		Dim x, y As Integer
@@ -615,10 +615,10 @@ Module modForm
 		' The slope angle decides how far each end is pushed out along the line. With pw 10 at 45
 		' degrees, x and y are both 7 after conversion to Integer.
 		If r.Right_Renamed - r.Left_Renamed Then
-			tanx = System.Math.Atan(Math.Abs(r.Bottom - r.Top) / Math.Abs(r.Right_Renamed - r.Left_Renamed))
+			angle = System.Math.Atan(Math.Abs(r.Bottom - r.Top) / Math.Abs(r.Right_Renamed - r.Left_Renamed))
 			
-			x = pw * System.Math.Cos(tanx)
-			y = pw * System.Math.Sin(tanx)
+			x = pw * System.Math.Cos(angle)
+			y = pw * System.Math.Sin(angle)
 		Else
 			x = 0
 			y = pw
@@ -925,22 +925,22 @@ Module modForm
 	''' Counts objects of objtype 50. It returns 0 when the form has no objects.
 	''' </summary>
 	Function GetBarcodeObjectCount() As Short
-		Dim result As Short
-		Dim nTmp As Short
+		Dim i As Short
+		Dim nBarcode As Short
 		Dim tmpStr As String
 		Dim indexNumber As Short
 		
 		tmpStr = Space(255)
 		indexNumber = 0
 		
-		nTmp = 0
-		For result = 0 To formheader.nObject - 1
-			If objectindex(result).objtype = 50 Then
-				nTmp = nTmp + 1
+		nBarcode = 0
+		For i = 0 To formheader.nObject - 1
+			If objectindex(i).objtype = BARCODEOBJECT Then
+				nBarcode = nBarcode + 1
 			End If
-		Next result
+		Next i
 		
-		GetBarcodeObjectCount = nTmp
+		GetBarcodeObjectCount = nBarcode
 	End Function
 	
 	Function GetPaperInfo() As Short

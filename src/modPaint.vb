@@ -339,28 +339,28 @@ Module modPaint
         HPenOld = SelectObject(hDC, obj(objectindex(i).objno).hpen)
 
         If objectindex(i).objtype = RECTOBJECT Then 'rectangle
-            Dim bStyle As Short
+            Dim cornerSize As Short
             ' For brush styles other than 0 and 1 the text color is set to windowsFontBackColor.
             ' GDI paints the set bits of a monochrome pattern brush in the text color.
             If obj(objectindex(i).objno).brushStyle <> 0 And obj(objectindex(i).objno).brushStyle <> 1 Then
                 crOldColor = SetTextColor(hDC, obj(objectindex(i).objno).windowsFontBackColor)
             End If
             If (obj(objectindex(i).objno).roundRectMode = 0) Then
-                bStyle = 0
+                cornerSize = 0
             End If
-            ' bStyle is the corner ellipse width and height for RoundRect. 0 gives square corners,
+            ' cornerSize is the corner ellipse width and height for RoundRect. 0 gives square corners,
             ' so any roundRectMode other than 1 draws a plain rectangle.
             If (obj(objectindex(i).objno).roundRectMode = 1) Then
-                bStyle = obj(objectindex(i).objno).reserve(0)
+                cornerSize = obj(objectindex(i).objno).reserve(0)
             Else
-                bStyle = 0
+                cornerSize = 0
             End If
 
             ' A white fill goes down first. With the transparent background set by ObjectPaint,
             ' the gaps of a hatch or pattern would otherwise show what lies beneath.
             If obj(objectindex(i).objno).brushStyle > 0 Then
                 hBrushOld = SelectObject(hDC, hWhiteBrush)
-                result = RoundRect(hDC, obj(objectindex(i).objno).r.Left_Renamed, obj(objectindex(i).objno).r.Top, obj(objectindex(i).objno).r.Right_Renamed, obj(objectindex(i).objno).r.Bottom, bStyle, bStyle)
+                result = RoundRect(hDC, obj(objectindex(i).objno).r.Left_Renamed, obj(objectindex(i).objno).r.Top, obj(objectindex(i).objno).r.Right_Renamed, obj(objectindex(i).objno).r.Bottom, cornerSize, cornerSize)
                 ' The returned white brush is dropped on purpose. hBrushOld must keep the brush
                 ' selected before the white pass, for the restore below.
                 result = SelectObject(hDC, obj(objectindex(i).objno).hbrush)
@@ -368,7 +368,7 @@ Module modPaint
             Else
                 hBrushOld = SelectObject(hDC, obj(objectindex(i).objno).hbrush)
             End If
-            result = RoundRect(hDC, obj(objectindex(i).objno).r.Left_Renamed, obj(objectindex(i).objno).r.Top, obj(objectindex(i).objno).r.Right_Renamed, obj(objectindex(i).objno).r.Bottom, bStyle, bStyle)
+            result = RoundRect(hDC, obj(objectindex(i).objno).r.Left_Renamed, obj(objectindex(i).objno).r.Top, obj(objectindex(i).objno).r.Right_Renamed, obj(objectindex(i).objno).r.Bottom, cornerSize, cornerSize)
             hBrushOld = SelectObject(hDC, hBrushOld)
             If obj(objectindex(i).objno).brushStyle <> 0 And obj(objectindex(i).objno).brushStyle <> 1 Then
                 crOldColor = SetTextColor(hDC, crOldColor)
@@ -465,7 +465,7 @@ Module modPaint
         Dim hBrushOld As Integer
         Dim result As Integer
         Dim FontHeight As Integer
-        Dim ColorNumber As Byte
+        Dim fontNumber As Byte
         Dim orientation As Short
         Dim outFont As Integer
         Dim objno As Short
@@ -480,7 +480,7 @@ Module modPaint
         Dim width1 As Integer
         Dim maxwidth As Integer
         Dim fitMode As Short
-        Dim i_Renamed As Short
+        Dim pass As Short
         Dim reserve2 As Short
 
         Dim crOldColor As Integer
@@ -543,16 +543,16 @@ TextPaintExit1:
         ' With fitMode 1 the loop runs three times: passes 1 and 2 measure and resize the font,
         ' then fitMode becomes 0 and pass 3 draws. Any other fitMode draws once and leaves the
         ' loop.
-        i_Renamed = 1
+        pass = 1
         Do
             If obj(objno).hfont <> NULL Then
                 outFont = SelectObject(hDC, obj(objno).hfont)
             End If
 
             If obj(objno).windowsFont = 0 Then
-                ColorNumber = obj(objno).deviceFontNumber
+                fontNumber = obj(objno).deviceFontNumber
             Else
-                ColorNumber = 16 'WINDOWSフォント
+                fontNumber = 16 'WINDOWSフォント
             End If
 
             ' Vertical centering reaches TextPlaceX as the &H40 bit added to textPos. CByte needs
@@ -591,7 +591,7 @@ TextPaintExit1:
             ' Only pass 1 scans the lines; lineCount and NewString carry over into pass 2. Lines
             ' end at vbCr, a vbLf right after it is skipped, and the text ends at vbNullChar.
             ' Example: "AB" & vbCrLf & "CDE" & vbNullChar gives lineCount 2 and NewString "CDE".
-            If i_Renamed = 1 And fitMode = 1 Then
+            If pass = 1 And fitMode = 1 Then
                 j = 1
                 lineCount = 1
                 NewString = ""
@@ -609,10 +609,10 @@ TextPaintExit1:
                     End If
                     If ochr > 0 Then
                         If bloop Then lineCount = lineCount + 1
-                        width1 = TextPlaceX(hDC, obj(objno).r, Mid(obj(objno).s, j, ochr - j) & vbNullChar, ColorNumber, fitMode, obj(objno).rightCharPitch, textPos, obj(objno).fontEscapement, CByte(orientation), LinePitch)
+                        width1 = TextPlaceX(hDC, obj(objno).r, Mid(obj(objno).s, j, ochr - j) & vbNullChar, fontNumber, fitMode, obj(objno).rightCharPitch, textPos, obj(objno).fontEscapement, CByte(orientation), LinePitch)
                         If width1 > maxwidth Then
                             NewString = Mid(obj(objno).s, j, ochr - j)
-                            maxwidth = TextPlaceX(hDC, obj(objno).r, NewString & vbNullChar, ColorNumber, fitMode, obj(objno).rightCharPitch, textPos, obj(objno).fontEscapement, CByte(orientation), LinePitch)
+                            maxwidth = TextPlaceX(hDC, obj(objno).r, NewString & vbNullChar, fontNumber, fitMode, obj(objno).rightCharPitch, textPos, obj(objno).fontEscapement, CByte(orientation), LinePitch)
                         End If
                         If bloop Then
                             j = ochr + 1
@@ -626,9 +626,9 @@ TextPaintExit1:
 
             ' With several lines only the widest is measured, so it alone sets the font scale.
             If fitMode = 1 And lineCount > 1 Then
-                outheight = TextPlaceX(hDC, obj(objno).r, NewString & vbNullChar, ColorNumber, fitMode, obj(objno).rightCharPitch, textPos, obj(objno).fontEscapement, CByte(orientation), LinePitch)
+                outheight = TextPlaceX(hDC, obj(objno).r, NewString & vbNullChar, fontNumber, fitMode, obj(objno).rightCharPitch, textPos, obj(objno).fontEscapement, CByte(orientation), LinePitch)
             Else
-                outheight = TextPlaceX(hDC, obj(objno).r, obj(objno).s, ColorNumber, fitMode, obj(objno).rightCharPitch, textPos, obj(objno).fontEscapement, CByte(orientation), LinePitch)
+                outheight = TextPlaceX(hDC, obj(objno).r, obj(objno).s, fontNumber, fitMode, obj(objno).rightCharPitch, textPos, obj(objno).fontEscapement, CByte(orientation), LinePitch)
             End If
 
             ' The font is deselected before the resize below, because GDI cannot delete a font
@@ -697,9 +697,9 @@ TextPaintExit1:
                 CreateUseFont(Index)
             End If
 
-            If i_Renamed = 2 Then fitMode = 0
-            i_Renamed = i_Renamed + 1
-        Loop Until i_Renamed > 3
+            If pass = 2 Then fitMode = 0
+            pass = pass + 1
+        Loop Until pass > 3
         crOldColor = SetTextColor(hDC, crOldColor)
     End Sub
 
@@ -708,7 +708,7 @@ TextPaintExit1:
         Dim result As Integer
         Dim i As Short
         Dim a As Short
-        Dim list As Integer
+        Dim HPenOld As Integer
         Dim orgPos As POINTAPI
         Dim winsize As SIZE
         Dim orgPoint As POINTAPI
@@ -752,12 +752,12 @@ TextPaintExit1:
         ' The white-filled paper goes down first so the grid and objects land on it. The outline
         ' is drawn again after the grid so grid lines cannot cover it.
         hBrushOld = SelectObject(hDC, hWhiteBrush)
-        list = SelectObject(hDC, hBlackPen)
+        HPenOld = SelectObject(hDC, hBlackPen)
         displayFormWidth = MMToTwips(paperWidth)
         formLong = MMToTwips(paperHeight)
         result = Rectangle(hDC, 0, 0, CInt(displayFormWidth), CInt(formLong))
         hBrushOld = SelectObject(hDC, hBrushOld)
-        list = SelectObject(hDC, list)
+        HPenOld = SelectObject(hDC, HPenOld)
 
         Dim gridXtemp As Integer
         Dim gridYtemp As Integer
@@ -793,7 +793,7 @@ TextPaintExit1:
             If paperHeight Mod gridYtemp = 0 Then nGridPrintY = nGridPrintY - 1
 
             If gridType = 0 Then
-                list = SelectObject(hDC, hGridLinePen)
+                HPenOld = SelectObject(hDC, hGridLinePen)
 
                 For a = 1 To nGridPrintX
 
@@ -808,9 +808,9 @@ TextPaintExit1:
 
                 Next
 
-                list = SelectObject(hDC, list)
+                HPenOld = SelectObject(hDC, HPenOld)
             Else
-                list = SelectObject(hDC, hBlackPen)
+                HPenOld = SelectObject(hDC, hBlackPen)
                 ' Each dot is a line one pixel long. LineTo leaves out its end point, so exactly
                 ' one pixel is set.
                 nPenWidth = CShort(PixelToTwips(1, Dpi))
@@ -820,7 +820,7 @@ TextPaintExit1:
                         result = LineTo(hDC, CInt(MMToTwips(gridXtemp * a) + nPenWidth), CInt(MMToTwips(gridYtemp * i)))
                     Next
                 Next
-                list = SelectObject(hDC, list)
+                HPenOld = SelectObject(hDC, HPenOld)
 
             End If
 
@@ -828,18 +828,18 @@ TextPaintExit1:
 
         'フォーム 紙 印刷領域を描画
         hBrushOld = SelectObject(hDC, hNullBrush)
-        list = SelectObject(hDC, hBlackPen)
+        HPenOld = SelectObject(hDC, hBlackPen)
         result = Rectangle(hDC, 0, 0, CInt(displayFormWidth), CInt(formLong))
         hBrushOld = SelectObject(hDC, hBrushOld)
-        list = SelectObject(hDC, list)
+        HPenOld = SelectObject(hDC, HPenOld)
 
         If bFrame Then
             If formheader.labelLayout = 0 Then
                 hBrushOld = SelectObject(hDC, hNullBrush)
-                list = SelectObject(hDC, hMarginePen)
-                Dim left_Renamed As Single
+                HPenOld = SelectObject(hDC, hMarginePen)
+                Dim leftMargin As Single
                 Dim top As Single
-                Dim right_Renamed As Single
+                Dim rightMargin As Single
                 Dim bottom As Single
                 Dim Width As Single
                 Dim height As Single
@@ -847,16 +847,16 @@ TextPaintExit1:
                 ' margins. In landscape they rotate: the stored bottom becomes left, left becomes
                 ' top, top becomes right and right becomes bottom.
                 If formheader.printOrientation = 0 Then
-                    left_Renamed = MMToTwips(formheader.reserve(2))
+                    leftMargin = MMToTwips(formheader.reserve(2))
                     top = MMToTwips(formheader.reserve(0))
-                    right_Renamed = MMToTwips(formheader.reserve(3))
+                    rightMargin = MMToTwips(formheader.reserve(3))
                     bottom = MMToTwips(formheader.reserve(1))
                     Width = MMToTwips(formheader.paperWidth)
                     height = MMToTwips(formheader.paperHeight)
                 Else
-                    left_Renamed = MMToTwips(formheader.reserve(1))
+                    leftMargin = MMToTwips(formheader.reserve(1))
                     top = MMToTwips(formheader.reserve(2))
-                    right_Renamed = MMToTwips(formheader.reserve(0))
+                    rightMargin = MMToTwips(formheader.reserve(0))
                     bottom = MMToTwips(formheader.reserve(3))
                     Width = MMToTwips(formheader.paperHeight)
                     height = MMToTwips(formheader.paperWidth)
@@ -864,7 +864,7 @@ TextPaintExit1:
                 result = Rectangle(hDC, 0, 0, CInt(displayFormWidth), CInt(formLong))
                 ' The inner rectangle is the printable area; its far corner is the paper size
                 ' minus the right and bottom margins.
-                result = Rectangle(hDC, CInt(left_Renamed), CInt(top), CInt(Width - right_Renamed), CInt(height - bottom))
+                result = Rectangle(hDC, CInt(leftMargin), CInt(top), CInt(Width - rightMargin), CInt(height - bottom))
             End If
         End If
         '画面に表示
@@ -904,7 +904,7 @@ TextPaintExit1:
                         Operation = R2_COPYPEN
                     End If
                     hBrushOld = SelectObject(hDC, hBlackBrush)
-                    list = SelectObject(hDC, hBlackPen)
+                    HPenOld = SelectObject(hDC, hBlackPen)
                     Operation = SetROP2(hDC, Operation)
 
                     For a = 1 To 8
@@ -916,7 +916,7 @@ TextPaintExit1:
                     Next
 
                     hBrushOld = SelectObject(hDC, hBrushOld)
-                    list = SelectObject(hDC, list)
+                    HPenOld = SelectObject(hDC, HPenOld)
 
                     result = SetROP2(hDC, Operation)
                 End If
@@ -1230,7 +1230,7 @@ TextPaintExit1:
         Dim bi As BARCODEINFO
 
         Dim lc As Integer
-        Dim bhint_Renamed As Integer
+        Dim narrowWidth As Integer
 
         Dim data As String
         data = obj(number).s
@@ -1301,17 +1301,17 @@ TextPaintExit1:
         'サポートされているバーコードの場合、印字に先立って必要な情報をセット
         'ナローバースイズのセット
         If bi.barType = 9 Then
-            bhint_Renamed = CInt(obj(number).barcodeHeight / 2)
-            bi.NarrowbarWidth = CShort(bhint_Renamed)
-            bi.magnification = CShort(bhint_Renamed)
+            narrowWidth = CInt(obj(number).barcodeHeight / 2)
+            bi.NarrowbarWidth = CShort(narrowWidth)
+            bi.magnification = CShort(narrowWidth)
         ElseIf bi.barType = 0 Or bi.barType = 1 Then
             ' Example: narrowBarSize 57 gives 57 * 100000 / 14400 * 254 ≈ 100542, and a
             ' magnification of 100542 / 33 ≈ 3047. CShort overflows once narrowBarSize passes 613.
-            bhint_Renamed = CInt(obj(number).narrowBarSize * 100000 / 14400 * 254)
-            bi.magnification = CShort(bhint_Renamed / 33)
+            narrowWidth = CInt(obj(number).narrowBarSize * 100000 / 14400 * 254)
+            bi.magnification = CShort(narrowWidth / 33)
         ElseIf bi.barType = 11 Then
-            bhint_Renamed = CInt(obj(number).narrowBarSize * 100000 / 14400 * 254)
-            bi.magnification = CShort(bhint_Renamed / 33)
+            narrowWidth = CInt(obj(number).narrowBarSize * 100000 / 14400 * 254)
+            bi.magnification = CShort(narrowWidth / 33)
         Else
             ' Example: narrowBarSize 57 gives TwipsToMM(57000) = 57000 * 254 / 14400 ≈ 1005.4,
             ' stored as 1005.
@@ -1390,8 +1390,8 @@ TextPaintExit1:
     Public Sub allDisp2(ByRef pic As System.Windows.Forms.PictureBox, ByRef vscr As System.Windows.Forms.VScrollBar, ByRef hscr As System.Windows.Forms.HScrollBar)
         Dim result As Integer
 
-        Dim formLong As Single
-        Dim cpy As Single
+        Dim heightDpi As Single
+        Dim widthDpi As Single
         Dim winRec As RECT
         Dim bHeigh As Boolean
         Dim logOrg As Integer
@@ -1412,17 +1412,17 @@ TextPaintExit1:
         ' therefore leaves room for the 8-unit border used for logOrgX and logOrgY on both sides.
         ' Example: an 800-pixel-wide client and formWidth 10000 give 800 * 2540 / 10002.82 ≈ 203
         ' dpi.
-        cpy = CSng(((winRec.Right_Renamed - winRec.Left_Renamed) * 2540) / (formWidth + 2.8222222222222224))
-        formLong = CSng(((winRec.Bottom - winRec.Top) * 2540) / (formHeigh + 2.8222222222222224))
+        widthDpi = CSng(((winRec.Right_Renamed - winRec.Left_Renamed) * 2540) / (formWidth + 2.8222222222222224))
+        heightDpi = CSng(((winRec.Bottom - winRec.Top) * 2540) / (formHeigh + 2.8222222222222224))
         bHeigh = False
         ' The smaller of the two resolutions wins so that the whole page fits. bHeigh records that
         ' height was the limit; the page is then centered horizontally instead of vertically.
-        If cpy > formLong Then
-            cpy = formLong
+        If widthDpi > heightDpi Then
+            widthDpi = heightDpi
             bHeigh = True
         End If
-        DpiX = CInt(cpy)
-        DpiY = CInt(cpy)
+        DpiX = CInt(widthDpi)
+        DpiY = CInt(widthDpi)
         If bHeigh Then
             ' TwipsToPixel truncates, so this 8-unit border is 0 pixels at any resolution below
             ' 1800 dpi.

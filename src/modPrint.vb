@@ -117,26 +117,26 @@ Module modPrint
     Public Sub SaveImageData()
         Dim nWindowBmp As Integer
         Dim nObj As Short
-        Dim wck As Integer
+        Dim nBmpHeight As Integer
         Dim nWidth, nHeight As Integer
         Dim h1 As Boolean
         Dim nobj2 As Short
-        Dim llok As Integer
+        Dim fileSize As Integer
         Dim after1 As Integer
         Dim fName1, imgfilename As String
         Dim i1 As Short
         Dim point1 As Integer
         Dim nYesData As Short
         Dim objType As Byte
-        Dim telly As Integer
+        Dim hDibImage As Integer
         Dim fresult As Integer
         Dim idx As Integer
         Dim key1, keyname2, keynameName As String
         Dim fText As String
         Dim x1 As Integer
-        Dim beemp As Integer
+        Dim bFound As Integer
         Dim bjPrinter As New Printer
-        Dim blah As Printer
+        Dim installedPrinter As Printer
         Dim hDC As IntPtr
         Dim handleGraphics As Graphics
         Dim hDevice As PRINTER_INFO_2
@@ -144,7 +144,7 @@ Module modPrint
         Dim hnewDC As Integer
         Dim hbmp As Integer
         Dim hOldBmp As Integer
-        Dim haco As Integer
+        Dim hPrinterDC As Integer
 
         handleGraphics = Graphics.FromHwnd(fMainForm.Picture2.Handle)
         hDC = handleGraphics.GetHdc()
@@ -205,21 +205,21 @@ Module modPrint
         '-------------------------------------------------
         'fimファイルのオープン
         '-------------------------------------------------
-        beemp = 0
-        For Each blah In Printers
+        bFound = 0
+        For Each installedPrinter In Printers
             ' Like with no wildcard characters matches only the exact name.
-            If blah.DeviceName Like "BJ LOGO UTILITY" Then
-                bjPrinter = blah
-                hDevice = GetPrinterInfo(blah.DeviceName)
+            If installedPrinter.DeviceName Like "BJ LOGO UTILITY" Then
+                bjPrinter = installedPrinter
+                hDevice = GetPrinterInfo(installedPrinter.DeviceName)
                 portName = hDevice.pPortName
                 ' Only the first four characters of the port name go into the profile section
                 ' name.
                 portName = Left(portName, 4) '1999.05.18
-                beemp = 1
+                bFound = 1
                 Exit For
             End If
-        Next blah
-        If beemp = 0 Then
+        Next installedPrinter
+        If bFound = 0 Then
             Call MsgBox(My.Resources.str5111, MsgBoxStyle.Exclamation Or MsgBoxStyle.OKOnly, appTitle)
             FileClose(1)
             SaveImgFilename = ""
@@ -247,10 +247,10 @@ Module modPrint
                     ' before the page is printed.
                     after1 = WriteProfileString(key1, keyname2, fName1)
                     nWindowBmp = obj(nobj2).bmw
-                    wck = obj(nobj2).bmh
+                    nBmpHeight = obj(nobj2).bmh
                     If formheader.printOrientation = 0 Then
                         nWindowBmp = obj(nobj2).bmw
-                        wck = obj(nobj2).bmh
+                        nBmpHeight = obj(nobj2).bmh
                         keynameName = "BJ LOGO UTILITY," & portName
                         key1 = "ImageWidth"
                         keyname2 = Str(nWidth)
@@ -259,7 +259,7 @@ Module modPrint
                         key1 = "ImageHeight"
                         keyname2 = Str(nHeight)
                         after1 = WriteProfileString(keynameName, key1, keyname2)
-                        telly = obj(nobj2).hDib
+                        hDibImage = obj(nobj2).hDib
                     Else
                         ' Orientation 1 swaps the target size and the source bitmap size, and
                         ' rotates the DIB, so the exported image is upright.
@@ -267,8 +267,8 @@ Module modPrint
                         nWidth = nHeight
                         nHeight = x1
                         x1 = nWindowBmp
-                        nWindowBmp = wck
-                        wck = x1
+                        nWindowBmp = nBmpHeight
+                        nBmpHeight = x1
                         keynameName = "BJ LOGO UTILITY," & portName
                         key1 = "ImageWidth"
                         keyname2 = Str(nWidth)
@@ -277,7 +277,7 @@ Module modPrint
                         key1 = "ImageHeight"
                         keyname2 = Str(nHeight)
                         after1 = WriteProfileString(keynameName, key1, keyname2)
-                        telly = DIBRotation(obj(nobj2).hDib, 1)
+                        hDibImage = DIBRotation(obj(nobj2).hDib, 1)
                     End If
 
                     bjPrinter.Orientation = PrinterObjectConstants.vbPRORPortrait
@@ -287,11 +287,11 @@ Module modPrint
 
                     '- bmp
                     hnewDC = CreateCompatibleDC(hDC)
-                    hbmp = BitmapFromDib(telly)
+                    hbmp = BitmapFromDib(hDibImage)
                     ' Drawn on the job's page, which NewPage and EndDoc below write to fName1.
-                    haco = bjPrinter.hDC
+                    hPrinterDC = bjPrinter.hDC
                     hOldBmp = SelectObject(hnewDC, hbmp)
-                    fresult = StretchBlt(haco, 0, 0, nWidth, nHeight, hnewDC, 0, 0, nWindowBmp, wck, SRCCOPY)
+                    fresult = StretchBlt(hPrinterDC, 0, 0, nWidth, nHeight, hnewDC, 0, 0, nWindowBmp, nBmpHeight, SRCCOPY)
                     ' The previous bitmap is reselected before DeleteObject, so the bitmap is not
                     ' deleted while still selected into hnewDC.
                     hOldBmp = SelectObject(hnewDC, hOldBmp)
@@ -303,25 +303,25 @@ Module modPrint
                     bjPrinter.NewPage()
                     bjPrinter.EndDoc()
                     '-------------------------------------------------
-                    If telly <> 0 And formheader.printOrientation <> 0 Then
-                        Call GlobalFree(telly)
+                    If hDibImage <> 0 And formheader.printOrientation <> 0 Then
+                        Call GlobalFree(hDibImage)
                     End If
                     'セットしたfim名のファイルオープン
-                    llok = FileLen(fName1)
+                    fileSize = FileLen(fName1)
                     imgindex(i1).objno = nobj2
                     ' An exported file of 256 bytes or less is treated as holding no image. Its
                     ' entry keeps fpoint 0, which marks the image as absent.
-                    If llok > 256 Then
-                        imgindex(i1).fSize = llok
+                    If fileSize > 256 Then
+                        imgindex(i1).fSize = fileSize
                         ' fpoint is stored as a 0-based byte offset, one less than the 1-based
                         ' FilePut position. In the example above it is 68.
                         imgindex(i1).fpoint = point1 - 1
-                        ReDim Preserve dimg(llok)
+                        ReDim Preserve dimg(fileSize)
                         FileOpen(2, fName1, OpenMode.Binary, OpenAccess.Read)
                         FileGet(2, dimg, 1)
                         FileClose(2)
                         FilePut(1, dimg, point1)
-                        point1 = point1 + llok
+                        point1 = point1 + fileSize
                     Else
                         imgindex(i1).fpoint = 0
                     End If
@@ -358,7 +358,7 @@ Module modPrint
                     bjPrinter.CurrentY = 0
 
                     '- bmp
-                    haco = bjPrinter.hDC
+                    hPrinterDC = bjPrinter.hDC
                     h1 = True
 
                     Dim xt, yt As Integer
@@ -366,22 +366,22 @@ Module modPrint
                     ' TextPaintImage.
                     xt = bjPrinter.TwipsPerPixelX
                     yt = bjPrinter.TwipsPerPixelY
-                    Call TextPaintImage(haco, nObj, h1, xt, yt)
+                    Call TextPaintImage(hPrinterDC, nObj, h1, xt, yt)
 
                     bjPrinter.NewPage()
                     bjPrinter.EndDoc()
                     'セットしたfim名のファイルオープン
-                    llok = FileLen(fName1)
+                    fileSize = FileLen(fName1)
                     imgindex(i1).objno = nobj2
-                    If llok > 256 Then
-                        imgindex(i1).fSize = llok
+                    If fileSize > 256 Then
+                        imgindex(i1).fSize = fileSize
                         imgindex(i1).fpoint = point1 - 1
-                        ReDim Preserve dimg(llok)
+                        ReDim Preserve dimg(fileSize)
                         FileOpen(2, fName1, OpenMode.Binary, OpenAccess.Read)
                         FileGet(2, dimg, 1)
                         FileClose(2)
                         FilePut(1, dimg, point1)
-                        point1 = point1 + llok
+                        point1 = point1 + fileSize
                     Else
                         imgindex(i1).fpoint = 0
                     End If

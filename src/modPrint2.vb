@@ -49,7 +49,7 @@ Module modPrint2
 		Dim n As Short
 		Dim nimgHeight As Integer
 		Dim nBitPerPixel As Short
-		Dim fnum As String
+		Dim imgFileName As String
 		
 		Dim nLenOutputImage As Integer
 		
@@ -59,7 +59,7 @@ Module modPrint2
 		Dim hDib As Integer
 		Dim nSwap As Integer
 		Dim hBitmap, hDCMem, rtn As Integer
-		Dim hBitDC As Integer
+		Dim hOldBmp As Integer
 		
 		Dim hdc As IntPtr
 		Dim cGraphic As Graphics
@@ -98,27 +98,27 @@ Module modPrint2
 		imgheader.nObject = nCountImg
 		
 		If CurrentFormFile = "" Then
-			fnum = "TempImageFile.fim"
+			imgFileName = "TempImageFile.fim"
 		Else
 			Dim pos As Integer
 			' The image file name is everything before the extension (".fmt" or ".LIF") plus ".fim".
 			pos = InStrRev(CurrentFormFile, ".")
-			fnum = Left(CurrentFormFile, pos - 1)
-			fnum = fnum & ".fim"
+			imgFileName = Left(CurrentFormFile, pos - 1)
+			imgFileName = imgFileName & ".fim"
 		End If
 		
-		SaveImgFilename = fnum
-		sPath = Dir(fnum, FileAttribute.Normal)
+		SaveImgFilename = imgFileName
+		sPath = Dir(imgFileName, FileAttribute.Normal)
 		' Delete any earlier file first, because a binary-mode write does not truncate and an old
 		' longer file would keep stale trailing bytes.
-		If Len(sPath) Then Kill((fnum))
+		If Len(sPath) Then Kill((imgFileName))
 		
 		nOutLen = 1
 		' From here any error closes all open files, clears SaveImgFilename and shows the
 		' write-failure message.
 		On Error GoTo skip
 		
-		FileOpen(1, fnum, OpenMode.Binary, OpenAccess.Write)
+		FileOpen(1, imgFileName, OpenMode.Binary, OpenAccess.Write)
 		FilePut(1, imgheader, nOutLen)
 		nOutLen = nOutLen + Len(imgheader)
 		' Space is reserved for the header plus one index entry per counted image. Image data
@@ -209,12 +209,12 @@ Module modPrint2
 						hDCMem = CreateCompatibleDC(CInt(hdc))
 						hBitmap = CreateCompatibleBitmap(CInt(hdc), myWidth, nimgHeight)
 						
-						hBitDC = SelectObject(hDCMem, hBitmap)
+						hOldBmp = SelectObject(hDCMem, hBitmap)
 						TextPaintImage(hDCMem, n, True, 4, 4)
 						hDib = DibFromBitmap(hBitmap, 0)
 						' The original bitmap must be selected back into the DC before the text
 						' bitmap and the DC are deleted.
-						hBitDC = SelectObject(hDCMem, hBitDC)
+						hOldBmp = SelectObject(hDCMem, hOldBmp)
 						DeleteObject((hBitmap))
 						rtn = DeleteDC(hDCMem)
 						
@@ -496,7 +496,7 @@ skip:
 		
 		Dim lWidth, lHeight As Integer
 		Dim hBitmap, hDCMem, rtn As Integer
-		Dim hBitDC, OldbmpHandle As Integer
+		Dim hOldBmp, OldbmpHandle As Integer
 		
 		Dim hdc As IntPtr
 		Dim cGraphic As Graphics
@@ -528,12 +528,12 @@ skip:
 		cGraphic.ReleaseHdc(hdc) : cGraphic.Dispose()
 		
 		OldbmpHandle = SelectObject(cDC, bmpHandle)
-		hBitDC = SelectObject(hDCMem, hBitmap)
+		hOldBmp = SelectObject(hDCMem, hBitmap)
 		' The object's bitmap is scaled from its stored size to the output pixel size by a plain
 		' source copy.
 		rtn = StretchBlt(cDC, 0, 0, lWidth, lHeight, hDCMem, 0, 0, obj(number).bmw, obj(number).bmh, SRCCOPY)
 		hDIB_Img = DibFromBitmap(bmpHandle, 1)
-		hBitDC = SelectObject(hDCMem, hBitDC)
+		hOldBmp = SelectObject(hDCMem, hOldBmp)
 		OldbmpHandle = SelectObject(cDC, OldbmpHandle)
 		DeleteObject((hBitmap))
 		DeleteObject((bmpHandle))

@@ -277,7 +277,7 @@ Friend Class frmBarcodeProperty
 			End If
 			barSize = PixelToTwips(Val(textNarrowBar.Text), PrinterDpiX * 10)
 		Else
-            height = MMToTwips(Val(textBarcodeHeight.Text) * 10) '{MMToTwips}mm/10
+            height = MMToTwips(Val(textBarcodeHeight.Text) * 10) 'mm/10
             ' Converts 600 dpi dots to twips with integer division: 10 dots gives 144000 \ 6000 =
             ' 24 twips. Load turns 24 back into 10 by dividing by 2.4 and rounding up.
             barSize = CInt(Val(textNarrowBar.Text)) * 14400 \ 6000
@@ -314,7 +314,7 @@ Friend Class frmBarcodeProperty
         End If
 
         If obj(barcodePageIdx).barcodeType <> 10 Then
-			rightCharPitch = MMToTwips(Val(textRightCharPitch.Text) * 10) '{MMToTwips}mm/10
+			rightCharPitch = MMToTwips(Val(textRightCharPitch.Text) * 10) 'mm/10
             If obj(barcodePageIdx).rightCharPitch <> rightCharPitch Then
                 obj(barcodePageIdx).rightCharPitch = rightCharPitch
                 tempObj.rightCharPitch = obj(barcodePageIdx).rightCharPitch
@@ -438,7 +438,7 @@ Friend Class frmBarcodeProperty
         End If
 		
 		'font height
-        windowsFontHeight = Val(Me.comboFontSize2.Text) * 20 '{txt2twp}pt*20
+        windowsFontHeight = Val(Me.comboFontSize2.Text) * 20 'pt*20
         If windowsFontHeight > 6001 Then windowsFontHeight = 6000
         If obj(barcodePageIdx).windowsFontHeight <> windowsFontHeight Then
             obj(barcodePageIdx).windowsFontHeight = windowsFontHeight
@@ -801,7 +801,7 @@ Friend Class frmBarcodeProperty
         'frmBarcode dialog box
         'Set form caption and load passed caption and load configuration
         Dim knownFace As Boolean
-        Dim string1, string2 As String
+        Dim string2 As String
         Dim ptr As System.IntPtr
         Dim g As System.Drawing.Graphics
         Dim hDC As System.IntPtr
@@ -859,10 +859,10 @@ Friend Class frmBarcodeProperty
         g.ReleaseHdc(hDC) : g.Dispose()
 
 		'windowsFont
-        Me.comboFontSize2.Items.Add("5.0") '{LoadResString}pt
-        Me.comboFontSize2.Items.Add("6.0") '{LoadResString}pt
-        Me.comboFontSize2.Items.Add("7.0") '{LoadResString}pt
-        Me.comboFontSize2.Items.Add("8.0") '{LoadResString}pt
+        Me.comboFontSize2.Items.Add("5.0") 'pt
+        Me.comboFontSize2.Items.Add("6.0") 'pt
+        Me.comboFontSize2.Items.Add("7.0") 'pt
+        Me.comboFontSize2.Items.Add("8.0") 'pt
         Me.comboFontSize2.Items.Add("9.0")
         Me.comboFontSize2.Items.Add("10.0")
         Me.comboFontSize2.Items.Add("12.0")
@@ -874,7 +874,7 @@ Friend Class frmBarcodeProperty
         Me.comboFontSize2.Items.Add("36.0")
         Me.comboFontSize2.Items.Add("48.0")
 
-        Me.comboFontSize2.Text = Val(obj(barcodePageIdx).windowsFontHeight / 20) '{txt2twp}pt*20
+        Me.comboFontSize2.Text = Val(obj(barcodePageIdx).windowsFontHeight / 20) 'pt*20
 
         Me.comboTextPos.Items.Add(My.Resources.str2473)
         Me.comboTextPos.Items.Add(My.Resources.str2474)
@@ -985,7 +985,7 @@ Friend Class frmBarcodeProperty
         Me.textLeftCharPitch.Text = VB6.Format(height, "##0")
 
         If obj(barcodePageIdx).barcodeType <> 10 Then
-            height = TwipsToMM(Val(obj(barcodePageIdx).rightCharPitch) * 10) '{TwipsToMM}mm/10
+            height = TwipsToMM(Val(obj(barcodePageIdx).rightCharPitch) * 10) 'mm/10
             height = height / 10
             Me.textRightCharPitch.Text = VB6.Format(height, "##0.0")
         Else
@@ -996,13 +996,13 @@ Friend Class frmBarcodeProperty
         Me.textBarcodeData.Text = obj(barcodePageIdx).s
         Me.textBarcodeData2.Text = obj(barcodePageIdx).s
         If obj(barcodePageIdx).barcodeType <> 10 Then
-            height = TwipsToMM(Val(obj(barcodePageIdx).barcodeHeight)) '{TwipsToMM}mm/10
+            height = TwipsToMM(Val(obj(barcodePageIdx).barcodeHeight)) 'mm/10
         Else
             height = TwipsToPixel(tempObj.barcodeHeight * 10, PrinterDpiX)
         End If
         Me.textBarcodeHeight.Text = VB6.Format(height, "##0.0")
 
-        barSize = obj(barcodePageIdx).narrowBarSize  '{barSizeget}point/10
+        barSize = obj(barcodePageIdx).narrowBarSize  'point/10
         ' This reverses the save conversion, rounding up: 24 twips gives 10.0 + 0.999, so 10, and
         ' 25 twips gives 10.42 + 0.999, so 11.
         height = barSize * 10 * 600 / 14400 + 0.999
@@ -1126,13 +1126,11 @@ Friend Class frmBarcodeProperty
         comboFontSize1.SelectedIndex = obj(barcodePageIdx).deviceFontSize 'Font size
 		'doubleByteCharSet
 
-        string1 = Nothing
-        string1 = FaceName.Value.Trim()
         'windowsFontFaceName
 
         'windowsFontHeight
-        Me.comboFontName2.Text = string1 '{c_font}font
-        Me.comboFontSize2.Text = Val(obj(barcodePageIdx).windowsFontHeight / 20) '{txt2twp}pt*20
+        Me.comboFontName2.Text = FaceName.Value.Trim() 'font
+        Me.comboFontSize2.Text = Val(obj(barcodePageIdx).windowsFontHeight / 20) 'pt*20
 		
 		'narrowPerWide
         If obj(barcodePageIdx).barcodeType <> 10 Then

@@ -95,8 +95,8 @@ Friend Class frmGridset
 		bOk = False
 		
         ' Centres on the primary screen; a 1920 wide screen and 327 wide form give Left about 796.
-        Me.Left = VB6.TwipsToPixelsX((VB6.PixelsToTwipsX(CInt(System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width)) - VB6.PixelsToTwipsX(Me.Width)) / 2)
-        Me.Top = VB6.TwipsToPixelsY((VB6.PixelsToTwipsY(CInt(System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height)) - VB6.PixelsToTwipsY(Me.Height)) / 2)
+        Me.Left = VB6.TwipsToPixelsX((VB6.PixelsToTwipsX(System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width) - VB6.PixelsToTwipsX(Me.Width)) / 2)
+        Me.Top = VB6.TwipsToPixelsY((VB6.PixelsToTwipsY(System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height) - VB6.PixelsToTwipsY(Me.Height)) / 2)
 
     End Sub
 End Class

@@ -5,7 +5,6 @@ Partial Friend Class frmMain
 
         Dim NewIndex As Short
 
-        Dim PenStyle As Integer
         Dim lb As LOGBRUSH
 
         Dim retval As Integer
@@ -73,8 +72,7 @@ Partial Friend Class frmMain
             obj(NewIndex).hpen = 0
             obj(NewIndex).hbrush = 0                    'add 97.01.29
         Else
-            PenStyle = PS_SOLID
-            obj(NewIndex).hpen = CreatePen(PenStyle, 4, lb.lbColor)
+            obj(NewIndex).hpen = CreatePen(PS_SOLID, 4, lb.lbColor)
 
             obj(NewIndex).brushStyle = tempObj.brushStyle
             obj(NewIndex).brushColor = tempObj.brushColor

@@ -142,7 +142,7 @@ Partial Friend Class frmMain
 						' if a value leaves the Short range.
 						groupCenter = CShort((r2.Left_Renamed + (r2.Right_Renamed - r2.Left_Renamed) / 2))
 						j = CShort((obj(objIndex2).r.Left_Renamed + (obj(objIndex2).r.Right_Renamed - obj(objIndex2).r.Left_Renamed) / 2))
-						difPosition = CShort(groupCenter - j)
+						difPosition = groupCenter - j
 						obj(objIndex2).r.Left_Renamed = obj(objIndex2).r.Left_Renamed + difPosition
 						obj(objIndex2).r.Right_Renamed = obj(objIndex2).r.Right_Renamed + difPosition
 					Case 3

@@ -319,7 +319,7 @@ Partial Friend Class frmMain
             ' Puts back the brush, origin, map mode, extents and background mode in reverse order
             ' of setup, so the DC ends with the settings it had.
             OldBrush = SelectObject(hdc, OldBrush)
-            retv = SetViewportOrgEx(hdc, CInt(adjp.X), CInt(adjp.Y), adjp)
+            retv = SetViewportOrgEx(hdc, adjp.X, adjp.Y, adjp)
             OldMapMode = SetMapMode(hdc, OldMapMode)
             retv = SetWindowExtEx(hdc, OldWinExt.cx, OldWinExt.cy, OldWinExt)
             retv = SetViewportExtEx(hdc, OldViewExt.cx, OldViewExt.cy, OldViewExt)

@@ -534,7 +534,7 @@ Partial Friend Class frmMain
         obj(indx).fontType = 0
         ' BarcodeType 8 gets no font handle, which matches the resize path that never changes it.
         If obj(indx).barcodeType <> 8 Then
-            CreateUseFont(CShort(currentindex))
+            CreateUseFont(currentindex)
         Else
             obj(indx).hfont = 0
         End If

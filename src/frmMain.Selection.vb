@@ -1,7 +1,6 @@
 Option Strict Off
 Option Explicit On
 
-Imports ComctlLib
 Partial Friend Class frmMain
 	Inherits System.Windows.Forms.Form
 
@@ -358,7 +357,7 @@ Partial Friend Class frmMain
         ' The origin follows the scroll offset in logOrgX and logOrgY, so the repainted area
         ' matches the scrolled drawing.
         Call SetViewportOrgEx(hDC, logOrgX, logOrgY, Org)
-        prevMode = SetMapMode(hDC, 8)                               'MM_ANISOTROPIC
+        prevMode = SetMapMode(hDC, MM_ANISOTROPIC)
         prevBKMode = SetBkMode(hDC, TRANSPARENT)                              '背景モード（TRANSPARENT）
         ' 14400 logical units map onto DpiX by DpiY pixels, which is one inch. At 96 DPI one pixel
         ' is 150 units.

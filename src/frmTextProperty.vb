@@ -100,7 +100,7 @@ Friend Class frmTextProperty
 			g.Dispose()
 			fontChange = True
 		End If
-		value = Val(comboFontSize2.Text) * 20 '{txt2twp}pt*20
+		value = Val(comboFontSize2.Text) * 20 'pt*20
 		If obj(i).windowsFontHeight <> value Then
 			obj(i).windowsFontHeight = value
 			tempObj.windowsFontHeight = value
@@ -166,19 +166,19 @@ Friend Class frmTextProperty
 			bChange = True
 		End If
 		' The pitches are shown in mm and stored in twips, converted as frmBarcodeProperty does.
-		value = MMToTwips(Val(textLeftCharPitch.Text) * 10) '{MMToTwips}mm/10
+		value = MMToTwips(Val(textLeftCharPitch.Text) * 10) 'mm/10
 		If obj(i).leftCharPitch <> value Then
 			obj(i).leftCharPitch = value
 			tempObj.leftCharPitch = value
 			bChange = True
 		End If
-		value = MMToTwips(Val(textRightCharPitch.Text) * 10) '{MMToTwips}mm/10
+		value = MMToTwips(Val(textRightCharPitch.Text) * 10) 'mm/10
 		If obj(i).rightCharPitch <> value Then
 			obj(i).rightCharPitch = value
 			tempObj.rightCharPitch = value
 			bChange = True
 		End If
-		value = MMToTwips(Val(textLinePitch.Text) * 10) '{MMToTwips}mm/10
+		value = MMToTwips(Val(textLinePitch.Text) * 10) 'mm/10
 		If obj(i).linePitch <> value Then
 			obj(i).linePitch = value
 			tempObj.linePitch = value
@@ -307,7 +307,7 @@ Friend Class frmTextProperty
 		face = CString(obj(i).windowsFontFaceName).Trim
 		If face = "" Then face = CString(tempObj.windowsFontFaceName).Trim
 		comboFontName2.Text = face
-		comboFontSize2.Text = Val(obj(i).windowsFontHeight / 20) '{txt2twp}pt*20
+		comboFontSize2.Text = Val(obj(i).windowsFontHeight / 20) 'pt*20
 		checkBold.Checked = (obj(i).fontType And 1) <> 0
 		checkUnderline.Checked = (obj(i).fontType And 4) <> 0
 		checkItalic.Checked = (obj(i).fontType And 16) <> 0
@@ -316,7 +316,7 @@ Friend Class frmTextProperty
 		' TextAdd lets only 0 to 3 through.
 		comboTextPos.SelectedIndex = IIf(obj(i).textPos > 3, 0, obj(i).textPos)
 		checkVertCentering.CheckState = IIf(obj(i).textVertCentering = 0, 0, 1)
-		textLeftCharPitch.Text = VB6.Format(TwipsToMM(obj(i).leftCharPitch * 10) / 10, "##0.0") '{TwipsToMM}mm/10
+		textLeftCharPitch.Text = VB6.Format(TwipsToMM(obj(i).leftCharPitch * 10) / 10, "##0.0") 'mm/10
 		textRightCharPitch.Text = VB6.Format(TwipsToMM(obj(i).rightCharPitch * 10) / 10, "##0.0")
 		textLinePitch.Text = VB6.Format(TwipsToMM(obj(i).linePitch * 10) / 10, "##0.0")
 		comboDirection.SelectedIndex = obj(i).fontOrientation

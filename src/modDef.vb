@@ -163,8 +163,7 @@ Module modDef
     ''' </summary>
     Public Function lstrcpy(ByRef StringDst As String, ByRef StringSrc As String) As Integer
         StringDst = StringSrc
-        Dim result As Integer = 1
-        Return result
+        Return 1
     End Function
 
     Public Declare Function GetTextMetrics Lib "gdi32" Alias "GetTextMetricsA" (ByVal hDC As Integer, ByRef lpMetrics As TEXTMETRIC) As Integer

@@ -851,9 +851,9 @@ Module modForm
 		
 		' ReDim to upper bound 0 leaves one element in each array, not none. nUndoObject = 0 is
 		' what marks the buffer empty.
-		ReDim undoIndexNumber(-1 + 1)
-		ReDim undoObjectindex(-1 + 1)
-		ReDim undoObj(-1 + 1)
+		ReDim undoIndexNumber(0)
+		ReDim undoObjectindex(0)
+		ReDim undoObj(0)
 		nUndoObject = 0
 		undoOperate = 0
 		fMainForm.mnuEditUndo.Enabled = False

@@ -1210,14 +1210,12 @@ TextPaintExit1:
 
     Public Function PixelToTwips(ByVal pixel As Integer, ByVal Dpi As Integer) As Single
         Dim temp As Single
-        Dim temp2 As Single
         ' pixel * 14400 is computed as Integer before it is stored in the Single, so a pixel value
         ' above 149130 overflows. A Dpi of 0 gives infinity rather than an exception, because the
         ' division is floating point.
         temp = pixel * 14400
         temp = temp / Dpi
-        temp2 = temp
-        PixelToTwips = temp2
+        PixelToTwips = temp
     End Function
 
     ''' <summary>
@@ -1508,8 +1506,8 @@ TextPaintExit1:
         winScrPx = PixelToTwips(winRec.Right_Renamed, DpiX)
         winScrPy = PixelToTwips(winRec.Bottom, DpiX)
 
-        formLong = CInt(formWidth + 16)
-        formWide = CInt(formHeigh + 16)
+        formLong = formWidth + 16
+        formWide = formHeigh + 16
 
         winClietW = orgPoint.X / formWidth * 100
         winClietH = orgPoint.Y / formHeigh * 100

@@ -157,7 +157,7 @@ Module modPrint2
 							nBitmap = hDib
 							hDib = nSwap
 							
-							hDibformat = DIBRotation(CInt(obj(y).hDib), 1)
+							hDibformat = DIBRotation(obj(y).hDib, 1)
 						End If
 						
 						' Screen colour depth is bits per pixel times planes. 16- and 32-bit
@@ -229,7 +229,7 @@ Module modPrint2
 								
 								' The rotated copy replaces the unrotated DIB, which is freed at
 								' once. Only the copy is freed after conversion.
-								nBitmap = DIBRotation(CInt(hDib), 1)
+								nBitmap = DIBRotation(hDib, 1)
 								
 								Call GlobalFree(hDib)
 							End If

@@ -91,9 +91,7 @@ Module modSaveFile
                 writei = writei + Len(objectmain)
             End If
         Next i
-        Dim FNms(0) As Integer
-        FNms(0) = 1
-        FileClose(FNms)
+        FileClose(1)
 
         Return Nothing
     End Function
@@ -106,7 +104,7 @@ Module modSaveFile
         orgy = logOrgY
         ' The overlay is drawn with a null pen, so the page erase and outline rectangles that use
         ' hBlackPen leave no border.
-        hBlackPen = GetStockObject(8) 'NULL_PEN
+        hBlackPen = GetStockObject(NULL_PEN)
 
         fi.FormOverlay = 3
         fi.OverlayFile = olfFileName & vbNullChar
@@ -138,7 +136,7 @@ Module modSaveFile
         ' stock pen, not to its earlier value.
         logOrgX = orgx
         logOrgY = orgy
-        hBlackPen = GetStockObject(7) 'BLACK_PEN
+        hBlackPen = GetStockObject(BLACK_PEN)
     End Sub
 
     Public Sub ObjectPaintMakeOlf(ByRef hDC As Integer, ByRef Dpi As Integer, ByRef bGrid As Boolean, ByRef bFrame As Boolean)
@@ -169,7 +167,7 @@ Module modSaveFile
         po = SetViewportOrgEx(hDC, logOrgX, logOrgY, org)
 
         ' In anisotropic mode, 14400 window units map to Dpi viewport units on both axes.
-        pk = SetMapMode(hDC, 8) 'MM_ANISOTROPIC
+        pk = SetMapMode(hDC, MM_ANISOTROPIC)
         pt = SetBkMode(hDC, TRANSPARENT)
         po = SetWindowExtEx(hDC, 14400, 14400, orgsize) '1440/inch
         po = SetViewportExtEx(hDC, Dpi, Dpi, sz)

@@ -403,12 +403,12 @@ Friend Class frmBarcodeProperty
             ' Bit 0 of the direction is 0 for 0° and 180° and 1 for 90° and 270°. It chooses the
             ' column of the post-code area tables.
             dirColumn = obj(barcodePageIdx).barcodeDirection And &H1S
-            barRight = obj(barcodePageIdx).r.Left_Renamed + postBarAreaX(comboPointSize.SelectedIndex, dirColumn)
+            barRight = obj(barcodePageIdx).r.Left + postBarAreaX(comboPointSize.SelectedIndex, dirColumn)
             barBottom = obj(barcodePageIdx).r.Top + postBarAreaY(comboPointSize.SelectedIndex, dirColumn)
             ' For post codes the right and bottom edges follow from left and top plus the table
             ' size, so changing the point size or direction resizes the object.
-            If obj(barcodePageIdx).r.Right_Renamed <> barRight Then
-                obj(barcodePageIdx).r.Right_Renamed = barRight
+            If obj(barcodePageIdx).r.Right <> barRight Then
+                obj(barcodePageIdx).r.Right = barRight
                 modForm.bChange = True
             End If
             If obj(barcodePageIdx).r.Bottom <> barBottom Then

@@ -70,13 +70,13 @@ Friend Class frmImageProperty
 				Obj(i).bmw = bmh.biWidth
 				Obj(i).bmh = bmh.biHeight
 				'check the area
-				wid = Obj(i).r.Right_Renamed - Obj(i).r.Left_Renamed
+				wid = Obj(i).r.Right - Obj(i).r.Left
 				heit = Obj(i).r.Bottom - Obj(i).r.Top
 				' The field's width and height are swapped only when the bitmap's orientation no
 				' longer matches the field's. For example, a 200x100 field holding a 50x80 bitmap
 				' becomes 100x200, with Left and Top kept. A square bitmap or field never swaps.
 				If (Obj(i).bmw > Obj(i).bmh And wid < (heit)) Or (Obj(i).bmw < Obj(i).bmh And wid > (heit)) Then
-					Obj(i).r.Right_Renamed = Obj(i).r.Left_Renamed + heit
+					Obj(i).r.Right = Obj(i).r.Left + heit
 					Obj(i).r.Bottom = Obj(i).r.Top + wid
 				End If
 				Obj(i).imageDirection = comboImageDir.SelectedIndex

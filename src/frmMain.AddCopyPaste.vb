@@ -29,7 +29,7 @@ Partial Friend Class frmMain
         objectindex(currentindex).fieldType = tempFieldType
         objectindex(currentindex).objno = NewIndex
         objectindex(currentindex).objtype = TEXTOBJECT      'text object
-        objectindex(currentindex).lock_Renamed = 0    'unlock
+        objectindex(currentindex).locked = 0    'unlock
 
         mnuObjectLine2.Checked = False
 
@@ -201,17 +201,17 @@ Partial Friend Class frmMain
         objectindex(currentindex).objno = NewIndex
         objectindex(currentindex).GrpNo = 1      '96.11.07
         objectindex(currentindex).objtype = IMAGEOBJECT  '97.03.25
-        objectindex(currentindex).lock_Renamed = 0    'unlock
+        objectindex(currentindex).locked = 0    'unlock
         objectindex(currentindex).fieldType = 0  '2007.07.13
         ' The rectangle below reads bmw and bmh after CreateDDB has run, so it must stay after
         ' this call.
         ret = CreateDDB(NewIndex, obj(NewIndex).s, Picture2, 255)                 '96/12/06
 
-        obj(NewIndex).r.Left_Renamed = 0
+        obj(NewIndex).r.Left = 0
         obj(NewIndex).r.Top = 0
         ' Each side is converted with the printer's resolution along it, and the image is placed at
         ' the form origin.
-        obj(NewIndex).r.Right_Renamed = PixelToTwips(obj(NewIndex).bmw, PrinterDpiX * 10)   ' 96.11.07
+        obj(NewIndex).r.Right = PixelToTwips(obj(NewIndex).bmw, PrinterDpiX * 10)   ' 96.11.07
         obj(NewIndex).r.Bottom = PixelToTwips(obj(NewIndex).bmh, PrinterDpiY * 10)   ' 96.11.07
 
         obj(NewIndex).fieldName = ""                '96.11.06
@@ -408,9 +408,9 @@ Partial Friend Class frmMain
             cpy_text = My.Computer.Clipboard.GetText
             ' The new text box is 1440 x 720 twips, one inch by half an inch, at the top left of
             ' the form.
-            fromRect.Left_Renamed = 0                                   'from point  set
+            fromRect.Left = 0                                   'from point  set
             fromRect.Top = 0
-            fromRect.Right_Renamed = 1440
+            fromRect.Right = 1440
             fromRect.Bottom = 720
             Call TextAdd(fromRect, cpy_text)
             bFormModify = True
@@ -442,9 +442,9 @@ Partial Friend Class frmMain
                         nSelectObject = 0
                         ' The bounds start at Integer.MaxValue and Integer.MinValue, so the first
                         ' pasted rectangle replaces all four edges.
-                        groupMinRect.Left_Renamed = &H7FFFFFFF
+                        groupMinRect.Left = &H7FFFFFFF
                         groupMinRect.Top = &H7FFFFFFF
-                        groupMinRect.Right_Renamed = &H80000000
+                        groupMinRect.Right = &H80000000
                         groupMinRect.Bottom = &H80000000
                         maxPenWidth = 0
                         writeCnt = 0 '2008.01.18
@@ -469,25 +469,25 @@ Partial Friend Class frmMain
                                 obj(formheader.nObject + writeCnt) = obj1                   'ver2.2
 
                                 objectindex(formheader.nObject + writeCnt).GrpNo = 1      'add 96.11.07
-                                objectindex(formheader.nObject + writeCnt).lock_Renamed = 0
+                                objectindex(formheader.nObject + writeCnt).locked = 0
                                 ' The copied entry still carries the objno of its source, so it is
                                 ' pointed at the slot the data was just written to.
                                 objectindex(formheader.nObject + writeCnt).objno = formheader.nObject + writeCnt
 
                                 ' Each pasted object is shifted 144 twips (a tenth of an inch)
                                 ' right and down, so a paste over the source stays visible.
-                                obj(formheader.nObject + writeCnt).r.Left_Renamed = obj(formheader.nObject + writeCnt).r.Left_Renamed + 144
+                                obj(formheader.nObject + writeCnt).r.Left = obj(formheader.nObject + writeCnt).r.Left + 144
                                 obj(formheader.nObject + writeCnt).r.Top = obj(formheader.nObject + writeCnt).r.Top + 144
-                                obj(formheader.nObject + writeCnt).r.Right_Renamed = obj(formheader.nObject + writeCnt).r.Right_Renamed + 144
+                                obj(formheader.nObject + writeCnt).r.Right = obj(formheader.nObject + writeCnt).r.Right + 144
                                 obj(formheader.nObject + writeCnt).r.Bottom = obj(formheader.nObject + writeCnt).r.Bottom + 144
 
                                 obj(formheader.nObject + writeCnt).fieldName = Chr(&H0) '96.11.06
                                 Call MarkSet(formheader.nObject + writeCnt, True, Picture1)
                                 Call CreateResource2(formheader.nObject + writeCnt, Picture2, 1, 0)    'recv del 96.11.07
                                 fromRect = SearchRectGet(obj(formheader.nObject + writeCnt).r, 0)
-                                If (groupMinRect.Left_Renamed > fromRect.Left_Renamed) Then groupMinRect.Left_Renamed = fromRect.Left_Renamed : groupTopPosition = fromRect.Top : groupBottomPosition = fromRect.Bottom
-                                If (groupMinRect.Top > fromRect.Top) Then groupMinRect.Top = fromRect.Top : groupLeftPosition = fromRect.Left_Renamed : groupRightPosition = fromRect.Right_Renamed
-                                If (groupMinRect.Right_Renamed < fromRect.Right_Renamed) Then groupMinRect.Right_Renamed = fromRect.Right_Renamed
+                                If (groupMinRect.Left > fromRect.Left) Then groupMinRect.Left = fromRect.Left : groupTopPosition = fromRect.Top : groupBottomPosition = fromRect.Bottom
+                                If (groupMinRect.Top > fromRect.Top) Then groupMinRect.Top = fromRect.Top : groupLeftPosition = fromRect.Left : groupRightPosition = fromRect.Right
+                                If (groupMinRect.Right < fromRect.Right) Then groupMinRect.Right = fromRect.Right
                                 If (groupMinRect.Bottom < fromRect.Bottom) Then groupMinRect.Bottom = fromRect.Bottom
                                 ' Only types 10 and 20 feed maxPenWidth.
                                 If objectindex(formheader.nObject + writeCnt).objtype = LINEOBJECT1 Or objectindex(formheader.nObject + writeCnt).objtype = LINEOBJECT2 Then

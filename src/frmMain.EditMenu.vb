@@ -119,32 +119,32 @@ Partial Friend Class frmMain
 		' The old group rectangle is the alignment reference, so it is copied before groupMinRect
 		' is reset and rebuilt from the moved objects.
 		r2 = groupMinRect
-		groupMinRect.Left_Renamed = Integer.MaxValue
+		groupMinRect.Left = Integer.MaxValue
 		groupMinRect.Top = Integer.MaxValue
-		groupMinRect.Right_Renamed = Integer.MinValue
+		groupMinRect.Right = Integer.MinValue
 		groupMinRect.Bottom = Integer.MinValue
 		For i2 = 0 To formheader.nObject - 1
 			If objectindex(i2).GrpNo = 1 Then
 				objIndex2 = objectindex(i2).objno
 				Select Case alignment
 					Case 0
-						difPosition = CShort(r2.Left_Renamed - obj(objIndex2).r.Left_Renamed)
-						obj(objIndex2).r.Right_Renamed = obj(objIndex2).r.Right_Renamed + difPosition
-						obj(objIndex2).r.Left_Renamed = r2.Left_Renamed
+						difPosition = CShort(r2.Left - obj(objIndex2).r.Left)
+						obj(objIndex2).r.Right = obj(objIndex2).r.Right + difPosition
+						obj(objIndex2).r.Left = r2.Left
 					Case 1
-						difPosition = CShort(r2.Right_Renamed - obj(objIndex2).r.Right_Renamed)
-						obj(objIndex2).r.Left_Renamed = obj(objIndex2).r.Left_Renamed + difPosition
-						obj(objIndex2).r.Right_Renamed = r2.Right_Renamed
+						difPosition = CShort(r2.Right - obj(objIndex2).r.Right)
+						obj(objIndex2).r.Left = obj(objIndex2).r.Left + difPosition
+						obj(objIndex2).r.Right = r2.Right
 					Case 2
 						' "/" divides as floating point and CShort rounds half to even. For
 						' example, reference 100..500 gives a centre of 300, and an object at
 						' 50..150 has centre 100, so it shifts by 200 to 250..350. CShort throws
 						' if a value leaves the Short range.
-						groupCenter = CShort((r2.Left_Renamed + (r2.Right_Renamed - r2.Left_Renamed) / 2))
-						j = CShort((obj(objIndex2).r.Left_Renamed + (obj(objIndex2).r.Right_Renamed - obj(objIndex2).r.Left_Renamed) / 2))
+						groupCenter = CShort((r2.Left + (r2.Right - r2.Left) / 2))
+						j = CShort((obj(objIndex2).r.Left + (obj(objIndex2).r.Right - obj(objIndex2).r.Left) / 2))
 						difPosition = groupCenter - j
-						obj(objIndex2).r.Left_Renamed = obj(objIndex2).r.Left_Renamed + difPosition
-						obj(objIndex2).r.Right_Renamed = obj(objIndex2).r.Right_Renamed + difPosition
+						obj(objIndex2).r.Left = obj(objIndex2).r.Left + difPosition
+						obj(objIndex2).r.Right = obj(objIndex2).r.Right + difPosition
 					Case 3
 						difPosition = CShort(r2.Top - obj(objIndex2).r.Top)
 						obj(objIndex2).r.Bottom = obj(objIndex2).r.Bottom + difPosition
@@ -162,17 +162,17 @@ Partial Friend Class frmMain
 				' On ties the first object in z-order wins, because only strictly smaller values
 				' replace the stored edge. The leftmost object supplies groupTop/BottomPosition,
 				' and the topmost supplies groupLeft/RightPosition.
-				If groupMinRect.Left_Renamed > obj(objIndex2).r.Left_Renamed Then
-					groupMinRect.Left_Renamed = obj(objIndex2).r.Left_Renamed
+				If groupMinRect.Left > obj(objIndex2).r.Left Then
+					groupMinRect.Left = obj(objIndex2).r.Left
 					groupTopPosition = obj(objIndex2).r.Top
 					groupBottomPosition = obj(objIndex2).r.Bottom
 				End If
 				If groupMinRect.Top > obj(objIndex2).r.Top Then
 					groupMinRect.Top = obj(objIndex2).r.Top
-					groupLeftPosition = obj(objIndex2).r.Left_Renamed
-					groupRightPosition = obj(objIndex2).r.Right_Renamed
+					groupLeftPosition = obj(objIndex2).r.Left
+					groupRightPosition = obj(objIndex2).r.Right
 				End If
-				If groupMinRect.Right_Renamed < obj(objIndex2).r.Right_Renamed Then groupMinRect.Right_Renamed = obj(objIndex2).r.Right_Renamed
+				If groupMinRect.Right < obj(objIndex2).r.Right Then groupMinRect.Right = obj(objIndex2).r.Right
 				If groupMinRect.Bottom < obj(objIndex2).r.Bottom Then groupMinRect.Bottom = obj(objIndex2).r.Bottom
 				MarkSet((i2), False, Picture1)
 			End If
@@ -243,7 +243,7 @@ Partial Friend Class frmMain
 
 			nUndoObject = 0
 			For i = 0 To formheader.nObject - 1
-				If objectindex(i).GrpNo > 0 And objectindex(i).lock_Renamed = 0 Then
+				If objectindex(i).GrpNo > 0 And objectindex(i).locked = 0 Then
 					undoIndexNumber(nUndoObject) = i
 					undoObjectindex(nUndoObject) = objectindex(i)
 					undoObj(nUndoObject) = obj(objectindex(i).objno)
@@ -258,7 +258,7 @@ Partial Friend Class frmMain
 			nUndoObject = 0
 			For i = 0 To formheader.nObject - 1
 				undoObjectindex(i) = objectindex(i)
-				If objectindex(i).GrpNo > 0 And objectindex(i).lock_Renamed = 0 Then
+				If objectindex(i).GrpNo > 0 And objectindex(i).locked = 0 Then
 					nUndoObject = nUndoObject + 1
 				End If
 			Next 
@@ -284,7 +284,7 @@ Partial Friend Class frmMain
 		' Runs from the last record to the first, so deleting a higher index never shifts the
 		' positions still to be deleted.
 		For i = nUndoObject - 1 To 0 Step -1
-			If objectindex(undoIndexNumber(i)).lock_Renamed = 0 Then
+			If objectindex(undoIndexNumber(i)).locked = 0 Then
 				' Captured before ObjectDelete removes the entry, because these values are needed
 				' for the repaint afterwards.
 				objectRectSave = obj(objectindex(undoIndexNumber(i)).objno).r
@@ -473,14 +473,14 @@ Partial Friend Class frmMain
 		modflag = False
 		' Nothing is recorded or deleted unless at least one selected object is unlocked.
 		For i = 0 To formheader.nObject - 1
-			If objectindex(i).GrpNo > 0 And objectindex(i).lock_Renamed = 0 Then
+			If objectindex(i).GrpNo > 0 And objectindex(i).locked = 0 Then
 				modflag = True
 			End If
 		Next 
 		If modflag = False Then Exit Sub
 		UndoInfoSet((3))
 		If currentindex >= 0 Then
-			If objectindex(currentindex).lock_Renamed = 1 Then Exit Sub
+			If objectindex(currentindex).locked = 1 Then Exit Sub
 			objectRectSave = obj(objectindex(currentindex).objno).r
 			wObjectTypeSave = objectindex(currentindex).objtype
 			objectPennWidthSave = obj(objectindex(currentindex).objno).penWidth
@@ -500,7 +500,7 @@ Partial Friend Class frmMain
 			Do While Repeat = True
 				modflag = False
 				For i = 0 To formheader.nObject - 1
-					If objectindex(i).GrpNo > 0 And objectindex(i).lock_Renamed = 0 Then
+					If objectindex(i).GrpNo > 0 And objectindex(i).locked = 0 Then
 						objectRectSave = obj(objectindex(i).objno).r
 						wObjectTypeSave = objectindex(i).objtype
 						objectPennWidthSave = obj(objectindex(i).objno).penWidth

@@ -101,26 +101,26 @@ Partial Friend Class frmMain
                                 ' -29500 moved by -600 gives -30100 and is rejected.
                                 bwrk = False ' Check Range
                                 If selobjtype <> SelGroup3 Then
-                                    If obj(objno).r.Left_Renamed + movec.X <= -30000 Then
+                                    If obj(objno).r.Left + movec.X <= -30000 Then
                                         bwrk = True
                                     End If
                                     If obj(objno).r.Top + movec.Y <= -30000 Then
                                         bwrk = True
                                     End If
-                                    If obj(objno).r.Right_Renamed + movec.X >= 30000 Then
+                                    If obj(objno).r.Right + movec.X >= 30000 Then
                                         bwrk = True
                                     End If
                                     If obj(objno).r.Bottom + movec.Y >= 30000 Then
                                         bwrk = True
                                     End If
                                 Else
-                                    If groupMinRect.Left_Renamed + movec.X <= -30000 Then
+                                    If groupMinRect.Left + movec.X <= -30000 Then
                                         bwrk = True
                                     End If
                                     If groupMinRect.Top + movec.Y <= -30000 Then
                                         bwrk = True
                                     End If
-                                    If groupMinRect.Right_Renamed + movec.X >= 30000 Then
+                                    If groupMinRect.Right + movec.X >= 30000 Then
                                         bwrk = True
                                     End If
                                     If groupMinRect.Bottom + movec.Y >= 30000 Then
@@ -138,10 +138,10 @@ Partial Friend Class frmMain
                                     If Not bFirst Then
                                         Select Case selobjtype
                                             Case LINEOBJECT1, LINEOBJECT2
-                                                retv = MoveToEx(hdc, temprect.Left_Renamed, temprect.Top, real_point(0))
-                                                retv = LineTo(hdc, temprect.Right_Renamed, temprect.Bottom)
+                                                retv = MoveToEx(hdc, temprect.Left, temprect.Top, real_point(0))
+                                                retv = LineTo(hdc, temprect.Right, temprect.Bottom)
                                             Case Else
-                                                retv = Rectangle(hdc, temprect.Left_Renamed, temprect.Top, temprect.Right_Renamed, temprect.Bottom)
+                                                retv = Rectangle(hdc, temprect.Left, temprect.Top, temprect.Right, temprect.Bottom)
                                         End Select
                                     End If
 
@@ -159,22 +159,22 @@ Partial Friend Class frmMain
                                     movec = GetMoveCount(real_point(0), base, MoveAdjust)
 
                                     If selobjtype <> SelGroup3 Then
-                                        temprect.Left_Renamed = obj(objno).r.Left_Renamed + movec.X
+                                        temprect.Left = obj(objno).r.Left + movec.X
                                         temprect.Top = obj(objno).r.Top + movec.Y
-                                        temprect.Right_Renamed = obj(objno).r.Right_Renamed + movec.X
+                                        temprect.Right = obj(objno).r.Right + movec.X
                                         temprect.Bottom = obj(objno).r.Bottom + movec.Y
                                     Else
-                                        temprect.Left_Renamed = groupMinRect.Left_Renamed + movec.X
+                                        temprect.Left = groupMinRect.Left + movec.X
                                         temprect.Top = groupMinRect.Top + movec.Y
-                                        temprect.Right_Renamed = groupMinRect.Right_Renamed + movec.X
+                                        temprect.Right = groupMinRect.Right + movec.X
                                         temprect.Bottom = groupMinRect.Bottom + movec.Y
                                     End If
                                     Select Case selobjtype
                                         Case LINEOBJECT1, LINEOBJECT2
-                                            retv = MoveToEx(hdc, temprect.Left_Renamed, temprect.Top, real_point(0))
-                                            retv = LineTo(hdc, temprect.Right_Renamed, temprect.Bottom)
+                                            retv = MoveToEx(hdc, temprect.Left, temprect.Top, real_point(0))
+                                            retv = LineTo(hdc, temprect.Right, temprect.Bottom)
                                         Case Else
-                                            retv = Rectangle(hdc, temprect.Left_Renamed, temprect.Top, temprect.Right_Renamed, temprect.Bottom)
+                                            retv = Rectangle(hdc, temprect.Left, temprect.Top, temprect.Right, temprect.Bottom)
                                     End Select
                                     WrkPen = SelectObject(hdc, WrkPen)
                                     OldROP2 = SetROP2(hdc, OldROP2)
@@ -264,7 +264,7 @@ Partial Friend Class frmMain
                                 End If
                                 WrkPen = SelectObject(hdc, WrkPen)
                                 OldROP2 = SetROP2(hdc, OldROP2)
-                                ObjectPositionDisp(selobjtype, New RECT With {.Left_Renamed = BasePoint.X, .Top = BasePoint.Y, .Right_Renamed = RectPoint.X, .Bottom = RectPoint.Y})
+                                ObjectPositionDisp(selobjtype, New RECT With {.Left = BasePoint.X, .Top = BasePoint.Y, .Right = RectPoint.X, .Bottom = RectPoint.Y})
                                 bFirst = False
                             End If
                         ' The first Rectangle erases temprect with no bFirst check, so temprect
@@ -272,10 +272,10 @@ Partial Friend Class frmMain
                         Case -1  ' View Mode on the Draw Object
                             WrkPen = SelectObject(hdc, hBlackDotPen)
                             OldROP2 = SetROP2(hdc, R2_NOT)
-                            retv = Rectangle(hdc, temprect.Left_Renamed, temprect.Top, temprect.Right_Renamed, temprect.Bottom)
-                            temprect.Right_Renamed = X
+                            retv = Rectangle(hdc, temprect.Left, temprect.Top, temprect.Right, temprect.Bottom)
+                            temprect.Right = X
                             temprect.Bottom = Y
-                            retv = Rectangle(hdc, temprect.Left_Renamed, temprect.Top, temprect.Right_Renamed, temprect.Bottom)
+                            retv = Rectangle(hdc, temprect.Left, temprect.Top, temprect.Right, temprect.Bottom)
                             OldROP2 = SetROP2(hdc, OldROP2)
                             WrkPen = SelectObject(hdc, WrkPen)
                             sbStatusBar.Panels.Item(3).Text = ""
@@ -288,29 +288,29 @@ Partial Friend Class frmMain
                     OldROP2 = SetROP2(hdc, R2_NOT)
                     Select Case mode
                         Case MODE_LINE1, MODE_LINE2
-                            retv = MoveToEx(hdc, temprect.Left_Renamed, temprect.Top, real_point(0))
-                            retv = LineTo(hdc, temprect.Right_Renamed, temprect.Bottom)
+                            retv = MoveToEx(hdc, temprect.Left, temprect.Top, real_point(0))
+                            retv = LineTo(hdc, temprect.Right, temprect.Bottom)
                             If mode = MODE_LINE1 Then
-                                temprect.Right_Renamed = X
+                                temprect.Right = X
                                 temprect.Bottom = Y
                             Else
                                 ' Mode 20 follows the same horizontal-or-vertical rule as type 20
                                 ' lines above.
-                                If Math.Abs(X - temprect.Left_Renamed) > Math.Abs(Y - temprect.Top) Then
-                                    temprect.Right_Renamed = X
+                                If Math.Abs(X - temprect.Left) > Math.Abs(Y - temprect.Top) Then
+                                    temprect.Right = X
                                     temprect.Bottom = temprect.Top
                                 Else
-                                    temprect.Right_Renamed = temprect.Left_Renamed
+                                    temprect.Right = temprect.Left
                                     temprect.Bottom = Y
                                 End If
                             End If
-                            retv = MoveToEx(hdc, temprect.Left_Renamed, temprect.Top, real_point(0))
-                            retv = LineTo(hdc, temprect.Right_Renamed, temprect.Bottom)
+                            retv = MoveToEx(hdc, temprect.Left, temprect.Top, real_point(0))
+                            retv = LineTo(hdc, temprect.Right, temprect.Bottom)
                         Case MODE_RECT, MODE_BARCODE, MODE_TEXT, MODE_CIRCLE
-                            retv = Rectangle(hdc, temprect.Left_Renamed, temprect.Top, temprect.Right_Renamed, temprect.Bottom)
-                            temprect.Right_Renamed = X
+                            retv = Rectangle(hdc, temprect.Left, temprect.Top, temprect.Right, temprect.Bottom)
+                            temprect.Right = X
                             temprect.Bottom = Y
-                            retv = Rectangle(hdc, temprect.Left_Renamed, temprect.Top, temprect.Right_Renamed, temprect.Bottom)
+                            retv = Rectangle(hdc, temprect.Left, temprect.Top, temprect.Right, temprect.Bottom)
                     End Select
                     OldROP2 = SetROP2(hdc, OldROP2)
                     WrkPen = SelectObject(hdc, WrkPen)
@@ -334,7 +334,7 @@ Partial Friend Class frmMain
                     ' The comparisons are strict, so a pointer exactly on the border is not
                     ' inside. This body test runs before the handle loop, so a handle lying inside
                     ' the body shows SizeAll.
-                    If (temprect.Left_Renamed < X And temprect.Top < Y And temprect.Right_Renamed > X And temprect.Bottom > Y) Then
+                    If (temprect.Left < X And temprect.Top < Y And temprect.Right > X And temprect.Bottom > Y) Then
                         Picture1.Cursor = System.Windows.Forms.Cursors.SizeAll
                         Exit Sub
                     End If
@@ -358,7 +358,7 @@ Partial Friend Class frmMain
                 ' The first handle containing the pointer wins. The cursor shapes match the edges
                 ' that handles 1 to 8 resize.
                 For i = 1 To 8
-                    If objectindex(currentindex).mark(i).Left_Renamed < X And objectindex(currentindex).mark(i).Top < Y And objectindex(currentindex).mark(i).Right_Renamed > X And objectindex(currentindex).mark(i).Bottom > Y Then
+                    If objectindex(currentindex).mark(i).Left < X And objectindex(currentindex).mark(i).Top < Y And objectindex(currentindex).mark(i).Right > X And objectindex(currentindex).mark(i).Bottom > Y Then
                         Select Case i
                             Case 1, 4
                                 Picture1.Cursor = System.Windows.Forms.Cursors.SizeNWSE

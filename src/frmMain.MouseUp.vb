@@ -98,27 +98,27 @@ Partial Friend Class frmMain
                             point1.X = CInt(x - orgx)
                             point1.Y = CInt(y - orgy)
                             If selobjtype <> SelGroup3 Then
-                                If (obj(j).r.Left_Renamed + point1.X) <= (-30000) Then
-                                    x = orgx - 30000 - obj(j).r.Left_Renamed
+                                If (obj(j).r.Left + point1.X) <= (-30000) Then
+                                    x = orgx - 30000 - obj(j).r.Left
                                 End If
                                 If (obj(j).r.Top + point1.Y) <= (-30000) Then
                                     y = orgy - 30000 - obj(j).r.Top
                                 End If
-                                If (obj(j).r.Right_Renamed + point1.X) >= 30000 Then
-                                    x = orgx + 30000 - obj(j).r.Right_Renamed
+                                If (obj(j).r.Right + point1.X) >= 30000 Then
+                                    x = orgx + 30000 - obj(j).r.Right
                                 End If
                                 If (obj(j).r.Bottom + point1.Y) >= 30000 Then
                                     y = orgy + 30000 - obj(j).r.Bottom
                                 End If
                             Else
-                                If (groupMinRect.Left_Renamed + point1.X) <= (-30000) Then
-                                    x = orgx - 30000 - groupMinRect.Left_Renamed
+                                If (groupMinRect.Left + point1.X) <= (-30000) Then
+                                    x = orgx - 30000 - groupMinRect.Left
                                 End If
                                 If (groupMinRect.Top + point1.Y) <= (-30000) Then
                                     y = orgy - 30000 - groupMinRect.Top
                                 End If
-                                If (groupMinRect.Right_Renamed + point1.X) >= 30000 Then
-                                    x = orgx + 30000 - groupMinRect.Right_Renamed
+                                If (groupMinRect.Right + point1.X) >= 30000 Then
+                                    x = orgx + 30000 - groupMinRect.Right
                                 End If
                                 If (groupMinRect.Bottom + point1.Y) >= 30000 Then
                                     y = orgy + 30000 - groupMinRect.Bottom
@@ -140,7 +140,7 @@ Partial Friend Class frmMain
 
                                 'サンプル見本.fmlでサイズの（－）が利用できるようになり、Roundrectモードによる判定が出来なくなるため修正
                                 '2006.05.25 ADD
-                                If obj(j).r.Left_Renamed <> tempRect1.Left_Renamed Or obj(j).r.Top <> tempRect1.Top Or obj(j).r.Right_Renamed <> tempRect1.Right_Renamed Or obj(j).r.Bottom <> tempRect1.Bottom Then
+                                If obj(j).r.Left <> tempRect1.Left Or obj(j).r.Top <> tempRect1.Top Or obj(j).r.Right <> tempRect1.Right Or obj(j).r.Bottom <> tempRect1.Bottom Then
                                     'サンプル見本.fmlでサイズの（－）が利用できるようになり、Roundrectモードによる判定が出来なくなるため修正
                                     '2006.05.25 ADD
                                     If objectindex(currentindex).objtype <> LINEOBJECT1 And objectindex(currentindex).objtype <> LINEOBJECT2 Then
@@ -151,9 +151,9 @@ Partial Friend Class frmMain
                                         LogInvalidateRect(obj(j).r, TwipsToPixel(obj(j).penWidth, DpiX), 1, Picture1)
                                     End If
                                     UndoInfoSet(4)
-                                    obj(j).r.Left_Renamed = obj(j).r.Left_Renamed + point1.X
+                                    obj(j).r.Left = obj(j).r.Left + point1.X
                                     obj(j).r.Top = obj(j).r.Top + point1.Y
-                                    obj(j).r.Right_Renamed = obj(j).r.Right_Renamed + point1.X
+                                    obj(j).r.Right = obj(j).r.Right + point1.X
                                     obj(j).r.Bottom = obj(j).r.Bottom + point1.Y
 
                                     bFormModify = True
@@ -167,7 +167,7 @@ Partial Friend Class frmMain
                                 End If
                                 ObjectPositionDisp(objectindex(currentindex).objtype, obj(objectindex(currentindex).objno).r)
                             Else
-                                If groupMinRect.Left_Renamed <> temprect.Left_Renamed Or groupMinRect.Top <> temprect.Top Or groupMinRect.Right_Renamed <> temprect.Right_Renamed Or groupMinRect.Bottom <> temprect.Bottom Then
+                                If groupMinRect.Left <> temprect.Left Or groupMinRect.Top <> temprect.Top Or groupMinRect.Right <> temprect.Right Or groupMinRect.Bottom <> temprect.Bottom Then
                                     LogInvalidateRect(groupMinRect, maxPenWidth, 0, Picture1)
                                     UndoInfoSet(4)
                                     groupMinRect = temprect
@@ -178,9 +178,9 @@ Partial Friend Class frmMain
                                         ' Each member is placed from its saved mark(0) plus the
                                         ' offset, not from its current r, so the drag offset is
                                         ' applied once relative to the drag start.
-                                        obj(objectindex(n).objno).r.Left_Renamed = objectindex(n).mark(0).Left_Renamed + point1.X
+                                        obj(objectindex(n).objno).r.Left = objectindex(n).mark(0).Left + point1.X
                                         obj(objectindex(n).objno).r.Top = objectindex(n).mark(0).Top + point1.Y
-                                        obj(objectindex(n).objno).r.Right_Renamed = objectindex(n).mark(0).Right_Renamed + point1.X
+                                        obj(objectindex(n).objno).r.Right = objectindex(n).mark(0).Right + point1.X
                                         obj(objectindex(n).objno).r.Bottom = objectindex(n).mark(0).Bottom + point1.Y
                                         MarkSet(n, False, Picture1)
                                     End If
@@ -196,13 +196,13 @@ Partial Friend Class frmMain
                             point1 = GetGridAdjustPoint(point1)
                             endx = point1.X
                             endy = point1.Y
-                            Rtemp.Left_Renamed = BasePoint.X
+                            Rtemp.Left = BasePoint.X
                             Rtemp.Top = BasePoint.Y
-                            Rtemp.Right_Renamed = RectPoint.X
+                            Rtemp.Right = RectPoint.X
                             Rtemp.Bottom = RectPoint.Y
                             Rtemp = SearchRectGet(Rtemp, objectindex(currentindex).objtype)
                             tempRect1 = SearchRectGet(objectindex(currentindex).mark(0), objectindex(currentindex).objtype)
-                            If Rtemp.Left_Renamed <> tempRect1.Left_Renamed Or Rtemp.Top <> tempRect1.Top Or Rtemp.Right_Renamed <> tempRect1.Right_Renamed Or Rtemp.Bottom <> tempRect1.Bottom Then
+                            If Rtemp.Left <> tempRect1.Left Or Rtemp.Top <> tempRect1.Top Or Rtemp.Right <> tempRect1.Right Or Rtemp.Bottom <> tempRect1.Bottom Then
 
                                 'サンプル見本.fmlでサイズの（－）が利用できるようになり、Roundrectモードによる判定が出来なくなるため修正
                                 '2006.05.25 ADD
@@ -234,7 +234,7 @@ Partial Friend Class frmMain
                             hOldPen = SelectObject(CInt(hDC), hBlackDotPen)
                             hOldBrush = SelectObject(CInt(hDC), hNullBrush)
                             rop = SetROP2(CInt(hDC), R2_NOT)
-                            i = Rectangle(CInt(hDC), temprect.Left_Renamed, temprect.Top, temprect.Right_Renamed, temprect.Bottom)
+                            i = Rectangle(CInt(hDC), temprect.Left, temprect.Top, temprect.Right, temprect.Bottom)
                             hOldBrush = SelectObject(CInt(hDC), hOldBrush)
                             rop = SetROP2(CInt(hDC), rop)
                             hOldPen = SelectObject(CInt(hDC), hOldPen)
@@ -246,7 +246,7 @@ Partial Friend Class frmMain
                     ' Rectangles (30) and hexagons (70) need a non-empty area. Lines (10, 20) need
                     ' only one differing coordinate. Example: (100,200,500,200) is added as a line
                     ' but rejected as a rectangle.
-                    If ((IsRectEmpty(Rtemp) = 0 And mode = MODE_RECT) Or (IsRectEmpty(Rtemp) = 0 And mode = MODE_CIRCLE)) Or (((Rtemp.Left_Renamed <> Rtemp.Right_Renamed) Or (Rtemp.Top <> Rtemp.Bottom)) And (mode = MODE_LINE1 Or mode = MODE_LINE2)) Then '2005.01.31 MOD
+                    If ((IsRectEmpty(Rtemp) = 0 And mode = MODE_RECT) Or (IsRectEmpty(Rtemp) = 0 And mode = MODE_CIRCLE)) Or (((Rtemp.Left <> Rtemp.Right) Or (Rtemp.Top <> Rtemp.Bottom)) And (mode = MODE_LINE1 Or mode = MODE_LINE2)) Then '2005.01.31 MOD
                         '長方形矩形幅０に制限  2005.01.25
                         GraphicsAdd(Rtemp, mode)
                     End If
@@ -328,7 +328,7 @@ Partial Friend Class frmMain
         ' CByte raises OverflowException when indx exceeds 255.
         objectindex(currentindex).objno = CByte(indx)
         objectindex(currentindex).objtype = objtype '2004.11.15 MOD
-        objectindex(currentindex).lock_Renamed = 0
+        objectindex(currentindex).locked = 0
         mnuObjectLine2.Checked = False
         selobjtype = objtype
         ' The new object becomes the only selected one.
@@ -452,7 +452,7 @@ Partial Friend Class frmMain
 		objectindex(currentindex).fieldType = tempFieldType '2016.08.26 ADD
 		objectindex(currentindex).objno = CByte(indx)
 		objectindex(currentindex).objtype = BARCODEOBJECT
-		objectindex(currentindex).lock_Renamed = 0
+		objectindex(currentindex).locked = 0
 		mnuObjectLine2.Checked = False
 		selobjtype = BARCODEOBJECT
 		objectindex(currentindex).GrpNo = 1

@@ -43,7 +43,7 @@ Partial Friend Class frmMain
                 Case Else
             End Select
 
-            sbStatusBar.Panels(3).Text = sdat & " X: " & VB6.Format(TwipsToMM(r.Left_Renamed), "####0.0") & " Y: " & VB6.Format(TwipsToMM(r.Top), "####0.0") & " W: " & VB6.Format(TwipsToMM(r.Right_Renamed - r.Left_Renamed), "####0.0") & " H: " & VB6.Format(TwipsToMM(r.Bottom - r.Top), "####0.0")
+            sbStatusBar.Panels(3).Text = sdat & " X: " & VB6.Format(TwipsToMM(r.Left), "####0.0") & " Y: " & VB6.Format(TwipsToMM(r.Top), "####0.0") & " W: " & VB6.Format(TwipsToMM(r.Right - r.Left), "####0.0") & " H: " & VB6.Format(TwipsToMM(r.Bottom - r.Top), "####0.0")
         Else
             sbStatusBar.Panels(3).Text = ""
         End If
@@ -247,7 +247,7 @@ Partial Friend Class frmMain
         If bS And selobjtype = LINEOBJECT2 Then
             ' A vertical leader line cannot be resized left or right, and a horizontal one not up
             ' or down, since either would make it diagonal.
-            If (obj(objno).r.Left_Renamed = obj(objno).r.Right_Renamed And (direction = 2 Or direction = 3)) Or (obj(objno).r.Top = obj(objno).r.Bottom And (direction = 0 Or direction = 1)) Then
+            If (obj(objno).r.Left = obj(objno).r.Right And (direction = 2 Or direction = 3)) Or (obj(objno).r.Top = obj(objno).r.Bottom And (direction = 0 Or direction = 1)) Then
                 Exit Sub
             End If
         End If
@@ -282,10 +282,10 @@ Partial Friend Class frmMain
                     buf = cr.Bottom
                     If buf + pixy >= 30000 Then GoTo ObjectMOvebreak
                 Case 2
-                    buf = cr.Left_Renamed
+                    buf = cr.Left
                     If buf - pixx <= -30000 Then GoTo ObjectMOvebreak
                 Case 3
-                    buf = cr.Right_Renamed
+                    buf = cr.Right
                     If buf + pixx >= 30000 Then GoTo ObjectMOvebreak
             End Select
         Else
@@ -294,7 +294,7 @@ Partial Friend Class frmMain
                     buf = cr.Bottom
                     If buf + pixy >= 30000 Then GoTo ObjectMOvebreak
                 Case 2, 3
-                    buf = cr.Right_Renamed
+                    buf = cr.Right
                     If buf + pixx >= 30000 Then GoTo ObjectMOvebreak
             End Select
         End If
@@ -338,9 +338,9 @@ Partial Friend Class frmMain
                 pixy = buf - i
             Case Else
                 If bS = False Then
-                    i = cr.Left_Renamed
+                    i = cr.Left
                 Else
-                    i = cr.Right_Renamed
+                    i = cr.Right
                 End If
                 buf = i * 254 / 144
                 cntX = buf \ 10
@@ -367,37 +367,37 @@ Partial Friend Class frmMain
         End Select
 
         If bS = False Then
-            nr.Left_Renamed = cr.Left_Renamed + pixx
+            nr.Left = cr.Left + pixx
             nr.Top = cr.Top + pixy
-            nr.Right_Renamed = cr.Right_Renamed + pixx
+            nr.Right = cr.Right + pixx
             nr.Bottom = cr.Bottom + pixy
             direction = -1
         Else
             Select Case direction
                 Case 0
-                    nr.Left_Renamed = cr.Left_Renamed
+                    nr.Left = cr.Left
                     nr.Top = cr.Top
-                    nr.Right_Renamed = cr.Right_Renamed
+                    nr.Right = cr.Right
                     nr.Bottom = cr.Bottom + pixy
                 Case 1
-                    nr.Left_Renamed = cr.Left_Renamed
+                    nr.Left = cr.Left
                     nr.Top = cr.Top
-                    nr.Right_Renamed = cr.Right_Renamed
+                    nr.Right = cr.Right
                     nr.Bottom = cr.Bottom + pixy
                 Case 2
-                    nr.Left_Renamed = cr.Left_Renamed
+                    nr.Left = cr.Left
                     nr.Top = cr.Top
-                    nr.Right_Renamed = cr.Right_Renamed + pixx
+                    nr.Right = cr.Right + pixx
                     nr.Bottom = cr.Bottom
                 Case 3
-                    nr.Left_Renamed = cr.Left_Renamed
+                    nr.Left = cr.Left
                     nr.Top = cr.Top
-                    nr.Right_Renamed = cr.Right_Renamed + pixx
+                    nr.Right = cr.Right + pixx
                     nr.Bottom = cr.Bottom
                 Case Else
-                    nr.Left_Renamed = cr.Left_Renamed
+                    nr.Left = cr.Left
                     nr.Top = cr.Top
-                    nr.Right_Renamed = cr.Right_Renamed
+                    nr.Right = cr.Right
                     nr.Bottom = cr.Bottom
                     direction = -1
             End Select
@@ -410,17 +410,17 @@ Partial Friend Class frmMain
         If bS Then
             Select Case selobjtype
                 Case LINEOBJECT1 '線分
-                    If nr.Left_Renamed = nr.Right_Renamed And nr.Top = nr.Bottom Then GoTo ObjectMOvebreak
+                    If nr.Left = nr.Right And nr.Top = nr.Bottom Then GoTo ObjectMOvebreak
                     If nr.Top <= nr.Bottom Then 'y軸がプラス
-                        If nr.Right_Renamed < nr.Left_Renamed Or nr.Bottom < nr.Top Then GoTo ObjectMOvebreak
+                        If nr.Right < nr.Left Or nr.Bottom < nr.Top Then GoTo ObjectMOvebreak
                     Else
-                        If nr.Right_Renamed < nr.Left_Renamed Or nr.Bottom > nr.Top Then GoTo ObjectMOvebreak
+                        If nr.Right < nr.Left Or nr.Bottom > nr.Top Then GoTo ObjectMOvebreak
                     End If
                 Case LINEOBJECT2 '指示線
-                    If nr.Left_Renamed <> nr.Right_Renamed And nr.Top <> nr.Bottom Then GoTo ObjectMOvebreak
-                    If nr.Left_Renamed = nr.Right_Renamed And nr.Top = nr.Bottom Then GoTo ObjectMOvebreak
+                    If nr.Left <> nr.Right And nr.Top <> nr.Bottom Then GoTo ObjectMOvebreak
+                    If nr.Left = nr.Right And nr.Top = nr.Bottom Then GoTo ObjectMOvebreak
                 Case Else
-                    If nr.Left_Renamed + 5 >= nr.Right_Renamed Or nr.Top + 5 >= nr.Bottom Then GoTo ObjectMOvebreak
+                    If nr.Left + 5 >= nr.Right Or nr.Top + 5 >= nr.Bottom Then GoTo ObjectMOvebreak
             End Select
         End If
         If selobjtype <> SelGroup3 Then		'単体
@@ -445,9 +445,9 @@ Partial Friend Class frmMain
             For Index2 = 0 To formheader.nObject - 1
                 If objectindex(Index2).GrpNo > 0 Then
                     MarkFree(Index2, False)
-                    obj(objectindex(Index2).objno).r.Left_Renamed = obj(objectindex(Index2).objno).r.Left_Renamed + pixx
+                    obj(objectindex(Index2).objno).r.Left = obj(objectindex(Index2).objno).r.Left + pixx
                     obj(objectindex(Index2).objno).r.Top = obj(objectindex(Index2).objno).r.Top + pixy
-                    obj(objectindex(Index2).objno).r.Right_Renamed = obj(objectindex(Index2).objno).r.Right_Renamed + pixx
+                    obj(objectindex(Index2).objno).r.Right = obj(objectindex(Index2).objno).r.Right + pixx
                     obj(objectindex(Index2).objno).r.Bottom = obj(objectindex(Index2).objno).r.Bottom + pixy
                 End If
             Next Index2
@@ -484,7 +484,7 @@ ObjectMOvebreak:
         End If
 
         Dim flg As Short = 1
-        If r.Left_Renamed = r.Right_Renamed Then 'y軸
+        If r.Left = r.Right Then 'y軸
             dX = 1
             dY = 0
         ElseIf r.Top = r.Bottom Then
@@ -492,10 +492,10 @@ ObjectMOvebreak:
         Else
             ' Diagonal lines are normalised so Left <= Right. Top and Bottom are swapped with them
             ' so the same two endpoints are kept.
-            If r.Left_Renamed > r.Right_Renamed Then
-                Dim wp As Integer = r.Right_Renamed
-                r.Right_Renamed = r.Left_Renamed
-                r.Left_Renamed = wp
+            If r.Left > r.Right Then
+                Dim wp As Integer = r.Right
+                r.Right = r.Left
+                r.Left = wp
 
                 wp = r.Bottom
                 r.Bottom = r.Top
@@ -508,15 +508,15 @@ ObjectMOvebreak:
             ' After the swap, Bottom < Top means the line rises to the right, so the parallelogram
             ' uses the other pair of offsets.
             If r.Bottom < r.Top Then 'y軸マイナス
-                sp(0).X = r.Left_Renamed + w : sp(0).Y = r.Top + w
-                sp(1).X = r.Left_Renamed - w : sp(1).Y = r.Top - w
-                sp(2).X = r.Right_Renamed - w : sp(2).Y = r.Bottom - w
-                sp(3).X = r.Right_Renamed + w : sp(3).Y = r.Bottom + w
+                sp(0).X = r.Left + w : sp(0).Y = r.Top + w
+                sp(1).X = r.Left - w : sp(1).Y = r.Top - w
+                sp(2).X = r.Right - w : sp(2).Y = r.Bottom - w
+                sp(3).X = r.Right + w : sp(3).Y = r.Bottom + w
             Else
-                sp(0).X = r.Left_Renamed - w : sp(0).Y = r.Top + w
-                sp(1).X = r.Left_Renamed + w : sp(1).Y = r.Top - w
-                sp(2).X = r.Right_Renamed + w : sp(2).Y = r.Bottom - w
-                sp(3).X = r.Right_Renamed - w : sp(3).Y = r.Bottom + w
+                sp(0).X = r.Left - w : sp(0).Y = r.Top + w
+                sp(1).X = r.Left + w : sp(1).Y = r.Top - w
+                sp(2).X = r.Right + w : sp(2).Y = r.Bottom - w
+                sp(3).X = r.Right - w : sp(3).Y = r.Bottom + w
             End If
             ' The region is deleted on every path, because a GDI region stays allocated until
             ' DeleteObject is called.
@@ -528,10 +528,10 @@ ObjectMOvebreak:
             End If
             DeleteObject(rgn)
         Else
-            sp(0).X = r.Left_Renamed - (w * dX) + (w * dY) : sp(0).Y = r.Top - (w * dY) + (w * dX)
-            sp(1).X = r.Left_Renamed + (w * dX) + (w * dY) : sp(1).Y = r.Top + (w * dY) + (w * dX)
-            sp(2).X = r.Right_Renamed + (w * dX) - (w * dY) : sp(2).Y = r.Bottom + (w * dY) - (w * dX)
-            sp(3).X = r.Right_Renamed - (w * dX) - (w * dY) : sp(3).Y = r.Bottom - (w * dY) - (w * dX)
+            sp(0).X = r.Left - (w * dX) + (w * dY) : sp(0).Y = r.Top - (w * dY) + (w * dX)
+            sp(1).X = r.Left + (w * dX) + (w * dY) : sp(1).Y = r.Top + (w * dY) + (w * dX)
+            sp(2).X = r.Right + (w * dX) - (w * dY) : sp(2).Y = r.Bottom + (w * dY) - (w * dX)
+            sp(3).X = r.Right - (w * dX) - (w * dY) : sp(3).Y = r.Bottom - (w * dY) - (w * dX)
             rgn = CreatePolygonRgn(sp(0), 4, WINDING)
             If PtInRegion(rgn, selp.X, selp.Y) Then
                 DeleteObject(rgn)
@@ -567,15 +567,15 @@ ObjectMOvebreak:
         selr = obj(objno).r
 
         If obj(objno).brushStyle <> 0 Then
-            If obj(objno).r.Left_Renamed < selp.X And obj(objno).r.Top < selp.Y And obj(objno).r.Right_Renamed > selp.X And obj(objno).r.Bottom > selp.Y Then  '内部
+            If obj(objno).r.Left < selp.X And obj(objno).r.Top < selp.Y And obj(objno).r.Right > selp.X And obj(objno).r.Bottom > selp.Y Then  '内部
                 SelectRect = True
                 Exit Function
             End If
         Else
             ' The band is capped at half the width and height so the inner rectangle never turns
             ' inside out.
-            If w > (selr.Right_Renamed - selr.Left_Renamed) / 2 Then
-                wx = (selr.Right_Renamed - selr.Left_Renamed) / 2
+            If w > (selr.Right - selr.Left) / 2 Then
+                wx = (selr.Right - selr.Left) / 2
             Else
                 wx = w
             End If
@@ -586,10 +586,10 @@ ObjectMOvebreak:
                 wy = w
             End If
 
-            w1 = CreateRectRgn(selr.Left_Renamed, selr.Top, selr.Right_Renamed, selr.Bottom)
-            selr.Left_Renamed = selr.Left_Renamed + wx : selr.Top = selr.Top + wy
-            selr.Right_Renamed = selr.Right_Renamed - wx : selr.Bottom = selr.Bottom - wy
-            w2 = CreateRectRgn(selr.Left_Renamed, selr.Top, selr.Right_Renamed, selr.Bottom)
+            w1 = CreateRectRgn(selr.Left, selr.Top, selr.Right, selr.Bottom)
+            selr.Left = selr.Left + wx : selr.Top = selr.Top + wy
+            selr.Right = selr.Right - wx : selr.Bottom = selr.Bottom - wy
+            w2 = CreateRectRgn(selr.Left, selr.Top, selr.Right, selr.Bottom)
             ' CombineRgn needs an existing destination region, so w3 starts as a 1x1 placeholder.
             ' The result code stored in w is not used.
             w3 = CreateRectRgn(0, 0, 1, 1)

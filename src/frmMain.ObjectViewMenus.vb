@@ -15,7 +15,7 @@ Partial Friend Class frmMain
         Dim i As Short
 
         ' A locked object is never deleted, and none of its counters or handles are touched.
-        If objectindex(Index).lock_Renamed = 1 Then
+        If objectindex(Index).locked = 1 Then
             Exit Sub
         End If
 
@@ -235,7 +235,7 @@ Partial Friend Class frmMain
             For i = 0 To formheader.nObject - 1
                 If objectindex(i).GrpNo = 1 Then
                     objectindex(i).GrpNo = 1
-                    objectindex(i).lock_Renamed = 1
+                    objectindex(i).locked = 1
                 End If
 
             Next
@@ -244,7 +244,7 @@ Partial Friend Class frmMain
         Else
             For i = 0 To formheader.nObject - 1
                 If objectindex(i).GrpNo = 1 Then
-                    objectindex(i).lock_Renamed = 0
+                    objectindex(i).locked = 0
                 End If
 
             Next
@@ -359,8 +359,8 @@ Partial Friend Class frmMain
         ' Unlock clears the lock on every object, not only selected ones, and leaves undo
         ' information as it is.
         For index = 0 To formheader.nObject - 1
-            If objectindex(index).lock_Renamed = 1 Then
-                objectindex(index).lock_Renamed = 0
+            If objectindex(index).locked = 1 Then
+                objectindex(index).locked = 0
             End If
         Next
 
@@ -583,7 +583,7 @@ Partial Friend Class frmMain
 
         ' 2009Autumn K21-1
         If selobjtype <> SelGroup3 And currentindex >= 0 Then
-            If objectindex(currentindex).lock_Renamed = 1 And KeyCode <> Keys.Enter Then
+            If objectindex(currentindex).locked = 1 And KeyCode <> Keys.Enter Then
                 Exit Sub
             End If
         End If
@@ -763,14 +763,14 @@ Partial Friend Class frmMain
                     If markpos >= 0 And markpos < 9 Then
                         If selobjtype <> SelGroup3 Then
                             '2010
-                            If objectindex(currentindex).lock_Renamed = 1 Then
+                            If objectindex(currentindex).locked = 1 Then
                                 bTrack = False
                                 Call ObjectPositionDisp(objectindex(currentindex).objtype, obj(objectindex(currentindex).objno).r)
                                 Call MarkSet(currentindex, False, Picture1)
                             End If
                         Else
                             For index = 0 To formheader.nObject - 1
-                                If (objectindex(index).GrpNo = 1) And (objectindex(index).lock_Renamed = 1) Then
+                                If (objectindex(index).GrpNo = 1) And (objectindex(index).locked = 1) Then
                                     bTrack = False
                                     sbStatusBar.Panels(3).Text = ""
                                     Exit For
@@ -783,7 +783,7 @@ Partial Friend Class frmMain
                     ' markpos 0 drags the whole object, so the adjustment is taken from the
                     ' top-left of temprect.
                     If markpos = 0 Then
-                        moveAdjust.x = temprect.Left_Renamed ' change from center to MDR ver1 K5
+                        moveAdjust.x = temprect.Left ' change from center to MDR ver1 K5
                         moveAdjust.y = temprect.Top
                         moveAdjust = ModGet(moveAdjust)
                         bFirst = True
@@ -819,9 +819,9 @@ Partial Friend Class frmMain
                         End If
                     End If
                     ' The new shape starts as a zero-size rectangle at the press point.
-                    temprect.Left_Renamed = x
+                    temprect.Left = x
                     temprect.Top = y
-                    temprect.Right_Renamed = x
+                    temprect.Right = x
                     temprect.Bottom = y
                     Call MarkFree(-1, True)
                     bTrack = True

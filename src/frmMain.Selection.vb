@@ -40,7 +40,7 @@ Partial Friend Class frmMain
                 'ポイントの検索
                 For i = 1 To 8 Step 1
                     temprect = objectindex(currentindex).mark(i)
-                    If (temprect.Left_Renamed <= X And temprect.Top <= Y And temprect.Right_Renamed >= X And temprect.Bottom >= Y) Then
+                    If (temprect.Left <= X And temprect.Top <= Y And temprect.Right >= X And temprect.Bottom >= Y) Then
                         bTrack = True
                         markpos = i
                         temprect = obj(objectindex(currentindex).objno).r
@@ -74,7 +74,7 @@ Partial Friend Class frmMain
                             selobjtype = objectindex(currentindex).objtype
                         End If
                     Else
-                        If (temprect.Left_Renamed <= X And temprect.Top <= Y And temprect.Right_Renamed >= X And temprect.Bottom >= Y) Then
+                        If (temprect.Left <= X And temprect.Top <= Y And temprect.Right >= X And temprect.Bottom >= Y) Then
                             bTrack = True
                             markpos = 0
                             temprect = obj(MarkObj).r
@@ -104,7 +104,7 @@ Partial Friend Class frmMain
                                 Exit For
                             End If
                         Else
-                            If obj(objectindex(i).objno).r.Left_Renamed <= X And obj(objectindex(i).objno).r.Top <= Y And obj(objectindex(i).objno).r.Right_Renamed >= X And obj(objectindex(i).objno).r.Bottom >= Y Then
+                            If obj(objectindex(i).objno).r.Left <= X And obj(objectindex(i).objno).r.Top <= Y And obj(objectindex(i).objno).r.Right >= X And obj(objectindex(i).objno).r.Bottom >= Y Then
                                 bTrack = True
                                 markpos = 0
                                 temprect = groupMinRect
@@ -146,14 +146,14 @@ Partial Friend Class frmMain
                         MarkObj = objectindex(i).objno
                         ' Locked objects are skipped only while Ctrl is held; a plain click still
                         ' selects them.
-                        If objectindex(i).lock_Renamed = 0 Or bCtrlKey = False Then
+                        If objectindex(i).locked = 0 Or bCtrlKey = False Then
                             temprect = SearchRectGet(obj(MarkObj).r, objectindex(i).objtype)
                             If objectindex(i).objtype = LINEOBJECT1 Or objectindex(i).objtype = LINEOBJECT2 Then
                                 bSearchingFlg = SelectLine(temprect, obj(MarkObj).penWidth, X, Y)
                             ElseIf objectindex(i).objtype = RECTOBJECT Or objectindex(i).objtype = CIRCLEOBJECT Then
                                 bSearchingFlg = SelectRect(i, X, Y)
                             Else
-                                If temprect.Left_Renamed <= X And temprect.Top <= Y And temprect.Right_Renamed >= X And temprect.Bottom >= Y Then
+                                If temprect.Left <= X And temprect.Top <= Y And temprect.Right >= X And temprect.Bottom >= Y Then
                                     bSearchingFlg = True
                                 End If
                             End If
@@ -219,9 +219,9 @@ Partial Friend Class frmMain
         bSearchingLock = True
         If nSelectObject > 1 Then
             ' Extreme start values make the first member set every edge.
-            groupMinRect.Left_Renamed = 2147483647
+            groupMinRect.Left = 2147483647
             groupMinRect.Top = 2147483647
-            groupMinRect.Right_Renamed = -2147483648!
+            groupMinRect.Right = -2147483648!
             groupMinRect.Bottom = -2147483648!
             maxPenWidth = 0
 
@@ -229,7 +229,7 @@ Partial Friend Class frmMain
                 If objectindex(j).GrpNo = 1 Then
                     ' Type 0 is passed for every member, not its own objtype.
                     itemRect = SearchRectGet(obj(objectindex(j).objno).r, 0)
-                    If objectindex(j).lock_Renamed = 0 Then
+                    If objectindex(j).locked = 0 Then
                         bSearchingLock = False
                     End If
 
@@ -237,19 +237,19 @@ Partial Friend Class frmMain
                     ' groupLeftPosition and groupRightPosition from the topmost one.
                     ' GroupPositionAdjust aligns to these. The tests are strict, so on equal edges
                     ' the earlier index keeps the role.
-                    If groupMinRect.Left_Renamed > itemRect.Left_Renamed Then
-                        groupMinRect.Left_Renamed = itemRect.Left_Renamed
+                    If groupMinRect.Left > itemRect.Left Then
+                        groupMinRect.Left = itemRect.Left
                         groupTopPosition = itemRect.Top
                         groupBottomPosition = itemRect.Bottom
                     End If
 
                     If groupMinRect.Top > itemRect.Top Then
                         groupMinRect.Top = itemRect.Top
-                        groupLeftPosition = itemRect.Left_Renamed
-                        groupRightPosition = itemRect.Right_Renamed
+                        groupLeftPosition = itemRect.Left
+                        groupRightPosition = itemRect.Right
                     End If
-                    If groupMinRect.Right_Renamed < itemRect.Right_Renamed Then
-                        groupMinRect.Right_Renamed = itemRect.Right_Renamed
+                    If groupMinRect.Right < itemRect.Right Then
+                        groupMinRect.Right = itemRect.Right
                     End If
                     If groupMinRect.Bottom < itemRect.Bottom Then
                         groupMinRect.Bottom = itemRect.Bottom
@@ -275,7 +275,7 @@ Partial Friend Class frmMain
             ' repainted.
             MarkFree(-1)
         ElseIf nSelectObject = 1 Then
-            If objectindex(currentindex).lock_Renamed = 1 Then
+            If objectindex(currentindex).locked = 1 Then
                 mnuObjectLock.Checked = True
                 tsbObjectLock.Checked = True
             Else
@@ -302,36 +302,36 @@ Partial Friend Class frmMain
             Case -1                                             '選択領域外の場合
                 ' Nothing hit: temprect starts as a zero-size rectangle at the click point.
                 currentindex = -1
-                temprect.Left_Renamed = X
+                temprect.Left = X
                 temprect.Top = Y
-                temprect.Right_Renamed = X
+                temprect.Right = X
                 temprect.Bottom = Y
                 bTrack = True
 
             Case 1                                              '左上の場合
                 ' BasePoint is the corner opposite the grabbed handle and RectPoint the grabbed
                 ' one. Side handles reuse a neighbouring corner's pair.
-                BasePoint.X = obj(MarkObj).r.Right_Renamed
+                BasePoint.X = obj(MarkObj).r.Right
                 BasePoint.Y = obj(MarkObj).r.Bottom
-                RectPoint.X = obj(MarkObj).r.Left_Renamed
+                RectPoint.X = obj(MarkObj).r.Left
                 RectPoint.Y = obj(MarkObj).r.Top
 
             Case 2, 5
-                BasePoint.X = obj(MarkObj).r.Left_Renamed '右上、右中の場合
+                BasePoint.X = obj(MarkObj).r.Left '右上、右中の場合
                 BasePoint.Y = obj(MarkObj).r.Bottom
-                RectPoint.X = obj(MarkObj).r.Right_Renamed
+                RectPoint.X = obj(MarkObj).r.Right
                 RectPoint.Y = obj(MarkObj).r.Top
 
             Case 3, 7                                           '左下、左中
-                BasePoint.X = obj(MarkObj).r.Right_Renamed
+                BasePoint.X = obj(MarkObj).r.Right
                 BasePoint.Y = obj(MarkObj).r.Top
-                RectPoint.X = obj(MarkObj).r.Left_Renamed
+                RectPoint.X = obj(MarkObj).r.Left
                 RectPoint.Y = obj(MarkObj).r.Bottom
 
             Case 4, 6, 8                                        '右下、下、中の場合
-                BasePoint.X = obj(MarkObj).r.Left_Renamed
+                BasePoint.X = obj(MarkObj).r.Left
                 BasePoint.Y = obj(MarkObj).r.Top
-                RectPoint.X = obj(MarkObj).r.Right_Renamed
+                RectPoint.X = obj(MarkObj).r.Right
                 RectPoint.Y = obj(MarkObj).r.Bottom
 
         End Select
@@ -375,9 +375,9 @@ Partial Friend Class frmMain
                         temprect = objectindex(i).mark(0)
                     Else
                         ' A zeroed handle matches the hit test only at the point (0,0).
-                        objectindex(i).mark(j).Left_Renamed = 0
+                        objectindex(i).mark(j).Left = 0
                         objectindex(i).mark(j).Top = 0
-                        objectindex(i).mark(j).Right_Renamed = 0
+                        objectindex(i).mark(j).Right = 0
                         objectindex(i).mark(j).Bottom = 0
                     End If
                     If j = 8 Then
@@ -438,9 +438,9 @@ Partial Friend Class frmMain
         Dim objno As Integer
 
         nSelectObject = 0
-        groupMinRect.Left_Renamed = 2147483647
+        groupMinRect.Left = 2147483647
         groupMinRect.Top = 2147483647
-        groupMinRect.Right_Renamed = -2147483648!
+        groupMinRect.Right = -2147483648!
         groupMinRect.Bottom = -2147483648!
         bAllLocked = True
         maxPenWidth = 0
@@ -454,8 +454,8 @@ Partial Friend Class frmMain
                     ' whatever GroupRect is. The outer lock test still applies, so locked objects
                     ' are never grouped. Containment is strict, so an object touching the band
                     ' edge is left out.
-                    If (temprect.Left_Renamed > GroupRect.Left_Renamed And temprect.Top > GroupRect.Top And temprect.Right_Renamed < GroupRect.Right_Renamed And temprect.Bottom < GroupRect.Bottom Or selectAll = 1) And objectindex(i).lock_Renamed = 0 Then
-                        If objectindex(i).lock_Renamed = 0 Then '2004.3.24
+                    If (temprect.Left > GroupRect.Left And temprect.Top > GroupRect.Top And temprect.Right < GroupRect.Right And temprect.Bottom < GroupRect.Bottom Or selectAll = 1) And objectindex(i).locked = 0 Then
+                        If objectindex(i).locked = 0 Then '2004.3.24
                             bAllLocked = False
                         End If
                         objectindex(i).GrpNo = 1
@@ -471,18 +471,18 @@ Partial Friend Class frmMain
                             MarkSet(i, False, Picture1)
                         End If
 
-                        If groupMinRect.Left_Renamed > temprect.Left_Renamed Then
-                            groupMinRect.Left_Renamed = temprect.Left_Renamed
+                        If groupMinRect.Left > temprect.Left Then
+                            groupMinRect.Left = temprect.Left
                             groupTopPosition = temprect.Top
                             groupBottomPosition = temprect.Bottom
                         End If
                         If groupMinRect.Top > temprect.Top Then
                             groupMinRect.Top = temprect.Top
-                            groupLeftPosition = temprect.Left_Renamed
-                            groupRightPosition = temprect.Right_Renamed
+                            groupLeftPosition = temprect.Left
+                            groupRightPosition = temprect.Right
                         End If
-                        If groupMinRect.Right_Renamed < temprect.Right_Renamed Then
-                            groupMinRect.Right_Renamed = temprect.Right_Renamed
+                        If groupMinRect.Right < temprect.Right Then
+                            groupMinRect.Right = temprect.Right
                         End If
                         If groupMinRect.Bottom < temprect.Bottom Then
                             groupMinRect.Bottom = temprect.Bottom
@@ -524,13 +524,13 @@ Partial Friend Class frmMain
             ObjectPositionDisp(objectindex(currentindex).objtype, obj(objectindex(currentindex).objno).r)
             ' A single pick is not a group, so both group rectangles are cleared.
             GroupRect.Top = 0
-            GroupRect.Left_Renamed = 0
+            GroupRect.Left = 0
             GroupRect.Bottom = 0
-            GroupRect.Right_Renamed = 0
+            GroupRect.Right = 0
             groupMinRect.Top = 0
-            groupMinRect.Left_Renamed = 0
+            groupMinRect.Left = 0
             groupMinRect.Bottom = 0
-            groupMinRect.Right_Renamed = 0
+            groupMinRect.Right = 0
         Else
             mnuObjectLock.Checked = False
             tsbObjectLock.Checked = False
@@ -561,14 +561,14 @@ Partial Friend Class frmMain
                 groupMinRect.Top = groupTopPosition
                 groupMinRect.Bottom = -2147483648.0#
             Case 1 'LEFT
-                groupMinRect.Left_Renamed = groupLeftPosition
-                groupMinRect.Right_Renamed = -2147483648.0#
+                groupMinRect.Left = groupLeftPosition
+                groupMinRect.Right = -2147483648.0#
             Case 2 'BOTTOM
                 groupMinRect.Bottom = groupBottomPosition
                 groupMinRect.Top = 2147483647
             Case 3 'RIGHT
-                groupMinRect.Right_Renamed = groupRightPosition
-                groupMinRect.Left_Renamed = 2147483647
+                groupMinRect.Right = groupRightPosition
+                groupMinRect.Left = 2147483647
         End Select
 
         For i = 0 To formheader.nObject - 1
@@ -588,10 +588,10 @@ Partial Friend Class frmMain
                                     groupMinRect.Bottom = obj(objectindex(i).objno).r.Bottom
                                 End If
                             Case 1 'left
-                                obj(objectindex(i).objno).r.Right_Renamed = grouperect.Right_Renamed + groupLeftPosition - grouperect.Left_Renamed
-                                obj(objectindex(i).objno).r.Left_Renamed = groupLeftPosition
-                                If obj(objectindex(i).objno).r.Right_Renamed > groupMinRect.Right_Renamed Then
-                                    groupMinRect.Right_Renamed = obj(objectindex(i).objno).r.Right_Renamed
+                                obj(objectindex(i).objno).r.Right = grouperect.Right + groupLeftPosition - grouperect.Left
+                                obj(objectindex(i).objno).r.Left = groupLeftPosition
+                                If obj(objectindex(i).objno).r.Right > groupMinRect.Right Then
+                                    groupMinRect.Right = obj(objectindex(i).objno).r.Right
                                 End If
                             Case 2 'bottom
                                 obj(objectindex(i).objno).r.Top = groupBottomPosition - grouperect.Bottom + grouperect.Top
@@ -600,10 +600,10 @@ Partial Friend Class frmMain
                                     groupMinRect.Top = obj(objectindex(i).objno).r.Top
                                 End If
                             Case 3 'right
-                                obj(objectindex(i).objno).r.Left_Renamed = groupRightPosition - grouperect.Right_Renamed + grouperect.Left_Renamed
-                                obj(objectindex(i).objno).r.Right_Renamed = groupRightPosition
-                                If obj(objectindex(i).objno).r.Left_Renamed < groupMinRect.Left_Renamed Then
-                                    groupMinRect.Left_Renamed = obj(objectindex(i).objno).r.Left_Renamed
+                                obj(objectindex(i).objno).r.Left = groupRightPosition - grouperect.Right + grouperect.Left
+                                obj(objectindex(i).objno).r.Right = groupRightPosition
+                                If obj(objectindex(i).objno).r.Left < groupMinRect.Left Then
+                                    groupMinRect.Left = obj(objectindex(i).objno).r.Left
                                 End If
                         End Select
 
@@ -637,15 +637,15 @@ Partial Friend Class frmMain
                                 End If
 
                             Case 1 'left
-                                ' Horizontal alignment does not check end order. Left_Renamed
-                                ' always goes to the reference here, as Right_Renamed does for
+                                ' Horizontal alignment does not check end order. Left
+                                ' always goes to the reference here, as Right does for
                                 ' right alignment, and the other end keeps its offset.
-                                MoveX = groupLeftPosition - grouperect.Left_Renamed
+                                MoveX = groupLeftPosition - grouperect.Left
                                 MoveY = 0
-                                obj(objectindex(i).objno).r.Right_Renamed = grouperect.Right_Renamed + MoveX
-                                obj(objectindex(i).objno).r.Left_Renamed = groupLeftPosition
-                                If obj(objectindex(i).objno).r.Right_Renamed > groupMinRect.Right_Renamed Then
-                                    groupMinRect.Right_Renamed = obj(objectindex(i).objno).r.Right_Renamed
+                                obj(objectindex(i).objno).r.Right = grouperect.Right + MoveX
+                                obj(objectindex(i).objno).r.Left = groupLeftPosition
+                                If obj(objectindex(i).objno).r.Right > groupMinRect.Right Then
+                                    groupMinRect.Right = obj(objectindex(i).objno).r.Right
                                 End If
 
                             Case 2 'bottom
@@ -669,12 +669,12 @@ Partial Friend Class frmMain
                                 End If
 
                             Case 3 'right
-                                MoveX = groupRightPosition - grouperect.Right_Renamed
+                                MoveX = groupRightPosition - grouperect.Right
                                 MoveY = 0
-                                obj(objectindex(i).objno).r.Left_Renamed = grouperect.Left_Renamed + MoveX
-                                obj(objectindex(i).objno).r.Right_Renamed = groupRightPosition
-                                If obj(objectindex(i).objno).r.Left_Renamed < groupMinRect.Left_Renamed Then
-                                    groupMinRect.Left_Renamed = obj(objectindex(i).objno).r.Left_Renamed
+                                obj(objectindex(i).objno).r.Left = grouperect.Left + MoveX
+                                obj(objectindex(i).objno).r.Right = groupRightPosition
+                                If obj(objectindex(i).objno).r.Left < groupMinRect.Left Then
+                                    groupMinRect.Left = obj(objectindex(i).objno).r.Left
                                 End If
                         End Select
                         nSelectObject = nSelectObject + 1

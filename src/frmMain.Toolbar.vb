@@ -619,7 +619,7 @@ Partial Friend Class frmMain
 				For n1 = 0 To formheader.nObject - 1
 					If objectindex(n1).GrpNo = 1 Then
 						objectindex(n1).GrpNo = 1
-						objectindex(n1).lock_Renamed = 1
+						objectindex(n1).locked = 1
 					End If
 				Next 
 				mnuObjectLock.Checked = True
@@ -627,7 +627,7 @@ Partial Friend Class frmMain
 			Else
 				For n1 = 0 To formheader.nObject - 1
 					If objectindex(n1).GrpNo = 1 Then
-						objectindex(n1).lock_Renamed = 0
+						objectindex(n1).locked = 0
 					End If
 				Next 
 				mnuObjectLock.Checked = False

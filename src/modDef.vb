@@ -700,7 +700,7 @@ Module modDef
         Public fieldType As Byte
         Public objno As Byte
         Public GrpNo As Byte
-        Public lock_Renamed As Byte
+        Public locked As Byte
         ''' <summary>
         ''' reserve holds five Shorts, and mark holds nine RECTs with indexes 0 to 8.
         ''' </summary>
@@ -1096,9 +1096,9 @@ Module modDef
     ''' module.
     ''' </summary>
     Public Structure RECT
-        Public Left_Renamed As Integer
+        Public Left As Integer
         Public Top As Integer
-        Public Right_Renamed As Integer
+        Public Right As Integer
         Public Bottom As Integer
     End Structure
 

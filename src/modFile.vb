@@ -322,9 +322,9 @@ Normal:
             If objectindex(j).GrpNo > 0 Then
                 objectindex(j).GrpNo = 0
                 For k = 0 To 8
-                    objectindex(j).mark(k).Left_Renamed = 0
+                    objectindex(j).mark(k).Left = 0
                     objectindex(j).mark(k).Top = 0
-                    objectindex(j).mark(k).Right_Renamed = 0
+                    objectindex(j).mark(k).Right = 0
                     objectindex(j).mark(k).Bottom = 0
                 Next k
             End If

@@ -347,58 +347,58 @@ Module modForm
 			' the drawing loop skips them.
 			If objectindex(indexpos).objtype = LINEOBJECT1 Or objectindex(indexpos).objtype = LINEOBJECT2 Then
 				For	i = 1 To 8
-					objectindex(indexpos).mark(i).Left_Renamed = 0
+					objectindex(indexpos).mark(i).Left = 0
 					objectindex(indexpos).mark(i).Top = 0
-					objectindex(indexpos).mark(i).Right_Renamed = 0
+					objectindex(indexpos).mark(i).Right = 0
 					objectindex(indexpos).mark(i).Bottom = 0
 				Next i
-				objectindex(indexpos).mark(1).Left_Renamed = obj(objId).r.Left_Renamed - inflateValue / 2
+				objectindex(indexpos).mark(1).Left = obj(objId).r.Left - inflateValue / 2
 				objectindex(indexpos).mark(1).Top = obj(objId).r.Top - inflateValue / 2
-				objectindex(indexpos).mark(1).Right_Renamed = obj(objId).r.Left_Renamed + inflateValue / 2
+				objectindex(indexpos).mark(1).Right = obj(objId).r.Left + inflateValue / 2
 				objectindex(indexpos).mark(1).Bottom = obj(objId).r.Top + inflateValue / 2
 
-				objectindex(indexpos).mark(4).Left_Renamed = obj(objId).r.Right_Renamed - inflateValue / 2
+				objectindex(indexpos).mark(4).Left = obj(objId).r.Right - inflateValue / 2
 				objectindex(indexpos).mark(4).Top = obj(objId).r.Bottom - inflateValue / 2
-				objectindex(indexpos).mark(4).Right_Renamed = obj(objId).r.Right_Renamed + inflateValue / 2
+				objectindex(indexpos).mark(4).Right = obj(objId).r.Right + inflateValue / 2
 				objectindex(indexpos).mark(4).Bottom = obj(objId).r.Bottom + inflateValue / 2
 			Else
-				objectindex(indexpos).mark(1).Left_Renamed = obj(objId).r.Left_Renamed - inflateValue
+				objectindex(indexpos).mark(1).Left = obj(objId).r.Left - inflateValue
 				objectindex(indexpos).mark(1).Top = obj(objId).r.Top - inflateValue
-				objectindex(indexpos).mark(1).Right_Renamed = obj(objId).r.Left_Renamed
+				objectindex(indexpos).mark(1).Right = obj(objId).r.Left
 				objectindex(indexpos).mark(1).Bottom = obj(objId).r.Top
 				
-				objectindex(indexpos).mark(2).Left_Renamed = obj(objId).r.Right_Renamed
+				objectindex(indexpos).mark(2).Left = obj(objId).r.Right
 				objectindex(indexpos).mark(2).Top = obj(objId).r.Top - inflateValue
-				objectindex(indexpos).mark(2).Right_Renamed = obj(objId).r.Right_Renamed + inflateValue
+				objectindex(indexpos).mark(2).Right = obj(objId).r.Right + inflateValue
 				objectindex(indexpos).mark(2).Bottom = obj(objId).r.Top
 				
-				objectindex(indexpos).mark(3).Left_Renamed = obj(objId).r.Left_Renamed - inflateValue
+				objectindex(indexpos).mark(3).Left = obj(objId).r.Left - inflateValue
 				objectindex(indexpos).mark(3).Top = obj(objId).r.Bottom
-				objectindex(indexpos).mark(3).Right_Renamed = obj(objId).r.Left_Renamed
+				objectindex(indexpos).mark(3).Right = obj(objId).r.Left
 				objectindex(indexpos).mark(3).Bottom = obj(objId).r.Bottom + inflateValue
 				
-				objectindex(indexpos).mark(4).Left_Renamed = obj(objId).r.Right_Renamed
+				objectindex(indexpos).mark(4).Left = obj(objId).r.Right
 				objectindex(indexpos).mark(4).Top = obj(objId).r.Bottom
-				objectindex(indexpos).mark(4).Right_Renamed = obj(objId).r.Right_Renamed + inflateValue
+				objectindex(indexpos).mark(4).Right = obj(objId).r.Right + inflateValue
 				objectindex(indexpos).mark(4).Bottom = obj(objId).r.Bottom + inflateValue
 				
-				objectindex(indexpos).mark(5).Left_Renamed = (obj(objId).r.Left_Renamed + obj(objId).r.Right_Renamed - inflateValue) / 2
-				objectindex(indexpos).mark(5).Right_Renamed = (obj(objId).r.Left_Renamed + obj(objId).r.Right_Renamed + inflateValue) / 2
+				objectindex(indexpos).mark(5).Left = (obj(objId).r.Left + obj(objId).r.Right - inflateValue) / 2
+				objectindex(indexpos).mark(5).Right = (obj(objId).r.Left + obj(objId).r.Right + inflateValue) / 2
 				objectindex(indexpos).mark(5).Top = obj(objId).r.Top - inflateValue
 				objectindex(indexpos).mark(5).Bottom = obj(objId).r.Top
 				
-				objectindex(indexpos).mark(6).Left_Renamed = (obj(objId).r.Left_Renamed + obj(objId).r.Right_Renamed - inflateValue) / 2
-				objectindex(indexpos).mark(6).Right_Renamed = (obj(objId).r.Left_Renamed + obj(objId).r.Right_Renamed + inflateValue) / 2
+				objectindex(indexpos).mark(6).Left = (obj(objId).r.Left + obj(objId).r.Right - inflateValue) / 2
+				objectindex(indexpos).mark(6).Right = (obj(objId).r.Left + obj(objId).r.Right + inflateValue) / 2
 				objectindex(indexpos).mark(6).Top = obj(objId).r.Bottom
 				objectindex(indexpos).mark(6).Bottom = obj(objId).r.Bottom + inflateValue
 				
-				objectindex(indexpos).mark(7).Left_Renamed = obj(objId).r.Left_Renamed - inflateValue
-				objectindex(indexpos).mark(7).Right_Renamed = obj(objId).r.Left_Renamed
+				objectindex(indexpos).mark(7).Left = obj(objId).r.Left - inflateValue
+				objectindex(indexpos).mark(7).Right = obj(objId).r.Left
 				objectindex(indexpos).mark(7).Top = (obj(objId).r.Top + obj(objId).r.Bottom - inflateValue) / 2
 				objectindex(indexpos).mark(7).Bottom = (obj(objId).r.Top + obj(objId).r.Bottom + inflateValue) / 2
 				
-				objectindex(indexpos).mark(8).Left_Renamed = obj(objId).r.Right_Renamed
-				objectindex(indexpos).mark(8).Right_Renamed = obj(objId).r.Right_Renamed + inflateValue
+				objectindex(indexpos).mark(8).Left = obj(objId).r.Right
+				objectindex(indexpos).mark(8).Right = obj(objId).r.Right + inflateValue
 				objectindex(indexpos).mark(8).Top = (obj(objId).r.Top + obj(objId).r.Bottom - inflateValue) / 2
 				objectindex(indexpos).mark(8).Bottom = (obj(objId).r.Top + obj(objId).r.Bottom + inflateValue) / 2
 			End If
@@ -445,7 +445,7 @@ Module modForm
 			rop = SetROP2(hDC, rop)
 			For	i = 1 To 8
 				If IsRectEmpty(objectindex(indexpos).mark(i)) = 0 Then
-					bResult = Rectangle(hDC, objectindex(indexpos).mark(i).Left_Renamed, objectindex(indexpos).mark(i).Top, objectindex(indexpos).mark(i).Right_Renamed, objectindex(indexpos).mark(i).Bottom)
+					bResult = Rectangle(hDC, objectindex(indexpos).mark(i).Left, objectindex(indexpos).mark(i).Top, objectindex(indexpos).mark(i).Right, objectindex(indexpos).mark(i).Bottom)
 				End If
 			Next i
 			oldPen = SelectObject(hDC, oldPen)
@@ -472,12 +472,12 @@ Module modForm
 		' to left has both ends swapped together so its slope survives, e.g. (100,50)-(20,300)
 		' becomes (20,300)-(100,50). A vertical line is ordered top to bottom.
 		If objtype <> LINEOBJECT1 And objtype <> LINEOBJECT2 Then
-			If ir.Left_Renamed <= ir.Right_Renamed Then
-				tempRect.Left_Renamed = ir.Left_Renamed
-				tempRect.Right_Renamed = ir.Right_Renamed
+			If ir.Left <= ir.Right Then
+				tempRect.Left = ir.Left
+				tempRect.Right = ir.Right
 			Else
-				tempRect.Left_Renamed = ir.Right_Renamed
-				tempRect.Right_Renamed = ir.Left_Renamed
+				tempRect.Left = ir.Right
+				tempRect.Right = ir.Left
 			End If
 			If ir.Top <= ir.Bottom Then
 				tempRect.Top = ir.Top
@@ -488,12 +488,12 @@ Module modForm
 			End If
 		Else
 			'線種の補正
-			If ir.Left_Renamed > ir.Right_Renamed Then
-				tempRect.Left_Renamed = ir.Right_Renamed
-				tempRect.Right_Renamed = ir.Left_Renamed
+			If ir.Left > ir.Right Then
+				tempRect.Left = ir.Right
+				tempRect.Right = ir.Left
 				tempRect.Top = ir.Bottom
 				tempRect.Bottom = ir.Top
-			ElseIf ir.Left_Renamed = ir.Right_Renamed And ir.Top > ir.Bottom Then 
+			ElseIf ir.Left = ir.Right And ir.Top > ir.Bottom Then 
 				tempRect = ir
 				tempRect.Top = ir.Bottom
 				tempRect.Bottom = ir.Top
@@ -535,18 +535,18 @@ Module modForm
 		
 		Dim pt As POINTAPI 'テンポラリポイント
 
-		pt.X = r.Left_Renamed
+		pt.X = r.Left
 		pt.Y = r.Top
 		bResult = LPtoDP(hDC, pt, 1)
 		
-		rc.Left_Renamed = pt.X
+		rc.Left = pt.X
 		rc.Top = pt.Y
 		
-		pt.X = r.Right_Renamed
+		pt.X = r.Right
 		pt.Y = r.Bottom
 		bResult = LPtoDP(hDC, pt, 1)
 		
-		rc.Right_Renamed = pt.X
+		rc.Right = pt.X
 		rc.Bottom = pt.Y
 		
 		' The margin is at least MARKSIZE + 2 = 10 device pixels, so the 8-pixel handles around
@@ -590,7 +590,7 @@ Module modForm
 		rs = 1
 		' Vertical lines (one = 1) and horizontal lines (other = 1) take the simple branch below.
 		' A vertical line with pw 10 gives a band 20 pixels wide reaching 10 pixels past each end.
-		If r.Left_Renamed = r.Right_Renamed Then
+		If r.Left = r.Right Then
 			one = 1
 			other = 0
 		ElseIf r.Top = r.Bottom Then 
@@ -599,10 +599,10 @@ Module modForm
 		Else
 			' Diagonal lines are turned to run left to right, swapping both ends together as
 			' SearchRectGet does.
-			If r.Left_Renamed > r.Right_Renamed Then
-				w = r.Right_Renamed
-				r.Right_Renamed = r.Left_Renamed
-				r.Left_Renamed = w
+			If r.Left > r.Right Then
+				w = r.Right
+				r.Right = r.Left
+				r.Left = w
 				
 				w = r.Bottom
 				r.Bottom = r.Top
@@ -614,8 +614,8 @@ Module modForm
 		
 		' The slope angle decides how far each end is pushed out along the line. With pw 10 at 45
 		' degrees, x and y are both 7 after conversion to Integer.
-		If r.Right_Renamed - r.Left_Renamed Then
-			angle = System.Math.Atan(Math.Abs(r.Bottom - r.Top) / Math.Abs(r.Right_Renamed - r.Left_Renamed))
+		If r.Right - r.Left Then
+			angle = System.Math.Atan(Math.Abs(r.Bottom - r.Top) / Math.Abs(r.Right - r.Left))
 			
 			x = pw * System.Math.Cos(angle)
 			y = pw * System.Math.Sin(angle)
@@ -627,34 +627,34 @@ Module modForm
 		If rs = 0 Then
 			' Device y grows downward, so Bottom < Top means the line rises to the right.
 			If r.Bottom < r.Top Then '左下から右上への描画 
-				r.Left_Renamed = r.Left_Renamed - x
+				r.Left = r.Left - x
 				r.Top = r.Top + y
 				 
-				r.Right_Renamed = r.Right_Renamed + x
+				r.Right = r.Right + x
 				r.Bottom = r.Bottom - y
 				 
-				pt(0).X = r.Left_Renamed + pw
+				pt(0).X = r.Left + pw
 				pt(0).Y = r.Top + pw
-				pt(1).X = r.Left_Renamed - pw
+				pt(1).X = r.Left - pw
 				pt(1).Y = r.Top - pw
-				pt(2).X = r.Right_Renamed - pw
+				pt(2).X = r.Right - pw
 				pt(2).Y = r.Bottom - pw
-				pt(3).X = r.Right_Renamed + pw
+				pt(3).X = r.Right + pw
 				pt(3).Y = r.Bottom + pw
 			Else '左上から右下への描画
-				r.Left_Renamed = r.Left_Renamed - x
+				r.Left = r.Left - x
 				r.Top = r.Top - y
 				 
-				r.Right_Renamed = r.Right_Renamed + x
+				r.Right = r.Right + x
 				r.Bottom = r.Bottom + y
 				 
-				pt(0).X = r.Left_Renamed - pw
+				pt(0).X = r.Left - pw
 				pt(0).Y = r.Top + pw
-				pt(1).X = r.Left_Renamed + pw
+				pt(1).X = r.Left + pw
 				pt(1).Y = r.Top - pw
-				pt(2).X = r.Right_Renamed + pw
+				pt(2).X = r.Right + pw
 				pt(2).Y = r.Bottom - pw
-				pt(3).X = r.Right_Renamed - pw
+				pt(3).X = r.Right - pw
 				pt(3).Y = r.Bottom + pw
 			End If
 			
@@ -662,16 +662,16 @@ Module modForm
 		Else
 			' An upward or right-to-left line is ordered first, so the band reaches past both ends.
 			r = SearchRectGet(r, False)
-			pt(0).X = r.Left_Renamed - pw * one - pw * other
+			pt(0).X = r.Left - pw * one - pw * other
 			pt(0).Y = r.Top - pw * one - pw * other
 			
-			pt(1).X = r.Left_Renamed + pw * one - pw * other
+			pt(1).X = r.Left + pw * one - pw * other
 			pt(1).Y = r.Top - pw * one + pw * other
 			
-			pt(2).X = r.Right_Renamed + pw * one + pw * other
+			pt(2).X = r.Right + pw * one + pw * other
 			pt(2).Y = r.Bottom + pw * one + pw * other
 			
-			pt(3).X = r.Right_Renamed - pw * one + pw * other
+			pt(3).X = r.Right - pw * one + pw * other
 			pt(3).Y = r.Bottom + pw * one - pw * other
 			
 			newRgn = CreatePolygonRgn(pt(0), 4, WINDING)

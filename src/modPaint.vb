@@ -63,11 +63,11 @@ Module modPaint
                 ' Directions 0 and 2 compare barcodewidth with the rectangle's width and
                 ' BarcodeHeight with its height. Direction 1 and any other value swap the two.
                 If obj(objno).barcodeDirection = 0 Then
-                    tempLeng = obj(objno).r.Right_Renamed - obj(objno).r.Left_Renamed - obj(objno).barcodewidth
+                    tempLeng = obj(objno).r.Right - obj(objno).r.Left - obj(objno).barcodewidth
                     If tempLeng > 0 Then
-                        x = obj(objno).r.Left_Renamed
+                        x = obj(objno).r.Left
                     Else
-                        x = obj(objno).r.Left_Renamed
+                        x = obj(objno).r.Left
                         bNotFrameMark2 = True
                     End If
                     tempLeng = obj(objno).r.Bottom - obj(objno).r.Top - BarcodeHeight
@@ -83,11 +83,11 @@ Module modPaint
                         bPrint = False
                     End If
                 ElseIf obj(objno).barcodeDirection = 1 Then
-                    tempLeng = obj(objno).r.Right_Renamed - obj(objno).r.Left_Renamed - BarcodeHeight
+                    tempLeng = obj(objno).r.Right - obj(objno).r.Left - BarcodeHeight
                     If tempLeng > 0 Then
-                        x = CInt(obj(objno).r.Left_Renamed + tempLeng / 2)
+                        x = CInt(obj(objno).r.Left + tempLeng / 2)
                     Else
-                        x = obj(objno).r.Left_Renamed
+                        x = obj(objno).r.Left
                         If obj(objno).barcodeType = 10 Or obj(objno).barcodeType = 11 Or obj(objno).barcodeType = 12 Then
                             bNotFrameMark2 = True
                         End If
@@ -101,11 +101,11 @@ Module modPaint
                         bNotFrameMark2 = True
                     End If
                 ElseIf obj(objno).barcodeDirection = 2 Then
-                    tempLeng = obj(objno).r.Right_Renamed - obj(objno).r.Left_Renamed - obj(objno).barcodewidth
+                    tempLeng = obj(objno).r.Right - obj(objno).r.Left - obj(objno).barcodewidth
                     If tempLeng > 0 Then
-                        x = obj(objno).r.Right_Renamed - obj(objno).barcodewidth
+                        x = obj(objno).r.Right - obj(objno).barcodewidth
                     Else
-                        x = obj(objno).r.Left_Renamed
+                        x = obj(objno).r.Left
                         bNotFrameMark2 = True
                     End If
                     tempLeng = obj(objno).r.Bottom - obj(objno).r.Top - BarcodeHeight
@@ -119,11 +119,11 @@ Module modPaint
                         bPrint = False
                     End If
                 Else
-                    tempLeng = obj(objno).r.Right_Renamed - obj(objno).r.Left_Renamed - BarcodeHeight
+                    tempLeng = obj(objno).r.Right - obj(objno).r.Left - BarcodeHeight
                     If tempLeng > 0 Then
-                        x = CInt(obj(objno).r.Left_Renamed + tempLeng / 2)
+                        x = CInt(obj(objno).r.Left + tempLeng / 2)
                     Else
-                        x = obj(objno).r.Left_Renamed
+                        x = obj(objno).r.Left
                         If obj(objno).barcodeType = 10 Or obj(objno).barcodeType = 11 Or obj(objno).barcodeType = 12 Then
                             bNotFrameMark2 = True
                         End If
@@ -140,11 +140,11 @@ Module modPaint
 
             Case 1 'right middle
                 If obj(objno).barcodeDirection = 0 Then
-                    tempLeng = obj(objno).r.Right_Renamed - obj(objno).r.Left_Renamed - obj(objno).barcodewidth
+                    tempLeng = obj(objno).r.Right - obj(objno).r.Left - obj(objno).barcodewidth
                     If tempLeng > 0 Then
-                        x = obj(objno).r.Right_Renamed - obj(objno).barcodewidth
+                        x = obj(objno).r.Right - obj(objno).barcodewidth
                     Else
-                        x = obj(objno).r.Left_Renamed
+                        x = obj(objno).r.Left
                         bNotFrameMark2 = True
                     End If
                     tempLeng = obj(objno).r.Bottom - obj(objno).r.Top - BarcodeHeight
@@ -158,11 +158,11 @@ Module modPaint
                         bPrint = False
                     End If
                 ElseIf obj(objno).barcodeDirection = 1 Then
-                    tempLeng = obj(objno).r.Right_Renamed - obj(objno).r.Left_Renamed - BarcodeHeight
+                    tempLeng = obj(objno).r.Right - obj(objno).r.Left - BarcodeHeight
                     If tempLeng > 0 Then
-                        x = CInt(obj(objno).r.Left_Renamed + tempLeng / 2)
+                        x = CInt(obj(objno).r.Left + tempLeng / 2)
                     Else
-                        x = obj(objno).r.Left_Renamed
+                        x = obj(objno).r.Left
                         If obj(objno).barcodeType = 10 Or obj(objno).barcodeType = 11 Or obj(objno).barcodeType = 12 Then
                             bNotFrameMark2 = True
                         End If
@@ -180,8 +180,8 @@ Module modPaint
 
                     ' Here x always stays at Left, and only a negative spare width is flagged; a
                     ' spare of exactly 0 counts as fitting.
-                    x = obj(objno).r.Left_Renamed
-                    tempLeng = obj(objno).r.Right_Renamed - obj(objno).r.Left_Renamed - obj(objno).barcodewidth
+                    x = obj(objno).r.Left
+                    tempLeng = obj(objno).r.Right - obj(objno).r.Left - obj(objno).barcodewidth
                     If tempLeng < 0 Then
                         bNotFrameMark2 = True
                     End If
@@ -196,11 +196,11 @@ Module modPaint
                         bPrint = False
                     End If
                 Else
-                    tempLeng = obj(objno).r.Right_Renamed - obj(objno).r.Left_Renamed - BarcodeHeight
+                    tempLeng = obj(objno).r.Right - obj(objno).r.Left - BarcodeHeight
                     If tempLeng > 0 Then
-                        x = CInt(obj(objno).r.Left_Renamed + tempLeng / 2)
+                        x = CInt(obj(objno).r.Left + tempLeng / 2)
                     Else
-                        x = obj(objno).r.Left_Renamed
+                        x = obj(objno).r.Left
                         If obj(objno).barcodeType = 10 Or obj(objno).barcodeType = 11 Or obj(objno).barcodeType = 12 Then
                             bNotFrameMark2 = True
                         End If
@@ -216,11 +216,11 @@ Module modPaint
 
             Case 2 'center middle
                 If obj(objno).barcodeDirection = 0 Or obj(objno).barcodeDirection = 2 Then
-                    tempLeng = obj(objno).r.Right_Renamed - obj(objno).r.Left_Renamed - obj(objno).barcodewidth
+                    tempLeng = obj(objno).r.Right - obj(objno).r.Left - obj(objno).barcodewidth
                     If tempLeng > 0 Then
-                        x = CInt(obj(objno).r.Left_Renamed + tempLeng / 2)
+                        x = CInt(obj(objno).r.Left + tempLeng / 2)
                     Else
-                        x = obj(objno).r.Left_Renamed
+                        x = obj(objno).r.Left
                         bNotFrameMark2 = True
                     End If
                     tempLeng = obj(objno).r.Bottom - obj(objno).r.Top - BarcodeHeight
@@ -234,11 +234,11 @@ Module modPaint
                         bPrint = False
                     End If
                 Else
-                    tempLeng = obj(objno).r.Right_Renamed - obj(objno).r.Left_Renamed - BarcodeHeight
+                    tempLeng = obj(objno).r.Right - obj(objno).r.Left - BarcodeHeight
                     If tempLeng > 0 Then
-                        x = CInt(obj(objno).r.Left_Renamed + tempLeng / 2)
+                        x = CInt(obj(objno).r.Left + tempLeng / 2)
                     Else
-                        x = obj(objno).r.Left_Renamed
+                        x = obj(objno).r.Left
                         If obj(objno).barcodeType = 10 Or obj(objno).barcodeType = 11 Or obj(objno).barcodeType = 12 Then
                             bNotFrameMark2 = True
                         End If
@@ -262,7 +262,7 @@ Module modPaint
             HPenOld = SelectObject(hDC, GetStockObject(NULL_PEN))
         End If
         hBrushOld = SelectObject(hDC, hWhiteBrush)
-        result = Rectangle(hDC, obj(objno).r.Left_Renamed, obj(objno).r.Top, obj(objno).r.Right_Renamed, obj(objno).r.Bottom)
+        result = Rectangle(hDC, obj(objno).r.Left, obj(objno).r.Top, obj(objno).r.Right, obj(objno).r.Bottom)
         hBrushOld = SelectObject(hDC, hBrushOld)
         HPenOld = SelectObject(hDC, HPenOld)
 
@@ -319,7 +319,7 @@ Module modPaint
             HPenOld = SelectObject(hDC, GetStockObject(NULL_PEN))
         End If
         hBrushOld = SelectObject(hDC, GetStockObject(NULL_BRUSH))
-        result = Rectangle(hDC, obj(objno).r.Left_Renamed, obj(objno).r.Top, obj(objno).r.Right_Renamed, obj(objno).r.Bottom)
+        result = Rectangle(hDC, obj(objno).r.Left, obj(objno).r.Top, obj(objno).r.Right, obj(objno).r.Bottom)
         hBrushOld = SelectObject(hDC, hBrushOld)
         HPenOld = SelectObject(hDC, HPenOld)
 
@@ -360,7 +360,7 @@ Module modPaint
             ' the gaps of a hatch or pattern would otherwise show what lies beneath.
             If obj(objectindex(i).objno).brushStyle > 0 Then
                 hBrushOld = SelectObject(hDC, hWhiteBrush)
-                result = RoundRect(hDC, obj(objectindex(i).objno).r.Left_Renamed, obj(objectindex(i).objno).r.Top, obj(objectindex(i).objno).r.Right_Renamed, obj(objectindex(i).objno).r.Bottom, cornerSize, cornerSize)
+                result = RoundRect(hDC, obj(objectindex(i).objno).r.Left, obj(objectindex(i).objno).r.Top, obj(objectindex(i).objno).r.Right, obj(objectindex(i).objno).r.Bottom, cornerSize, cornerSize)
                 ' The returned white brush is dropped on purpose. hBrushOld must keep the brush
                 ' selected before the white pass, for the restore below.
                 result = SelectObject(hDC, obj(objectindex(i).objno).hbrush)
@@ -368,7 +368,7 @@ Module modPaint
             Else
                 hBrushOld = SelectObject(hDC, obj(objectindex(i).objno).hbrush)
             End If
-            result = RoundRect(hDC, obj(objectindex(i).objno).r.Left_Renamed, obj(objectindex(i).objno).r.Top, obj(objectindex(i).objno).r.Right_Renamed, obj(objectindex(i).objno).r.Bottom, cornerSize, cornerSize)
+            result = RoundRect(hDC, obj(objectindex(i).objno).r.Left, obj(objectindex(i).objno).r.Top, obj(objectindex(i).objno).r.Right, obj(objectindex(i).objno).r.Bottom, cornerSize, cornerSize)
             hBrushOld = SelectObject(hDC, hBrushOld)
             If obj(objectindex(i).objno).brushStyle <> 0 And obj(objectindex(i).objno).brushStyle <> 1 Then
                 crOldColor = SetTextColor(hDC, crOldColor)
@@ -380,12 +380,12 @@ Module modPaint
             End If
             If obj(objectindex(i).objno).brushStyle > 0 Then
                 hBrushOld = SelectObject(hDC, hWhiteBrush)
-                result = Ellipse(hDC, obj(objectindex(i).objno).r.Left_Renamed, obj(objectindex(i).objno).r.Top, obj(objectindex(i).objno).r.Right_Renamed, obj(objectindex(i).objno).r.Bottom)
+                result = Ellipse(hDC, obj(objectindex(i).objno).r.Left, obj(objectindex(i).objno).r.Top, obj(objectindex(i).objno).r.Right, obj(objectindex(i).objno).r.Bottom)
                 result = SelectObject(hDC, obj(objectindex(i).objno).hbrush)
             Else
                 hBrushOld = SelectObject(hDC, obj(objectindex(i).objno).hbrush)
             End If
-            result = Ellipse(hDC, obj(objectindex(i).objno).r.Left_Renamed, obj(objectindex(i).objno).r.Top, obj(objectindex(i).objno).r.Right_Renamed, obj(objectindex(i).objno).r.Bottom)
+            result = Ellipse(hDC, obj(objectindex(i).objno).r.Left, obj(objectindex(i).objno).r.Top, obj(objectindex(i).objno).r.Right, obj(objectindex(i).objno).r.Bottom)
             hBrushOld = SelectObject(hDC, hBrushOld)
             If obj(objectindex(i).objno).brushStyle <> 0 And obj(objectindex(i).objno).brushStyle <> 1 Then
                 crOldColor = SetTextColor(hDC, crOldColor)
@@ -393,8 +393,8 @@ Module modPaint
         Else 'line
             ' r holds the two end points as they are, not a normalized rectangle, so a line can
             ' run in any direction. LineTo leaves out the last pixel.
-            result = MoveToEx(hDC, obj(objectindex(i).objno).r.Left_Renamed, obj(objectindex(i).objno).r.Top, pt)
-            result = LineTo(hDC, obj(objectindex(i).objno).r.Right_Renamed, obj(objectindex(i).objno).r.Bottom)
+            result = MoveToEx(hDC, obj(objectindex(i).objno).r.Left, obj(objectindex(i).objno).r.Top, pt)
+            result = LineTo(hDC, obj(objectindex(i).objno).r.Right, obj(objectindex(i).objno).r.Bottom)
         End If
 
         HPenOld = SelectObject(hDC, HPenOld)
@@ -435,12 +435,12 @@ Module modPaint
                     End If
                 Next
             End If
-            result = DrawDIB(hDC, obj(objectindex(Index).objno).r.Left_Renamed, obj(objectindex(Index).objno).r.Top, obj(objectindex(Index).objno).r.Right_Renamed - obj(objectindex(Index).objno).r.Left_Renamed, obj(objectindex(Index).objno).r.Bottom - obj(objectindex(Index).objno).r.Top, obj(objectindex(Index).objno).hDib, SRCCOPY)
+            result = DrawDIB(hDC, obj(objectindex(Index).objno).r.Left, obj(objectindex(Index).objno).r.Top, obj(objectindex(Index).objno).r.Right - obj(objectindex(Index).objno).r.Left, obj(objectindex(Index).objno).r.Bottom - obj(objectindex(Index).objno).r.Top, obj(objectindex(Index).objno).hDib, SRCCOPY)
         Else
             If bFrame Then
                 HPenOld = SelectObject(hDC, hBlackPen)
                 hBrushOld = SelectObject(hDC, hNullBrush)
-                result = Rectangle(hDC, obj(objno).r.Left_Renamed, obj(objno).r.Top, obj(objno).r.Right_Renamed, obj(objno).r.Bottom)
+                result = Rectangle(hDC, obj(objno).r.Left, obj(objno).r.Top, obj(objno).r.Right, obj(objno).r.Bottom)
                 hBrushOld = SelectObject(hDC, hBrushOld)
                 HPenOld = SelectObject(hDC, HPenOld)
                 ' ”画像”という文字を印字
@@ -522,7 +522,7 @@ Module modPaint
         ' The text color is set to the background color for the fill, because a monochrome pattern
         ' brush takes its color from it.
         crOldColor = SetTextColor(hDC, backc)
-        result = Rectangle(hDC, obj(objno).r.Left_Renamed, obj(objno).r.Top, obj(objno).r.Right_Renamed, obj(objno).r.Bottom)
+        result = Rectangle(hDC, obj(objno).r.Left, obj(objno).r.Top, obj(objno).r.Right, obj(objno).r.Bottom)
         HPenOld = SelectObject(hDC, HPenOld)
         crOldColor = SetTextColor(hDC, crOldColor)
 TextPaintExit1:
@@ -643,7 +643,7 @@ TextPaintExit1:
             If outheight > 1 Then
                 Dim x As Integer
                 Dim y As Integer
-                x = Math.Abs(obj(objno).r.Right_Renamed - obj(objno).r.Left_Renamed)
+                x = Math.Abs(obj(objno).r.Right - obj(objno).r.Left)
                 y = Math.Abs(obj(objno).r.Bottom - obj(objno).r.Top)
                 ' Escapement 0 or 1 fits the text along the width. 2 and above fit it along the
                 ' height, so x and y swap roles.
@@ -911,7 +911,7 @@ TextPaintExit1:
                         ' IsRectEmpty returns 0 for a non-empty rectangle, so only handles with an
                         ' area are drawn.
                         If IsRectEmpty(objectindex(i).mark(a)) = NULL Then
-                            result = Rectangle(hDC, objectindex(i).mark(a).Left_Renamed, objectindex(i).mark(a).Top, objectindex(i).mark(a).Right_Renamed, objectindex(i).mark(a).Bottom)
+                            result = Rectangle(hDC, objectindex(i).mark(a).Left, objectindex(i).mark(a).Top, objectindex(i).mark(a).Right, objectindex(i).mark(a).Bottom)
                         End If
                     Next
 
@@ -1410,7 +1410,7 @@ TextPaintExit1:
         ' therefore leaves room for the 8-unit border used for logOrgX and logOrgY on both sides.
         ' Example: an 800-pixel-wide client and formWidth 10000 give 800 * 2540 / 10002.82 ≈ 203
         ' dpi.
-        widthDpi = CSng(((winRec.Right_Renamed - winRec.Left_Renamed) * 2540) / (formWidth + 2.8222222222222224))
+        widthDpi = CSng(((winRec.Right - winRec.Left) * 2540) / (formWidth + 2.8222222222222224))
         heightDpi = CSng(((winRec.Bottom - winRec.Top) * 2540) / (formHeigh + 2.8222222222222224))
         bHeigh = False
         ' The smaller of the two resolutions wins so that the whole page fits. bHeigh records that
@@ -1425,7 +1425,7 @@ TextPaintExit1:
             ' TwipsToPixel truncates, so this 8-unit border is 0 pixels at any resolution below
             ' 1800 dpi.
             logOrgY = TwipsToPixel(8, DpiX)
-            logOrg = CInt(((winRec.Right_Renamed - winRec.Left_Renamed) - MMToPixel(formWidth, DpiX)) / 2)
+            logOrg = CInt(((winRec.Right - winRec.Left) - MMToPixel(formWidth, DpiX)) / 2)
             logOrgX = logOrg
         Else
             logOrg = CInt(((winRec.Bottom - winRec.Top) - MMToPixel(formHeigh, DpiX)) / 2)
@@ -1503,7 +1503,7 @@ TextPaintExit1:
         DpiX = DpiX * 2
         DpiY = DpiY * 2
 
-        winScrPx = PixelToTwips(winRec.Right_Renamed, DpiX)
+        winScrPx = PixelToTwips(winRec.Right, DpiX)
         winScrPy = PixelToTwips(winRec.Bottom, DpiX)
 
         formLong = formWidth + 16
@@ -1631,7 +1631,7 @@ TextPaintExit1:
         If dispmode = 0 Then
             ' This is the same fit-to-window computation as allDisp2. The two must stay in step,
             ' or a resize would change the fitted zoom.
-            winx = CSng(((winRec.Right_Renamed - winRec.Left_Renamed) * 2540) / (formWidth + 2.8222222222222224))
+            winx = CSng(((winRec.Right - winRec.Left) * 2540) / (formWidth + 2.8222222222222224))
             winy = CSng(((winRec.Bottom - winRec.Top) * 2540) / (formHeigh + 2.8222222222222224))
             bHeigh = False
             If winx > winy Then
@@ -1642,7 +1642,7 @@ TextPaintExit1:
             DpiY = CInt(winx)
             If bHeigh Then
                 logOrgY = TwipsToPixel(8, DpiX)
-                posx = CInt(((winRec.Right_Renamed - winRec.Left_Renamed) - MMToPixel(formWidth, DpiX)) / 2)
+                posx = CInt(((winRec.Right - winRec.Left) - MMToPixel(formWidth, DpiX)) / 2)
                 logOrgX = posx
             Else
                 posx = CInt(((winRec.Bottom - winRec.Top) - MMToPixel(formHeigh, DpiX)) / 2)
@@ -1663,7 +1663,7 @@ TextPaintExit1:
             ' reset to the start, with the page at the 8-unit border.
             formWide = MMToTwips(formWidth) + 16
             formLong = MMToTwips(formHeigh) + 16
-            winSrcWide = PixelToTwips(winRec.Right_Renamed, DpiX)
+            winSrcWide = PixelToTwips(winRec.Right, DpiX)
             winSrcLong = PixelToTwips(winRec.Bottom, DpiX)
             If formWide > winSrcWide Then
                 hscr.Maximum = CInt(formWide - winSrcWide + 16)

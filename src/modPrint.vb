@@ -238,7 +238,7 @@ Module modPrint
                     nobj2 = objectindex(nObj).objno
                     ' The target size is a quarter of the object rectangle. For example, a
                     ' rectangle from 0 to 800 gives 200.
-                    nWidth = (obj(nobj2).r.Right_Renamed - obj(nobj2).r.Left_Renamed) / 4
+                    nWidth = (obj(nobj2).r.Right - obj(nobj2).r.Left) / 4
                     nHeight = (obj(nobj2).r.Bottom - obj(nobj2).r.Top) / 4
                     key1 = "CAI Original Image"
                     keyname2 = "ImageFileName"
@@ -331,7 +331,7 @@ Module modPrint
             ElseIf objType = TEXTOBJECT Then
                 If obj(objectindex(nObj).objno).windowsFont = 1 Then
                     nobj2 = objectindex(nObj).objno
-                    nWidth = (obj(nobj2).r.Right_Renamed - obj(nobj2).r.Left_Renamed) / 4
+                    nWidth = (obj(nobj2).r.Right - obj(nobj2).r.Left) / 4
                     nHeight = (obj(nobj2).r.Bottom - obj(nobj2).r.Top) / 4
                     If formheader.printOrientation <> 0 Then
                         If (nWidth > 336 * 4) Or (nHeight > 336 * 4) Then
@@ -435,9 +435,9 @@ filteOpenErr:
         'dbg  20060226 start
         r = obj(nObj).r
         ' The rectangle is moved to the origin because the image is drawn from 0,0 of its own DC.
-        r.Right_Renamed = r.Right_Renamed - r.Left_Renamed
+        r.Right = r.Right - r.Left
         r.Bottom = r.Bottom - r.Top
-        r.Left_Renamed = 0 : r.Top = 0
+        r.Left = 0 : r.Top = 0
         'dbg  20060226 End
 
         If obj(nObj).hbrush <> 0 Then
@@ -452,7 +452,7 @@ filteOpenErr:
             ' Stock object 8 is NULL_PEN, so Rectangle fills the background without an outline.
             newPen = SelectObject(hDC, GetStockObject(NULL_PEN))
             oldcolor = SetTextColor(hDC, newcolor)
-            ret = Rectangle(hDC, r.Left_Renamed, r.Top, r.Right_Renamed, r.Bottom)
+            ret = Rectangle(hDC, r.Left, r.Top, r.Right, r.Bottom)
             newPen = SelectObject(hDC, newPen)
             oldcolor = SetTextColor(hDC, oldcolor)
         End If

@@ -138,7 +138,7 @@ Module modPrint2
 						
 						' Object rectangles are four units per pixel, and Int floors. For example,
 						' a width of 402 gives 100 pixels.
-						myWidth = Int((obj(y).r.Right_Renamed - obj(y).r.Left_Renamed) / 4)
+						myWidth = Int((obj(y).r.Right - obj(y).r.Left) / 4)
 						nimgHeight = Int((obj(y).r.Bottom - obj(y).r.Top) / 4)
 						nBitmap = obj(y).bmw
 						hDib = obj(y).bmh
@@ -203,7 +203,7 @@ Module modPrint2
 					If obj(objectindex(n).objno).windowsFont = 1 Then
 						
 						y = objectindex(n).objno
-						myWidth = Int((obj(y).r.Right_Renamed - obj(y).r.Left_Renamed) / 4)
+						myWidth = Int((obj(y).r.Right - obj(y).r.Left) / 4)
 						nimgHeight = Int((obj(y).r.Bottom - obj(y).r.Top) / 4)
 						
 						hDCMem = CreateCompatibleDC(CInt(hdc))
@@ -517,7 +517,7 @@ skip:
 		
 		' CInt rounds to even rather than flooring as SaveImageData2 does. For example, 406/4
 		' gives 102 here but 101 there.
-		lWidth = CInt((obj(number).r.Right_Renamed - obj(number).r.Left_Renamed) / 4)
+		lWidth = CInt((obj(number).r.Right - obj(number).r.Left) / 4)
 		lHeight = CInt((obj(number).r.Bottom - obj(number).r.Top) / 4)
 		
 		hDCMem = CreateCompatibleDC(CInt(hdc))

@@ -135,7 +135,7 @@ Public Class BarcodeImageTests
         obj(0).windowsFont = 1
         obj(0).windowsFontHeight = 200
         obj(0).windowsFontFaceName = "Sans"
-        obj(0).r.Right_Renamed = 14400
+        obj(0).r.Right = 14400
         obj(0).r.Bottom = 14400
         obj(0).reserve(1) = 1
         CreateUseFont(0)

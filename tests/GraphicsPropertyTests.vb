@@ -29,7 +29,7 @@ Public Class GraphicsPropertyTests
 
     ' The shape a drag with that tool draws (GraphicsAdd); it becomes the current object.
     Private Function Draw(ByVal objtype As Byte) As OBJECTDATA
-        Dim r As New RECT With {.Left_Renamed = 1440, .Top = 1440, .Right_Renamed = 4320, .Bottom = 2880}
+        Dim r As New RECT With {.Left = 1440, .Top = 1440, .Right = 4320, .Bottom = 2880}
         Invoke("GraphicsAdd", r, objtype)
         Return obj(objectindex(currentindex).objno)
     End Function
@@ -42,7 +42,7 @@ Public Class GraphicsPropertyTests
     Private Sub SelectLockedRectangleAndEllipse()
         Draw(MODE_RECT)
         Draw(MODE_CIRCLE)
-        objectindex(0).lock_Renamed = 1
+        objectindex(0).locked = 1
         objectindex(0).GrpNo = 1
         objectindex(1).GrpNo = 1
         currentindex = -1
@@ -122,7 +122,7 @@ Public Class GraphicsPropertyTests
         currentindex = -1
         Assert.Null(MessageBoxAnswer.Answer(cancel, enter, "frmGraphicsProperty"))
         Dim rect As OBJECTDATA = Draw(MODE_RECT)
-        objectindex(currentindex).lock_Renamed = 1
+        objectindex(currentindex).locked = 1
         Assert.Equal(VbD5500fml.My.Resources.ResourceManager.GetString("str2800"), MessageBoxAnswer.Answer(cancel, enter, "frmGraphicsProperty"))
         Assert.Equal(rect.hpen, obj(objectindex(currentindex).objno).hpen)
     End Sub
@@ -134,7 +134,7 @@ Public Class GraphicsPropertyTests
         SelectLockedRectangleAndEllipse()
         main.mnuObjectDelete_Click(main.mnuObjectDelete, EventArgs.Empty)
         Assert.Equal(1, formheader.nObject)
-        Assert.Equal({30, 1}, {objectindex(0).objtype, objectindex(0).lock_Renamed})
+        Assert.Equal({30, 1}, {objectindex(0).objtype, objectindex(0).locked})
         main.mnuEditUndo_Click(main.mnuEditUndo, EventArgs.Empty)
         Assert.Equal(2, formheader.nObject)
     End Sub
@@ -163,7 +163,7 @@ Public Class GraphicsPropertyTests
     <Fact>
     Public Sub PasteTakesEveryCopiedBarcodeUpToTheLimit()
         For i As Integer = 1 To 11
-            Invoke("BarcodeAdd", New RECT With {.Left_Renamed = 1440, .Top = 1440 * i, .Right_Renamed = 4320, .Bottom = 1440 * i + 720})
+            Invoke("BarcodeAdd", New RECT With {.Left = 1440, .Top = 1440 * i, .Right = 4320, .Bottom = 1440 * i + 720})
         Next
         main.mnuEditSelectAll_Click(Nothing, EventArgs.Empty)
         main.mnuEditCopy_Click(Nothing, EventArgs.Empty)
@@ -178,7 +178,7 @@ Public Class GraphicsPropertyTests
     ' position changed alone is a change.
     <Fact>
     Public Sub BarcodeDialogTakesAnyTypeAndATextPositionChange()
-        Invoke("BarcodeAdd", New RECT With {.Left_Renamed = 1440, .Top = 1440, .Right_Renamed = 4320, .Bottom = 2880})
+        Invoke("BarcodeAdd", New RECT With {.Left = 1440, .Top = 1440, .Right = 4320, .Bottom = 2880})
         Dim n As Integer = objectindex(currentindex).objno
         obj(n).s = "ABC" & Chr(0)
         obj(n).barcodeType = 9

@@ -31,7 +31,7 @@ Public Class NativeCanvasTests
     End Sub
 
     Private Sub Draw(ByVal objtype As Byte, ByVal l As Integer, ByVal t As Integer, ByVal r As Integer, ByVal b As Integer)
-        Dim rc As New RECT With {.Left_Renamed = l, .Top = t, .Right_Renamed = r, .Bottom = b}
+        Dim rc As New RECT With {.Left = l, .Top = t, .Right = r, .Bottom = b}
         GetType(frmMain).GetMethod("GraphicsAdd", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, New Object() {rc, objtype})
     End Sub
 
@@ -73,7 +73,7 @@ Public Class NativeCanvasTests
         obj(0).brushStyle = 1
         Click(21000, 9000)
         Dim handle As RECT = objectindex(0).mark(4)
-        Dim press As New MouseEventArgs(MouseButtons.Left, 1, (handle.Left_Renamed + handle.Right_Renamed) \ 300, (handle.Top + handle.Bottom) \ 300, 0)
+        Dim press As New MouseEventArgs(MouseButtons.Left, 1, (handle.Left + handle.Right) \ 300, (handle.Top + handle.Bottom) \ 300, 0)
         Dim drag As New MouseEventArgs(MouseButtons.Left, 1, press.X + 20, press.Y + 10, 0)
         GetType(frmMain).GetMethod("Picture1_MouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, New Object() {main.Picture1, press})
         Assert.Equal(orgx, prevx)

@@ -152,7 +152,7 @@ Public Class SavePrintTests
         ' At print resolution: 14400 page units an inch are 6000 device units.
         Dim r As RECT = obj(objectindex(0).objno).r
         Dim corners As String() = printedRects(0).Split(" "c)
-        Assert.Equal(Math.Round((r.Right_Renamed - r.Left_Renamed) * 6000 / 14400), CInt(corners(3)) - CInt(corners(1)), 1)
+        Assert.Equal(Math.Round((r.Right - r.Left) * 6000 / 14400), CInt(corners(3)) - CInt(corners(1)), 1)
     End Sub
 
     ' Save refuses a layout with no object, and one with no output printer, with their messages.

@@ -26,7 +26,7 @@ Public Class TextPropertyTests
     ' Draws a text field as the text tool does (TextAdd) and opens its dialog; returns obj's index.
     Private Function NewTextField(ByRef f As frmTextProperty) As Short
         Dim r As RECT
-        r.Left_Renamed = 1000 : r.Top = 1000 : r.Right_Renamed = 4000 : r.Bottom = 2000
+        r.Left = 1000 : r.Top = 1000 : r.Right = 4000 : r.Bottom = 2000
         GetType(frmMain).GetMethod("TextAdd", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, New Object() {r, ""})
         bChange = False
         f = New frmTextProperty

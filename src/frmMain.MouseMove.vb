@@ -56,14 +56,14 @@ Partial Friend Class frmMain
 
         If bTrack Then
             retv = SetViewportOrgEx(hdc, CInt(logOrgX), CInt(logOrgY), adjp)
-            ' Map mode 8 is MM_ANISOTROPIC, so the window and viewport extents below set the
+            ' In MM_ANISOTROPIC the window and viewport extents below set the
             ' logical-to-pixel scale. The old values are kept so they can be restored after
             ' drawing.
             OldMapMode = SetMapMode(hdc, MM_ANISOTROPIC)
             retv = SetWindowExtEx(hdc, 14400, 14400, OldWinExt)
             retv = SetViewportExtEx(hdc, modDef.DpiX, modDef.DpiY, OldViewExt)
 
-            ' Background mode 1 (TRANSPARENT) leaves the gaps of the dotted pen unpainted.
+            ' The TRANSPARENT background mode leaves the gaps of the dotted pen unpainted.
             OldBkMode = SetBkMode(hdc, TRANSPARENT)
             ' Rectangles are drawn with hNullBrush selected. The previous object is kept in
             ' OldBrush and put back at the end.

@@ -357,7 +357,7 @@ Partial Friend Class frmMain
             'windowsFontColor
             obj(indx).windowsFontColor = tempObj.windowsFontColor
             If obj(indx).penWidth <> 0 Then
-                ' Style 6 is PS_INSIDEFRAME, which keeps the stroke inside the bounding rectangle.
+                ' PS_INSIDEFRAME keeps the stroke inside the bounding rectangle.
                 obj(indx).hpen = CreatePen(PS_INSIDEFRAME, obj(indx).penWidth, obj(indx).windowsFontColor)
             Else
                 obj(indx).hpen = CreatePen(PS_NULL, obj(indx).penWidth, obj(indx).windowsFontColor)

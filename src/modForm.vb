@@ -403,7 +403,7 @@ Module modForm
 				objectindex(indexpos).mark(8).Bottom = (obj(objId).r.Top + obj(objId).r.Bottom + inflateValue) / 2
 			End If
 			
-			' Mapping mode 8 is MM_ANISOTROPIC. 14400 logical units span DpiX device pixels across
+			' In MM_ANISOTROPIC, 14400 logical units span DpiX device pixels across
 			' and DpiY down, offset by logOrgX and logOrgY; at DpiX 96 one pixel is 150 units.
 			' Each call returns the prior setting, which is put back after drawing.
 			bResult = SetViewportOrgEx(hDC, logOrgX, logOrgY, viewportOrg)

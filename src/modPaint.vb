@@ -737,7 +737,7 @@ TextPaintExit1:
         ' logOrgX and logOrgY are the pixel position of logical (0,0), set by the zoom and resize
         ' routines. The old origin is kept in orgPos and restored at the end.
         Dim oldMode As Integer
-        ' Mapping mode 8 is MM_ANISOTROPIC. In this mode the window extent must be set before the
+        ' In MM_ANISOTROPIC the window extent must be set before the
         ' viewport extent. The 14400-to-Dpi ratio makes one logical unit 1/14400 inch.
         oldMode = SetMapMode(hDC, MM_ANISOTROPIC)
         Dim oldBkMode As Integer
@@ -895,7 +895,7 @@ TextPaintExit1:
             If bFrame Then
                 If objectindex(i).GrpNo > 0 Then
                     Dim Operation As Integer
-                    ' ROP2 6 is R2_NOT and 13 is R2_COPYPEN: handles on lines invert what lies
+                    ' With R2_NOT and R2_COPYPEN, handles on lines invert what lies
                     ' under them, other handles are solid black. SetROP2 returns the previous
                     ' mode, which is kept in Operation and restored after the handles.
                     If objectindex(i).objtype = LINEOBJECT1 Or objectindex(i).objtype = LINEOBJECT2 Then
@@ -1472,8 +1472,8 @@ TextPaintExit1:
         Dim orgPoint As Point
         Dim result As Integer
 
-        Dim formLong As Integer
         Dim formWide As Integer
+        Dim formLong As Integer
         Dim winClietW As Single
         Dim winClietH As Single
         Dim winScrPx As Single
@@ -1506,19 +1506,19 @@ TextPaintExit1:
         winScrPx = PixelToTwips(winRec.Right, DpiX)
         winScrPy = PixelToTwips(winRec.Bottom, DpiX)
 
-        formLong = formWidth + 16
-        formWide = formHeigh + 16
+        formWide = formWidth + 16
+        formLong = formHeigh + 16
 
         winClietW = orgPoint.X / formWidth * 100
         winClietH = orgPoint.Y / formHeigh * 100
 
-        If formLong > winScrPx Then
+        If formWide > winScrPx Then
 
             ' This places logical x = orgx about 8 units left of the window center. The pixel of
             ' orgx works out to (winScrPx / 2 - 8) * DpiX / 14400 before truncation.
             logOrgX = TwipsToPixel(CInt(winScrPx / 2 - orgPoint.X - 8), DpiX)
             With hscr
-                .Maximum = CInt(formLong - winScrPx)
+                .Maximum = CInt(formWide - winScrPx)
                 .Minimum = 0
                 .Enabled = True
                 .LargeChange = CInt(hscr.Maximum / 5)
@@ -1535,9 +1535,9 @@ TextPaintExit1:
                 hscr.Maximum = hscr.Maximum + hscr.LargeChange
                 hscr.Value = hscr.Minimum
 
-            ElseIf winScrPx - PixelToTwips(CInt(logOrgX), DpiX) - formLong > 8 Then
+            ElseIf winScrPx - PixelToTwips(CInt(logOrgX), DpiX) - formWide > 8 Then
                 hscr.Maximum = hscr.Maximum + hscr.LargeChange
-                logOrgX = TwipsToPixel(CInt(winScrPx - formLong + 8), DpiX)
+                logOrgX = TwipsToPixel(CInt(winScrPx - formWide + 8), DpiX)
                 hscr.Value = 1 + hscr.Maximum - hscr.LargeChange
             Else
                 hscr.Value = CInt(Math.Abs(PixelToTwips(CInt(logOrgX), DpiX)))
@@ -1549,10 +1549,10 @@ TextPaintExit1:
             logOrgX = TwipsToPixel(CInt((winScrPx - formWidth) / 2), DpiX)
         End If
 
-        If formWide > winScrPy Then
+        If formLong > winScrPy Then
             logOrgY = TwipsToPixel(CInt(winScrPy / 2 - orgPoint.Y - 8), DpiY)
             With vscr
-                .Maximum = CInt(formWide - winScrPy)
+                .Maximum = CInt(formLong - winScrPy)
                 .Minimum = 0
                 .Enabled = True
                 .LargeChange = CInt(vscr.Maximum / 5)
@@ -1564,9 +1564,9 @@ TextPaintExit1:
                 vscr.Maximum = vscr.Maximum + vscr.LargeChange
                 vscr.Value = vscr.Minimum
 
-            ElseIf winScrPy - PixelToTwips(CInt(logOrgY), DpiY) - formWide > 8 Then
+            ElseIf winScrPy - PixelToTwips(CInt(logOrgY), DpiY) - formLong > 8 Then
                 vscr.Maximum = vscr.Maximum + vscr.LargeChange
-                logOrgY = TwipsToPixel(CInt(winScrPy - formWide + 8), DpiY)
+                logOrgY = TwipsToPixel(CInt(winScrPy - formLong + 8), DpiY)
                 vscr.Value = 1 + vscr.Maximum - vscr.LargeChange
             Else
                 vscr.Value = CInt(Math.Abs(PixelToTwips(CInt(logOrgY), DpiY)))
